@@ -1,0 +1,56 @@
+Partial Class Fund
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents UmnItemA As ToolStripMenuItem
+    Friend WithEvents UmnItemB As ToolStripMenuItem
+    Friend WithEvents KlIshItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents KlLocItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents m_kl_reg As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents m_kl_dir As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents m_papka As ToolStripMenuItem
+    Friend WithEvents m_papka1 As ToolStripMenuItem
+    Friend WithEvents Timer33 As Timer
+    Public WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents ZamUndItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents m_redpaket As ToolStripMenuItem
+    Friend WithEvents m_seism_fkor As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents m_klass_betona As ToolStripMenuItem
+    Friend WithEvents m_save_rezerv As ToolStripMenuItem
+    Friend WithEvents m_save_r0 As ToolStripMenuItem
+    Friend WithEvents m_save_r1 As ToolStripMenuItem
+    Friend WithEvents m_save_r2 As ToolStripMenuItem
+    Friend WithEvents m_save_r3 As ToolStripMenuItem
+    Friend WithEvents m_save_r4 As ToolStripMenuItem
+    Friend WithEvents m_save_r5 As ToolStripMenuItem
+    Friend WithEvents m_save_r6 As ToolStripMenuItem
+    Friend WithEvents m_save_r7 As ToolStripMenuItem
+    Friend WithEvents m_save_r8 As ToolStripMenuItem
+    Friend WithEvents m_save_r9 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As ToolStripSeparator
+    Public WithEvents BackupCountItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
+    Friend WithEvents OptionComboBox As ComboBox
+    Public WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents m_color As ToolStripMenuItem
+    Friend WithEvents m_help As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents m_telegram As ToolStripMenuItem
+    Friend WithEvents m_tip_soor As ToolStripMenuItem
+    Friend WithEvents m_nesush As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As ToolStripSeparator
+    Friend WithEvents QSp63Item As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As ToolStripSeparator
+    Friend WithEvents m_info_lic As ToolStripMenuItem
+    Friend WithEvents m_stoyka As ToolStripMenuItem
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents m_fix_no As ToolStripMenuItem
+    Friend WithEvents AToBItem As ToolStripMenuItem
+End Class
