@@ -432,6 +432,7 @@ Partial Public Class NextSampleCommand
                 If Val(skod1) > 6 Then GoTo 888
                 m_wk = 0
 568:            Input(1, skod)
+                If skod = "end" Or istatus = -1 Or skod = "next" Then GoTo 1000
                 Input(1, skod1)
 
 34:             If skod1 = "6" Then GoTo 345
@@ -514,6 +515,7 @@ Partial Public Class NextSampleCommand
                 End If
 
                 Input(1, skod)
+                If skod = "end" Or istatus = -1 Or skod = "next" Then GoTo 1000
                 Input(1, skod1)
                 If skod1 = "5" Then GoTo 34
                 If skod1 <> "6" Then GoTo 888

@@ -6,12 +6,6 @@ Imports Autodesk.Revit.UI
 Partial Public Class NextSampleCommand
     Implements IExternalCommand
 
-    ''' <summary>
-    ''' Revit works in feet internally, so every millimetre value from the file is divided by this
-    ''' before use; 3048 mm gives about 10 ft.
-    ''' </summary>
-    Const _foot_to_mm As Double = 304.7999954223633
-
     Private Function CreateColumn(ByVal document As Document) As FamilyInstance
         Dim collector As New FilteredElementCollector(document)
         collector.OfClass(GetType(FamilySymbol)).OfCategory(BuiltInCategory.OST_StructuralFoundation)

@@ -12,9 +12,6 @@ Imports Autodesk.Revit.UI.Selection
 Partial Public Class NextSampleCommand
     Implements IExternalCommand
 
-    ' Фут на мм
-    Const _foot_to_mm As Double = 304.7999954223633
-
     Private Function CreateRebar3(ByVal document As Document, host As FamilyInstance, ByVal barType As RebarBarType, ByVal hookType As RebarHookType) As Rebar
 
         ' File values are millimetres and are divided by _foot_to_mm to get Revit feet; e.g. 3048

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class BasePointsForm
+Partial Class sh_bt
     Inherits System.Windows.Forms.Form
 
     'Форма переопределяет dispose для очистки списка компонентов.
@@ -14,7 +14,7 @@ Partial Class BasePointsForm
     End Sub
     Public WithEvents Command2 As System.Windows.Forms.Button
     Public WithEvents Command1 As System.Windows.Forms.Button
-    Public WithEvents PointGrid As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents MS1 As AxMSFlexGridLib.AxMSFlexGrid
     Public WithEvents ProgressIndicator As System.Windows.Forms.ProgressBar
     Public WithEvents Image7 As System.Windows.Forms.PictureBox
     Public WithEvents Image8 As System.Windows.Forms.PictureBox
@@ -27,19 +27,19 @@ Partial Class BasePointsForm
     'Не изменяйте ее в редакторе исходного кода.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(BasePointsForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(sh_bt))
         Me.Image7 = New System.Windows.Forms.PictureBox()
         Me.Image8 = New System.Windows.Forms.PictureBox()
         Me.Frame1 = New System.Windows.Forms.GroupBox()
         Me.Command2 = New System.Windows.Forms.Button()
         Me.Command1 = New System.Windows.Forms.Button()
-        Me.PointGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+        Me.MS1 = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.ProgressIndicator = New System.Windows.Forms.ProgressBar()
         Me.Button1 = New System.Windows.Forms.Button()
         CType(Me.Image7, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Image8, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Frame1.SuspendLayout()
-        CType(Me.PointGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.MS1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Image7
@@ -68,7 +68,7 @@ Partial Class BasePointsForm
         Me.Frame1.Controls.Add(Me.Button1)
         Me.Frame1.Controls.Add(Me.Command2)
         Me.Frame1.Controls.Add(Me.Command1)
-        Me.Frame1.Controls.Add(Me.PointGrid)
+        Me.Frame1.Controls.Add(Me.MS1)
         Me.Frame1.Controls.Add(Me.ProgressIndicator)
         Me.Frame1.Controls.Add(Me.Image7)
         Me.Frame1.Controls.Add(Me.Image8)
@@ -111,11 +111,11 @@ Partial Class BasePointsForm
         '
         'PointGrid
         '
-        Me.PointGrid.Location = New System.Drawing.Point(6, 21)
-        Me.PointGrid.Name = "PointGrid"
-        Me.PointGrid.OcxState = CType(resources.GetObject("MS1.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.PointGrid.Size = New System.Drawing.Size(421, 361)
-        Me.PointGrid.TabIndex = 1
+        Me.MS1.Location = New System.Drawing.Point(6, 21)
+        Me.MS1.Name = "PointGrid"
+        Me.MS1.OcxState = CType(resources.GetObject("MS1.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.MS1.Size = New System.Drawing.Size(421, 361)
+        Me.MS1.TabIndex = 1
         '
         'ProgressIndicator
         '
@@ -158,7 +158,7 @@ Partial Class BasePointsForm
         CType(Me.Image7, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Image8, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Frame1.ResumeLayout(False)
-        CType(Me.PointGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.MS1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub

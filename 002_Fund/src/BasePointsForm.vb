@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports Microsoft.VisualBasic.Compatibility
-Friend Class BasePointsForm
+Friend Class sh_bt
 	Inherits System.Windows.Forms.Form
     Dim ims1row As Short
 	
@@ -14,33 +14,33 @@ Friend Class BasePointsForm
 		Dim i, j As Short
         Dim marker As Short
         Dim s1r, s1c As Short
-        s1r = PointGrid.Row
-        s1c = PointGrid.Col
+        s1r = MS1.Row
+        s1c = MS1.Col
 		
 		marker = 0
-        For i = 1 To PointGrid.Rows - 1
-            PointGrid.Row = i
+        For i = 1 To MS1.Rows - 1
+            MS1.Row = i
             For j = 1 To 4 Step 1
-                PointGrid.Col = j
-                If marker = 0 Then PointGrid.CellBackColor = Color.White Else PointGrid.CellBackColor = ColorTranslator.FromOle(10987475)
-                If PointGrid.Row = ims1row Then PointGrid.CellBackColor = ColorTranslator.FromOle(12632256)
+                MS1.Col = j
+                If marker = 0 Then MS1.CellBackColor = Color.White Else MS1.CellBackColor = ColorTranslator.FromOle(10987475)
+                If MS1.Row = ims1row Then MS1.CellBackColor = ColorTranslator.FromOle(12632256)
             Next j
             If marker = 0 Then marker = 1 Else marker = 0
         Next i
-        PointGrid.Row = s1r
-        PointGrid.Col = s1c
+        MS1.Row = s1r
+        MS1.Col = s1c
 		
 	End Sub
 	
-	Private Sub MS1_ClickEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PointGrid.ClickEvent
-        ims1row = PointGrid.Row
+	Private Sub MS1_ClickEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MS1.ClickEvent
+        ims1row = MS1.Row
         ms_color()
     End Sub
 
-    Private Sub ms1_KeyPressEvent(ByVal eventSender As Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles PointGrid.KeyPressEvent
+    Private Sub ms1_KeyPressEvent(ByVal eventSender As Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles MS1.KeyPressEvent
         ' Enter (13) opens the same editor as a double click.
         If eventArgs.keyAscii = 13 Then
-            MS1_DblClick(PointGrid, New System.EventArgs())
+            MS1_DblClick(MS1, New System.EventArgs())
         End If
     End Sub
 
@@ -91,9 +91,9 @@ Friend Class BasePointsForm
             ProgressIndicator.Minimum = 1
             ProgressIndicator.Value = 1
             ' The last PointGrid row is always the empty entry row, so base points run to Rows-2.
-            If e1 = 1 Then fx = PointGrid.Rows - 2
-            If e1 = 2 Or e1 = -1 Then fx = WellsForm.MS1.Rows - 1
-            If e1 = 3 Or e1 = 0 Then fx = WellsForm.MS3.Rows - 1
+            If e1 = 1 Then fx = MS1.Rows - 2
+            If e1 = 2 Or e1 = -1 Then fx = WellsForm.WellGrid.Rows - 1
+            If e1 = 3 Or e1 = 0 Then fx = WellsForm.ElevationGrid.Rows - 1
             If fx > 1 Then
                 ProgressIndicator.Maximum = fx
                 ProgressIndicator.Visible = True
@@ -105,52 +105,52 @@ Friend Class BasePointsForm
             If e1 = 2 Then Command2.Text = "Вычисление привязок скважин..."
             If e1 = 3 Then Command2.Text = "Вычисление привязок высотных отметок..."
 
-            If e1 = 1 Then fx = PointGrid.Rows - 2
-            If e1 = 2 Or e1 = -1 Then fx = WellsForm.MS1.Rows - 1
-            If e1 = 3 Or e1 = 0 Then fx = WellsForm.MS3.Rows - 1
+            If e1 = 1 Then fx = MS1.Rows - 2
+            If e1 = 2 Or e1 = -1 Then fx = WellsForm.WellGrid.Rows - 1
+            If e1 = 3 Or e1 = 0 Then fx = WellsForm.ElevationGrid.Rows - 1
 
             For k As Short = 1 To fx
                 If k > 1 Then ProgressIndicator.Value = k
                 Application.DoEvents()
 
-                If e1 = 1 Then PointGrid.Row = k
-                If e1 = 2 Or e1 = -1 Then WellsForm.MS1.Row = k
-                If e1 = 3 Or e1 = 0 Then WellsForm.MS3.Row = k
+                If e1 = 1 Then MS1.Row = k
+                If e1 = 2 Or e1 = -1 Then WellsForm.WellGrid.Row = k
+                If e1 = 3 Or e1 = 0 Then WellsForm.ElevationGrid.Row = k
 
-                If e1 = -1 Then WellsForm.MS1.Col = 2 : f1 = Val(WellsForm.MS1.Text)
-                If e1 = -1 Then WellsForm.MS1.Col = 3 : f2 = Val(WellsForm.MS1.Text)
+                If e1 = -1 Then WellsForm.WellGrid.Col = 2 : f1 = Val(WellsForm.WellGrid.Text)
+                If e1 = -1 Then WellsForm.WellGrid.Col = 3 : f2 = Val(WellsForm.WellGrid.Text)
                 ' Column 1 of a well row holds the row number of its base point in PointGrid, so
                 ' that row's X and Y are added to the offset.
-                If e1 = -1 Then WellsForm.MS1.Col = 1 : PointGrid.Row = Val(WellsForm.MS1.Text) : PointGrid.Col = 1
-                If e1 = -1 Then WellsForm.MS1.Col = 2 : WellsForm.MS1.Text = Format((f1 + Val(PointGrid.Text)), "")
-                If e1 = -1 Then PointGrid.Col = 2 : WellsForm.MS1.Col = 3 : WellsForm.MS1.Text = Format((f2 + Val(PointGrid.Text)), "")
+                If e1 = -1 Then WellsForm.WellGrid.Col = 1 : MS1.Row = Val(WellsForm.WellGrid.Text) : MS1.Col = 1
+                If e1 = -1 Then WellsForm.WellGrid.Col = 2 : WellsForm.WellGrid.Text = Format((f1 + Val(MS1.Text)), "")
+                If e1 = -1 Then MS1.Col = 2 : WellsForm.WellGrid.Col = 3 : WellsForm.WellGrid.Text = Format((f2 + Val(MS1.Text)), "")
 
-                If e1 = 0 Then WellsForm.MS3.Col = 2 : f1 = Val(WellsForm.MS3.Text)
-                If e1 = 0 Then WellsForm.MS3.Col = 3 : f2 = Val(WellsForm.MS3.Text)
-                If e1 = 0 Then WellsForm.MS3.Col = 1 : PointGrid.Row = Val(WellsForm.MS3.Text) : PointGrid.Col = 1
-                If e1 = 0 Then WellsForm.MS3.Col = 2 : WellsForm.MS3.Text = Format((f1 + Val(PointGrid.Text)), "")
-                If e1 = 0 Then PointGrid.Col = 2 : WellsForm.MS3.Col = 3 : WellsForm.MS3.Text = Format((f2 + Val(PointGrid.Text)), "")
+                If e1 = 0 Then WellsForm.ElevationGrid.Col = 2 : f1 = Val(WellsForm.ElevationGrid.Text)
+                If e1 = 0 Then WellsForm.ElevationGrid.Col = 3 : f2 = Val(WellsForm.ElevationGrid.Text)
+                If e1 = 0 Then WellsForm.ElevationGrid.Col = 1 : MS1.Row = Val(WellsForm.ElevationGrid.Text) : MS1.Col = 1
+                If e1 = 0 Then WellsForm.ElevationGrid.Col = 2 : WellsForm.ElevationGrid.Text = Format((f1 + Val(MS1.Text)), "")
+                If e1 = 0 Then MS1.Col = 2 : WellsForm.ElevationGrid.Col = 3 : WellsForm.ElevationGrid.Text = Format((f2 + Val(MS1.Text)), "")
 
-                If e1 = 2 Then WellsForm.MS1.Col = 2 : f1 = Val(WellsForm.MS1.Text)
-                If e1 = 2 Then WellsForm.MS1.Col = 3 : f2 = Val(WellsForm.MS1.Text)
-                If e1 = 2 Then WellsForm.MS1.Col = 1 : PointGrid.Row = Val(WellsForm.MS1.Text) : PointGrid.Col = 1
-                If e1 = 2 Then WellsForm.MS1.Col = 2 : WellsForm.MS1.Text = Format((f1 - Val(PointGrid.Text)), "")
-                If e1 = 2 Then PointGrid.Col = 2 : WellsForm.MS1.Col = 3 : WellsForm.MS1.Text = Format((f2 - Val(PointGrid.Text)), "")
+                If e1 = 2 Then WellsForm.WellGrid.Col = 2 : f1 = Val(WellsForm.WellGrid.Text)
+                If e1 = 2 Then WellsForm.WellGrid.Col = 3 : f2 = Val(WellsForm.WellGrid.Text)
+                If e1 = 2 Then WellsForm.WellGrid.Col = 1 : MS1.Row = Val(WellsForm.WellGrid.Text) : MS1.Col = 1
+                If e1 = 2 Then WellsForm.WellGrid.Col = 2 : WellsForm.WellGrid.Text = Format((f1 - Val(MS1.Text)), "")
+                If e1 = 2 Then MS1.Col = 2 : WellsForm.WellGrid.Col = 3 : WellsForm.WellGrid.Text = Format((f2 - Val(MS1.Text)), "")
 
-                If e1 = 3 Then WellsForm.MS3.Col = 2 : f1 = Val(WellsForm.MS3.Text)
-                If e1 = 3 Then WellsForm.MS3.Col = 3 : f2 = Val(WellsForm.MS3.Text)
-                If e1 = 3 Then WellsForm.MS3.Col = 1 : PointGrid.Row = Val(WellsForm.MS3.Text) : PointGrid.Col = 1
-                If e1 = 3 Then WellsForm.MS3.Col = 2 : WellsForm.MS3.Text = Format((f1 - Val(PointGrid.Text)), "")
-                If e1 = 3 Then PointGrid.Col = 2 : WellsForm.MS3.Col = 3 : WellsForm.MS3.Text = Format((f2 - Val(PointGrid.Text)), "")
+                If e1 = 3 Then WellsForm.ElevationGrid.Col = 2 : f1 = Val(WellsForm.ElevationGrid.Text)
+                If e1 = 3 Then WellsForm.ElevationGrid.Col = 3 : f2 = Val(WellsForm.ElevationGrid.Text)
+                If e1 = 3 Then WellsForm.ElevationGrid.Col = 1 : MS1.Row = Val(WellsForm.ElevationGrid.Text) : MS1.Col = 1
+                If e1 = 3 Then WellsForm.ElevationGrid.Col = 2 : WellsForm.ElevationGrid.Text = Format((f1 - Val(MS1.Text)), "")
+                If e1 = 3 Then MS1.Col = 2 : WellsForm.ElevationGrid.Col = 3 : WellsForm.ElevationGrid.Text = Format((f2 - Val(MS1.Text)), "")
 
-                If e1 = -1 Then WellsForm.MS1.Col = 2 : f1 = Val(WellsForm.MS1.Text)
-                If e1 = -1 Then WellsForm.MS1.Col = 3 : f2 = Val(WellsForm.MS1.Text)
+                If e1 = -1 Then WellsForm.WellGrid.Col = 2 : f1 = Val(WellsForm.WellGrid.Text)
+                If e1 = -1 Then WellsForm.WellGrid.Col = 3 : f2 = Val(WellsForm.WellGrid.Text)
 
-                If e1 = 0 Then WellsForm.MS3.Col = 2 : f1 = Val(WellsForm.MS3.Text)
-                If e1 = 0 Then WellsForm.MS3.Col = 3 : f2 = Val(WellsForm.MS3.Text)
+                If e1 = 0 Then WellsForm.ElevationGrid.Col = 2 : f1 = Val(WellsForm.ElevationGrid.Text)
+                If e1 = 0 Then WellsForm.ElevationGrid.Col = 3 : f2 = Val(WellsForm.ElevationGrid.Text)
 
-                If e1 = 1 Then PointGrid.Col = 1 : f1 = Val(PointGrid.Text)
-                If e1 = 1 Then PointGrid.Col = 2 : f2 = Val(PointGrid.Text)
+                If e1 = 1 Then MS1.Col = 1 : f1 = Val(MS1.Text)
+                If e1 = 1 Then MS1.Col = 2 : f2 = Val(MS1.Text)
 
                 ' A point at the origin has no angle and is left as it is.
                 If f1 = 0 And f2 = 0 Then GoTo alert
@@ -192,18 +192,18 @@ go2:
                 ' Only passes -1, 0 and 1 write rotated values. In passes 2 and 3 the angle is
                 ' computed but not stored. Results are rounded to whole units.
                 If e1 = -1 Then
-                    WellsForm.MS1.Col = 2 : f1 = Math.Sin(s2) * fs : WellsForm.MS1.Text = Format((f1), "0")
-                    WellsForm.MS1.Col = 3 : f2 = Math.Cos(s2) * fs : WellsForm.MS1.Text = Format((f2), "0")
+                    WellsForm.WellGrid.Col = 2 : f1 = Math.Sin(s2) * fs : WellsForm.WellGrid.Text = Format((f1), "0")
+                    WellsForm.WellGrid.Col = 3 : f2 = Math.Cos(s2) * fs : WellsForm.WellGrid.Text = Format((f2), "0")
                 End If
 
                 If e1 = 0 Then
-                    WellsForm.MS3.Col = 2 : f1 = Math.Sin(s2) * fs : WellsForm.MS3.Text = Format((f1), "0")
-                    WellsForm.MS3.Col = 3 : f2 = Math.Cos(s2) * fs : WellsForm.MS3.Text = Format((f2), "0")
+                    WellsForm.ElevationGrid.Col = 2 : f1 = Math.Sin(s2) * fs : WellsForm.ElevationGrid.Text = Format((f1), "0")
+                    WellsForm.ElevationGrid.Col = 3 : f2 = Math.Cos(s2) * fs : WellsForm.ElevationGrid.Text = Format((f2), "0")
                 End If
 
                 If e1 = 1 Then
-                    PointGrid.Col = 1 : f1 = Math.Sin(s2) * fs : PointGrid.Text = Format((f1), "0")
-                    PointGrid.Col = 2 : f2 = Math.Cos(s2) * fs : PointGrid.Text = Format((f2), "0")
+                    MS1.Col = 1 : f1 = Math.Sin(s2) * fs : MS1.Text = Format((f1), "0")
+                    MS1.Col = 2 : f2 = Math.Cos(s2) * fs : MS1.Text = Format((f2), "0")
                 End If
 alert:
             Next k
@@ -224,7 +224,7 @@ alert:
         Dim fx As Short
 
         s1 = My.Computer.Clipboard.GetText
-        If Microsoft.VisualBasic.Left(s1, 12) = "Zenmetro^bazt01" Then
+        If Microsoft.VisualBasic.Left(s1, 15) = "Zenmetro^bazt01" Then
             fx = MsgBox("Вставить таблицу из буфера обмена ?", vbQuestion + vbYesNo, "Вставка таблицы")
             If fx = vbNo Then Exit Sub
         Else
@@ -232,11 +232,11 @@ alert:
             Exit Sub
         End If
 		
-        s1 = Microsoft.VisualBasic.Right(s1, Len(s1) - 12)
+        s1 = Microsoft.VisualBasic.Right(s1, Len(s1) - 15)
 		s2 = ""
-        PointGrid.Rows = 2
-        PointGrid.Col = 0
-		PointGrid.Row = 1
+        MS1.Rows = 2
+        MS1.Col = 0
+		MS1.Row = 1
         Do While s1 <> ""
 
             s = Microsoft.VisualBasic.Left(s1, 1)
@@ -248,25 +248,25 @@ alert:
                 GoTo base
             End If
 
-            PointGrid.Text = s2
-            If PointGrid.Col < 4 Then
-                PointGrid.Col = PointGrid.Col + 1
+            MS1.Text = s2
+            If MS1.Col < 4 Then
+                MS1.Col = MS1.Col + 1
                 s2 = ""
-            ElseIf PointGrid.Col = 4 Then
-                PointGrid.Col = 0
-                PointGrid.Rows = PointGrid.Rows + 1
-                PointGrid.Row = PointGrid.Row + 1
+            ElseIf MS1.Col = 4 Then
+                MS1.Col = 0
+                MS1.Rows = MS1.Rows + 1
+                MS1.Row = MS1.Row + 1
                 s2 = ""
             Else
                 Exit Do
             End If
 base:
         Loop
-        PointGrid.Rows = PointGrid.Rows - 1
+        MS1.Rows = MS1.Rows - 1
         ' The grid is hidden while recolouring to avoid repainting cell by cell.
-        PointGrid.Visible = False
+        MS1.Visible = False
         ms_color()
-        PointGrid.Visible = True
+        MS1.Visible = True
     End Sub
 	
 	Private Sub Image8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Image8.Click
@@ -276,11 +276,11 @@ base:
 		
         ' Every cell of columns 0-4 is followed by "~", including those of the trailing empty row.
         s1 = "Zenmetro^bazt01"
-        For i = 1 To PointGrid.Rows - 1
-            PointGrid.Row = i
+        For i = 1 To MS1.Rows - 1
+            MS1.Row = i
             For j = 0 To 4
-                PointGrid.Col = j
-                s1 = s1 & PointGrid.Text & "~"
+                MS1.Col = j
+                s1 = s1 & MS1.Text & "~"
             Next j
         Next i
         My.Computer.Clipboard.Clear()
@@ -289,20 +289,20 @@ base:
 
     End Sub
 	
-	Private Sub MS1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PointGrid.Enter
+	Private Sub MS1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MS1.Enter
 		
 	End Sub
 	
-	Private Sub MS1_DblClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PointGrid.DblClick
+	Private Sub MS1_DblClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MS1.DblClick
 		
 		Dim fx As Short
 		Dim r1 As String
 		Dim c As Short
 
 
-        ims1row = PointGrid.Row
+        ims1row = MS1.Row
         ms_color()
-        If PointGrid.Col = 4 Then
+        If MS1.Col = 4 Then
 10:         r1 = InputBox("Задайте угол поворота в градусах объектов (фундаменты и оси), привязанных к текущей базовой точке, не более 90 градусов (по часовой стрелке положительное значение):", "Зеркало")
             fx = InStr(1, r1, ",", CompareMethod.Text)
             If fx > 0 Then r1 = Microsoft.VisualBasic.Left(r1, fx - 1) & "." & Microsoft.VisualBasic.Right(r1, Len(r1) - fx)
@@ -311,33 +311,33 @@ base:
                 MsgBox("Задайте угол не более 90 градусов !", vbExclamation + vbOKOnly, "Угол поворота оси")
                 GoTo 10
             End If
-            PointGrid.Text = r1
+            MS1.Text = r1
         End If
 
 
-        If PointGrid.Col = 3 Then
+        If MS1.Col = 3 Then
             fx = MsgBox("Рисовать базовую точку на схеме ?", vbQuestion + vbYesNo, "Базовые точки")
-            If fx = vbYes Then PointGrid.Text = "Да" Else PointGrid.Text = "Нет"
+            If fx = vbYes Then MS1.Text = "Да" Else MS1.Text = "Нет"
         Else
-            c = PointGrid.Col
-            If PointGrid.Col = 0 Then Exit Sub
-            If PointGrid.Col = 1 Then r1 = InputBox("Задайте координату Х,мм:", "Базовые точки")
-            If PointGrid.Col = 2 Then r1 = InputBox("Задайте координату Y,мм:", "Базовые точки")
+            c = MS1.Col
+            If MS1.Col = 0 Then Exit Sub
+            If MS1.Col = 1 Then r1 = InputBox("Задайте координату Х,мм:", "Базовые точки")
+            If MS1.Col = 2 Then r1 = InputBox("Задайте координату Y,мм:", "Базовые точки")
             ' A cancelled or empty prompt leaves the cell unchanged.
             If r1 = "" Then Exit Sub
-            If PointGrid.Col <> 4 Then PointGrid.Text = Format(Val(r1), "0")
-            PointGrid.Col = 0
+            If MS1.Col <> 4 Then MS1.Text = Format(Val(r1), "0")
+            MS1.Col = 0
             ' Column 0 gets the row number. Wells and elevation marks refer to a base point by
             ' this number.
-            PointGrid.Text = PointGrid.Row
-            PointGrid.Col = c
+            MS1.Text = MS1.Row
+            MS1.Col = c
             ' Editing the last row adds a new empty row, which keeps one blank entry row at the
             ' bottom. Loops over the points stop at Rows-2 because of it.
-            If PointGrid.Row = PointGrid.Rows - 1 Then PointGrid.Rows = PointGrid.Rows + 1
+            If MS1.Row = MS1.Rows - 1 Then MS1.Rows = MS1.Rows + 1
             ms_color()
         End If
 		
-		If PointGrid.Col = 4 Then
+		If MS1.Col = 4 Then
 			b_list = False
             AxesForm.Timer1.Enabled = True
 			
@@ -352,7 +352,7 @@ base:
 	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 		
         ' With only the empty entry row there are no points to shift.
-        If PointGrid.Rows - 2 < 1 Then Exit Sub
+        If MS1.Rows - 2 < 1 Then Exit Sub
         Dim fx As Short
         Dim dx, dy As String
         Dim c1, c2, i As Short
@@ -363,18 +363,18 @@ base:
         dy = InputBox("К координате Y всех базовых точек будет добавлено указанное значение:", "Смещение координаты Y")
         ' If both offsets are zero or not numbers, nothing is changed.
         If Val(dx) = 0 And Val(dy) = 0 Then Exit Sub
-        c1 = PointGrid.Row
-        c2 = PointGrid.Col
-        PointGrid.Visible = False
-        For i = 1 To PointGrid.Rows - 2
-            PointGrid.Col = 1 : PointGrid.Row = i
-            PointGrid.Text = Format((Val(PointGrid.Text) + Val(dx)), "0")
-            PointGrid.Col = 2 : PointGrid.Row = i
-            PointGrid.Text = Format((Val(PointGrid.Text) + Val(dy)), "0")
+        c1 = MS1.Row
+        c2 = MS1.Col
+        MS1.Visible = False
+        For i = 1 To MS1.Rows - 2
+            MS1.Col = 1 : MS1.Row = i
+            MS1.Text = Format((Val(MS1.Text) + Val(dx)), "0")
+            MS1.Col = 2 : MS1.Row = i
+            MS1.Text = Format((Val(MS1.Text) + Val(dy)), "0")
         Next i
-        PointGrid.Visible = True
-        If c1 >= 0 And c1 <= PointGrid.Row - 2 Then PointGrid.Row = c1
-        If c2 >= 0 And c2 <= PointGrid.Col - 1 Then PointGrid.Col = c2
+        MS1.Visible = True
+        If c1 >= 0 And c1 <= MS1.Row - 2 Then MS1.Row = c1
+        If c2 >= 0 And c2 <= MS1.Col - 1 Then MS1.Col = c2
 		
 		
 	End Sub

@@ -2,8 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
-Imports System.windows
-Partial Friend Class BoreholeForm
+Partial Friend Class skvaj
 	Inherits System.Windows.Forms.Form
 	
 #Region "Windows Form Designer generated code "
@@ -111,12 +110,12 @@ Partial Friend Class BoreholeForm
 				WriteLine(1, sh_bt.MS1.Text)
 			Next 
 		Next 
-		WriteLine(1, WellsForm.MS1.Rows)
-		For j = 1 To WellsForm.MS1.Rows - 1
-			WellsForm.MS1.Row = j
+		WriteLine(1, WellsForm.WellGrid.Rows)
+		For j = 1 To WellsForm.WellGrid.Rows - 1
+			WellsForm.WellGrid.Row = j
 			For i = 0 To 3
-				WellsForm.MS1.Col = i
-				WriteLine(1, WellsForm.MS1.Text)
+				WellsForm.WellGrid.Col = i
+				WriteLine(1, WellsForm.WellGrid.Text)
 			Next 
 		Next 
 		
@@ -222,13 +221,13 @@ err2:
 		Next 
 		
 		Input(1, Answer)
-		WellsForm.MS1.Rows = Answer
+		WellsForm.WellGrid.Rows = Answer
 		For j = 1 To Answer - 1
-			WellsForm.MS1.Row = j
+			WellsForm.WellGrid.Row = j
 			For i = 0 To 3
-				WellsForm.MS1.Col = i
+				WellsForm.WellGrid.Col = i
 				Input(1, buf)
-				WellsForm.MS1.Text = buf
+				WellsForm.WellGrid.Text = buf
 			Next 
 		Next 
 		
@@ -312,7 +311,7 @@ m1:
 		On Error GoTo 0
 		
 		
-		If VB.Left(bg, 10) = "Zenmetro^001_" Then
+		If VB.Left(bg, 13) = "Zenmetro^001_" Then
 			it = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Вставка таблицы")
 			' 7 is the No answer.
 			If it = 7 Then Exit Sub
@@ -323,7 +322,7 @@ m1:
 		
 		b_contr_skvaj = True
 		isp = Len(bg)
-		bg = VB.Right(bg, isp - 10)
+		bg = VB.Right(bg, isp - 13)
 		bais = ""
 		' Rows = 2 gives one empty data row to fill. A new row is added only after column 5 is
 		' stored.

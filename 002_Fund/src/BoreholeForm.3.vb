@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Partial Friend Class BoreholeForm
+Partial Friend Class skvaj
 	Inherits System.Windows.Forms.Form
 
 	Public WithEvents BackupGrid As AxMSFlexGridLib.AxMSFlexGrid
@@ -24,14 +24,14 @@ Partial Friend Class BoreholeForm
 		
 		' Any clipboard text without one of these prefixes shows a notice and leaves the grid
 		' untouched.
-		If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^002_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^005_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^006_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^007_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^011_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^012_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^013_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Or Microsoft.VisualBasic.Left(Stroka, 19) = "Zenmetro^015_table_ige" Then 
+		If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^002_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^005_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^006_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^007_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^011_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^012_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^013_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Or Microsoft.VisualBasic.Left(Stroka, 22) = "Zenmetro^015_table_ige" Then 
 			Klav = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Вставка таблицы")
 			If Klav = MsgBoxResult.No Then Exit Sub 
 		Else 
 			MsgBox("Буфер обмена не содержит таблицу.", MsgBoxStyle.Exclamation, "Вставка таблицы")
 			Exit Sub
 		End If 
-		Str1 = Microsoft.VisualBasic.Right(Str1, VB.Len(Str1) - 10)
+		Str1 = Microsoft.VisualBasic.Right(Str1, VB.Len(Str1) - IIf(Microsoft.VisualBasic.Left(Stroka, 22) = "Zenmetro^015_table_ige", 22, 13))
 		Stro = ""
 		' The grid is cut to the header plus one empty row as soon as the user confirms, so
 		' earlier rows are lost even if nothing is parsed.
@@ -50,7 +50,7 @@ Partial Friend Class BoreholeForm
 				Continue Do
 			End If
 			
-			If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^002_" Then 
+			If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^002_" Then 
                 ' Column 13 holds an OLE colour number that sets the cell's back colour rather
                 ' than its text. Each record has 14 fields, and column 14 is cleared.
                 If DetailGrid1.Col < 13 Then DetailGrid1.Text = Stro Else DetailGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(Stro))
@@ -61,7 +61,7 @@ Partial Friend Class BoreholeForm
                 End If
             End If
 			
-            If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^005_" Then
+            If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^005_" Then
                 If DetailGrid1.Col < 13 Then DetailGrid1.Text = Stro
                 ' In this format column 13 carries two fields. The first is the OLE colour, and
                 ' the second is read and dropped, which is tracked with Zap1 = "1".
@@ -75,7 +75,7 @@ Partial Friend Class BoreholeForm
                 End If
             End If
 
-            If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^006_" Then 
+            If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^006_" Then 
                 ' Each record has 15 fields: columns 0 to 12 and 14 as text, and column 13 as
                 ' colour.
                 If DetailGrid1.Col < 13 Or DetailGrid1.Col = 14 Then DetailGrid1.Text = Stro Else DetailGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(Stro))
@@ -86,7 +86,7 @@ Partial Friend Class BoreholeForm
                 End If
 			End If
 
-			If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^007_" Then
+			If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^007_" Then
                 ' Zap1 counts the extra fields that share column 14 in this format. "1" is the
                 ' value used for reclassification, "2" becomes the cell text, and "3" to "6" are
                 ' read and discarded before the next record begins.
@@ -153,7 +153,7 @@ Partial Friend Class BoreholeForm
                 End If
 			End If
 			
-			If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^011_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^012_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Then 
+			If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^011_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^012_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Then 
                 ' This is the same sub-field counter as the previous format. The first value is
                 ' also copied to column 19, and type 15 leaves column 9 empty instead of being
                 ' reclassified.
@@ -205,19 +205,19 @@ Partial Friend Class BoreholeForm
                     Stro = "" : Zap1 = "7" : Continue Do
                 ElseIf DetailGrid1.Col = 14 And Zap1 = "7" Then
                     Stro = "" : Zap1 = "8" : Continue Do
-                ElseIf DetailGrid1.Col = 14 And Zap1 = "8" And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^011_" Then
+                ElseIf DetailGrid1.Col = 14 And Zap1 = "8" And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^011_" Then
                     Stro = "" : Zap1 = "" : Continue Do
-                ElseIf DetailGrid1.Col = 14 And Zap1 = "8" And (Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^012_" Or Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_") Then
+                ElseIf DetailGrid1.Col = 14 And Zap1 = "8" And (Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^012_" Or Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_") Then
                     Stro = "" : Zap1 = "9" : Continue Do
-                ElseIf DetailGrid1.Col = 14 And Zap1 = "9" And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^012_" Then
+                ElseIf DetailGrid1.Col = 14 And Zap1 = "9" And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^012_" Then
                     Stro = "" : Zap1 = "" : Continue Do
-                ElseIf DetailGrid1.Col = 14 And Zap1 = "9" And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Then
+                ElseIf DetailGrid1.Col = 14 And Zap1 = "9" And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Then
                     Stro = "" : Zap1 = "10" : Continue Do
-                ElseIf DetailGrid1.Col = 14 And Zap1 = "10" And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Then
+                ElseIf DetailGrid1.Col = 14 And Zap1 = "10" And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Then
                     DetailGrid1.Col = 16 : DetailGrid1.Text = Stro : Stro = "" : Zap1 = "11" : Continue Do
-                ElseIf DetailGrid1.Col = 16 And Zap1 = "11" And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Then
+                ElseIf DetailGrid1.Col = 16 And Zap1 = "11" And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Then
                     DetailGrid1.Col = 17 : DetailGrid1.Text = Stro : Stro = "" : Zap1 = "12" : Continue Do
-                ElseIf DetailGrid1.Col = 17 And Zap1 = "12" And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Then
+                ElseIf DetailGrid1.Col = 17 And Zap1 = "12" And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Then
                     DetailGrid1.Col = 18 : DetailGrid1.Text = Stro : Zap1 = "" : DetailGrid1.Col = 0 : DetailGrid1.Rows = DetailGrid1.Rows + 1 : DetailGrid1.Row = DetailGrid1.Row + 1 : Stro = "" : Continue Do
                 ElseIf DetailGrid1.Col < 13 Then
                     DetailGrid1.Text = Stro 
@@ -235,14 +235,14 @@ Partial Friend Class BoreholeForm
                     DetailGrid1.Col = DetailGrid1.Col + 1 : Stro = "" : Continue Do
                 ElseIf DetailGrid1.Col = 13 And Zap1 = "" Then
                     DetailGrid1.Col = DetailGrid1.Col + 1 : Stro = "" : Zap1 = "1" : Continue Do
-                ElseIf DetailGrid1.Col = 14 And Not (Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_") Then
+                ElseIf DetailGrid1.Col = 14 And Not (Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_") Then
                     Zap1 = "" : DetailGrid1.Col = 0 : DetailGrid1.Rows = DetailGrid1.Rows + 1 : DetailGrid1.Row = DetailGrid1.Row + 1 : Stro = "" : Continue Do
-                ElseIf DetailGrid1.Col = 18 And Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^014_" Then
+                ElseIf DetailGrid1.Col = 18 And Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^014_" Then
                     Zap1 = "" : DetailGrid1.Col = 0 : DetailGrid1.Rows = DetailGrid1.Rows + 1 : DetailGrid1.Row = DetailGrid1.Row + 1 : Stro = "" : Continue Do
                 End If
 			End If
 			
-            If Microsoft.VisualBasic.Left(Stroka, 10) = "Zenmetro^013_" Then
+            If Microsoft.VisualBasic.Left(Stroka, 13) = "Zenmetro^013_" Then
                 ' Each record has 19 fields, for columns 0 to 18, with column 13 as colour.
                 If Not DetailGrid1.Col = 13 Then DetailGrid1.Text = Stro Else DetailGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(Stro))
                 If DetailGrid1.Col < 18 Then
@@ -252,7 +252,7 @@ Partial Friend Class BoreholeForm
                 End If
 			End If
 
-			If Microsoft.VisualBasic.Left(Stroka, 19) = "Zenmetro^015_table_ige" Then
+			If Microsoft.VisualBasic.Left(Stroka, 22) = "Zenmetro^015_table_ige" Then
                 ' Each record has 20 fields, for columns 0 to 19, in the same layout that
                 ' Image4_Click writes.
                 If Not DetailGrid1.Col = 13 Then DetailGrid1.Text = Stro Else DetailGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(Stro))

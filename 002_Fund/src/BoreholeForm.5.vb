@@ -1,6 +1,6 @@
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Class BoreholeForm
+Partial Class skvaj
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports Microsoft.VisualBasic.Compatibility
-Partial Friend Class BoreholeForm
+Partial Friend Class skvaj
 	Inherits System.Windows.Forms.Form
     Public WithEvents BoreholeLayerGrid As AxMSFlexGridLib.AxMSFlexGrid
     Public WithEvents Label13 As System.Windows.Forms.Label
@@ -532,28 +532,28 @@ peresh:
                     If skv(i) = ch Then skv(i) = otmetka
                 Next i
                 ' Only WellsForm.MS1's current cell is saved and restored.
-                j12 = WellsForm.MS1.Row
-                j14 = WellsForm.MS1.Col
+                j12 = WellsForm.WellGrid.Row
+                j14 = WellsForm.WellGrid.Col
 
 
-                If WellsForm.MS1.Rows <> 1 Then
-                    WellsForm.MS1.Col = 0
+                If WellsForm.WellGrid.Rows <> 1 Then
+                    WellsForm.WellGrid.Col = 0
                 End If
-                If WellsForm.MS2.Rows <> 1 Then
-                    WellsForm.MS2.Col = 0
+                If WellsForm.BufferGrid.Rows <> 1 Then
+                    WellsForm.BufferGrid.Col = 0
                 End If
 
-                For i = 1 To WellsForm.MS1.Rows - 1
-                    WellsForm.MS1.Row = i
-                    If WellsForm.MS1.Text = ch Then WellsForm.MS1.Text = otmetka
+                For i = 1 To WellsForm.WellGrid.Rows - 1
+                    WellsForm.WellGrid.Row = i
+                    If WellsForm.WellGrid.Text = ch Then WellsForm.WellGrid.Text = otmetka
                 Next i
-                For i = 1 To WellsForm.MS2.Rows - 1
-                    WellsForm.MS2.Row = i
-                    If WellsForm.MS2.Text = ch Then WellsForm.MS2.Text = otmetka
+                For i = 1 To WellsForm.BufferGrid.Rows - 1
+                    WellsForm.BufferGrid.Row = i
+                    If WellsForm.BufferGrid.Text = ch Then WellsForm.BufferGrid.Text = otmetka
                 Next i
 
-                If WellsForm.MS1.Rows <> 1 Then WellsForm.MS1.Row = j12
-                If WellsForm.MS1.Rows <> 1 Then WellsForm.MS1.Col = j14
+                If WellsForm.WellGrid.Rows <> 1 Then WellsForm.WellGrid.Row = j12
+                If WellsForm.WellGrid.Rows <> 1 Then WellsForm.WellGrid.Col = j14
             End If
 
         BoreholeGrid.Visible = False

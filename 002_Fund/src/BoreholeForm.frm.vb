@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
-Partial Friend Class BoreholeForm
+Partial Friend Class skvaj
 	Inherits System.Windows.Forms.Form
 
 	Public WithEvents Label19 As System.Windows.Forms.Label

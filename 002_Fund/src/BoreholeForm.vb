@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 Imports System.Collections.Generic
 Imports System.Management
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Friend Class BoreholeForm
+Partial Friend Class skvaj
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
         <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()

@@ -1,4 +1,4 @@
-Partial Friend Class DrawingForm
+Partial Friend Class aut
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

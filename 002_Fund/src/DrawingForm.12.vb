@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports Microsoft.VisualBasic.Compatibility
 
-Partial Friend Class DrawingForm
+Partial Friend Class aut
 	Inherits System.Windows.Forms.Form
 	
     Private Sub Picture1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Picture1.Click
@@ -159,10 +159,10 @@ a8:             Next
                     ' oo = 33000 draws one rectangle e wide, centred on ox. Any other oo draws two
                     ' rectangles d wide, mirrored at +ox and -ox about the column centre.
                     If oo(cf, i, i2) = 33000 Then
-                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) - c))
-                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) - c), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) - c))
-                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) - c), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
-                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
+                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) - c))
+                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) - c), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) - c))
+                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) - c), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
+                        Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
                     Else
                         Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - d * vsc + vsho, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - d * vsc + vsho, n - vsc * (h(cf, i) - c))
                         Graf111.DrawLine(_pen1, vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) - d * vsc + vsho, n - vsc * (h(cf, i) - c), vsc * (k5(cf, i) + px(cf, i) / 2 + ox(cf, i, i2)) + vsho, n - vsc * (h(cf, i) - c))
@@ -315,10 +315,10 @@ a9:             Next
                     ' In this branch the single rectangle goes with oo = 0, and every other oo
                     ' draws the mirrored pair.
                     If oo(cf, i, i2) = 0 Then
-                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) - c))
-                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) - c), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) - c))
-                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) - c), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
-                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2 * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
+                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) - c))
+                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) - c), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) - c))
+                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) - c), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
+                        Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) - e / 2! * vsc, n - vsc * (h(cf, i) + oh(cf, i, i2)))
                     Else
                         Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + d * vsc + vsho, n - vsc * (h(cf, i) + oh(cf, i, i2)), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + d * vsc + vsho, n - vsc * (h(cf, i) - c))
                         Graf111.DrawLine(_pen1, vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + d * vsc + vsho, n - vsc * (h(cf, i) - c), vsc * (k7(cf, i) + py(cf, i) / 2 + oy(cf, i, i2)) + vsho, n - vsc * (h(cf, i) - c))

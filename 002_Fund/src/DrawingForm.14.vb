@@ -1,6 +1,6 @@
 Imports Microsoft.VisualBasic.Compatibility
 
-Partial Friend Class DrawingForm
+Partial Friend Class aut
     Inherits System.Windows.Forms.Form
 
     Private Sub risog()

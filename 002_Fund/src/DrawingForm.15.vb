@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
-Partial Friend Class DrawingForm
+Partial Friend Class aut
 	Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports VB = Microsoft.VisualBasic
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Partial Class DrawingForm
+Partial Class aut
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,10 +1,10 @@
-Partial Friend Class DrawingForm
+Partial Friend Class aut
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerStepThrough()>
 	Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DrawingForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(aut))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Command27 = New System.Windows.Forms.Button()
         Me._Text1_21 = New System.Windows.Forms.TextBox()

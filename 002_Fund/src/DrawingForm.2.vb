@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.Win32
-Partial Friend Class DrawingForm
+Partial Friend Class aut
 	Inherits System.Windows.Forms.Form
 	Dim IsInitializing As Boolean = False
 	Dim IsInitializing1 As Boolean = False

@@ -1,5 +1,5 @@
 Imports System.Drawing.Imaging
-Partial Friend Class DrawingForm
+Partial Friend Class aut
     Inherits System.Windows.Forms.Form
 #Region "Variables"
     ''' <summary>
@@ -11,7 +11,7 @@ Partial Friend Class DrawingForm
     Public WithEvents MenuSeparator As System.Windows.Forms.ToolStripSeparator
     Public WithEvents FileExitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents WindowTileMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents MainMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents FrostWaterMenu As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
     ''' The menu strip holding these entries.
     ''' </summary>

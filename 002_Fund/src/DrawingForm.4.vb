@@ -3,7 +3,7 @@ Imports System.Math
 Imports AxMSFlexGridLib
 Imports System.Drawing.Imaging
 
-Partial Class DrawingForm
+Partial Class aut
     Inherits System.Windows.Forms.Form
 
     Public WithEvents Command1 As System.Windows.Forms.Button

@@ -1,6 +1,6 @@
 Imports Microsoft.VisualBasic.Compatibility
 
-Partial Friend Class DrawingForm
+Partial Friend Class aut
 	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
@@ -18,6 +18,7 @@ Partial Friend Class DrawingForm
 		Dim s As String
 		Dim l As Short
 		Dim bz As Short
+		Dim io As Short
 		Dim b As Short
 		Dim s1 As Short
 		Dim kpl As Short

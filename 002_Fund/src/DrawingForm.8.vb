@@ -1,4 +1,4 @@
-Partial Class DrawingForm
+Partial Class aut
     Inherits System.Windows.Forms.Form
 
     Private Sub rashod()

@@ -1,4 +1,4 @@
-Partial Friend Class DrawingForm
+Partial Friend Class aut
     Inherits System.Windows.Forms.Form
 
     Public WithEvents m_savebolt As System.Windows.Forms.ToolStripMenuItem
@@ -11,7 +11,7 @@ Partial Friend Class DrawingForm
     Public WithEvents BoltItem6 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents BoltItem7 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents BoltItem8 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Separator1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents BoltSeparator As System.Windows.Forms.ToolStripSeparator
     Public WithEvents BasketItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents BoltMenu As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents BoltOption1 As System.Windows.Forms.ToolStripMenuItem
@@ -50,7 +50,7 @@ Partial Friend Class DrawingForm
     Public WithEvents ArchiveItem3 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents ArchiveItem4 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents ArchiveItem5 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Separator3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ReinforcementSeparator As System.Windows.Forms.ToolStripSeparator
     Public WithEvents UtilMenuItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Separator4 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents ExtraItem0 As System.Windows.Forms.ToolStripMenuItem
@@ -60,7 +60,7 @@ Partial Friend Class DrawingForm
     Public WithEvents ExtraItem4 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Separator5 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents m_shhom As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Separator6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents StirrupSeparator As System.Windows.Forms.ToolStripSeparator
     Public WithEvents RoundToStepMenuItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents ArmItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents ShowItem1 As System.Windows.Forms.ToolStripMenuItem

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Friend Class DrawingForm
+Partial Friend Class aut
 	Inherits System.Windows.Forms.Form
 
 	'Required by the Windows Form Designer

@@ -18,7 +18,7 @@ Partial Class Form33
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 	Public ToolTip1 As System.Windows.Forms.ToolTip
-	Public WithEvents ReportText As System.Windows.Forms.RichTextBox
+	Public WithEvents R1 As System.Windows.Forms.RichTextBox
 	Public WithEvents Frame1 As System.Windows.Forms.GroupBox
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
@@ -45,7 +45,7 @@ Partial Class Form33
         Me.components = New System.ComponentModel.Container()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Frame1 = New System.Windows.Forms.GroupBox()
-        Me.ReportText = New System.Windows.Forms.RichTextBox()
+        Me.R1 = New System.Windows.Forms.RichTextBox()
         Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
         Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenReportItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -71,7 +71,7 @@ Partial Class Form33
         'Frame1
         '
         Me.Frame1.BackColor = System.Drawing.SystemColors.Control
-        Me.Frame1.Controls.Add(Me.ReportText)
+        Me.Frame1.Controls.Add(Me.R1)
         Me.Frame1.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Frame1.Location = New System.Drawing.Point(6, 27)
         Me.Frame1.Name = "Frame1"
@@ -83,12 +83,12 @@ Partial Class Form33
         '
         'ReportText
         '
-        Me.ReportText.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
-        Me.ReportText.Location = New System.Drawing.Point(12, 18)
-        Me.ReportText.Name = "ReportText"
-        Me.ReportText.Size = New System.Drawing.Size(1095, 550)
-        Me.ReportText.TabIndex = 1
-        Me.ReportText.Text = ""
+        Me.R1.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.R1.Location = New System.Drawing.Point(12, 18)
+        Me.R1.Name = "ReportText"
+        Me.R1.Size = New System.Drawing.Size(1095, 550)
+        Me.R1.TabIndex = 1
+        Me.R1.Text = ""
         '
         'MainMenu1
         '

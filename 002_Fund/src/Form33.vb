@@ -15,7 +15,7 @@ Friend Class Form33
         End If
         If VB.Right(Me.Text, 5) = "rtf )" Then
             ' Keeps the title from its ninth character up to, but not including, the closing ")".
-            ReportText.SaveFile(Mid(Me.Text, 9, Len(Me.Text) - 9))
+            R1.SaveFile(Mid(Me.Text, 9, Len(Me.Text) - 9))
         End If
         l = MsgBox("Отчет сохранен !", MsgBoxStyle.Information, "Сохранение отчета")
         Exit Sub
@@ -26,7 +26,7 @@ Friend Class Form33
         On Error GoTo 546
         ' LoadFile without a type expects RTF content and raises an error otherwise, which the
         ' handler reports.
-        ReportText.LoadFile(stempdir_ & "fund_sys$$$.rtf")
+        R1.LoadFile(stempdir_ & "fund_sys$$$.rtf")
 
         Exit Sub
 546:
@@ -34,7 +34,7 @@ Friend Class Form33
     End Sub
     Public Sub erert_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles erert.Click
         On Error GoTo 546
-        ReportText.LoadFile(stempdir_ & "ndmax_sys$$$.rtf")
+        R1.LoadFile(stempdir_ & "ndmax_sys$$$.rtf")
 
         Exit Sub
 546:
@@ -63,7 +63,7 @@ Friend Class Form33
             ' Drops the first eight characters and the last six (the "rtf )" tail plus one more)
             ' and adds "xxx.rtf". The viewer gets a separate copy, not the saved report file.
             z1 = Mid(Me.Text, 9, Len(Me.Text) - 14) & "xxx.rtf"
-            ReportText.SaveFile(z1)
+            R1.SaveFile(z1)
             зн = z1
             зн_зн = z1
             z1 = ""
@@ -149,7 +149,7 @@ Friend Class Form33
     End Sub
 	Public Sub PileMinCalcItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PileMinCalcItem.Click
         On Error GoTo 546
-        ReportText.LoadFile(stempdir_ & "ndmin_sys$$$.rtf")
+        R1.LoadFile(stempdir_ & "ndmin_sys$$$.rtf")
 
         Exit Sub
 546:
@@ -164,7 +164,7 @@ Friend Class Form33
         ' shown.
         Input(1, op)
         FileClose(1)
-        ReportText.Text = op
+        R1.Text = op
         Exit Sub
 546:
         MsgBox("Не могу загрузить расчет ! " & Err.Description, MsgBoxStyle.Critical, "Расчет")
@@ -178,7 +178,7 @@ Friend Class Form33
 		FontSize12Item.Checked = False
 		FontSize14Item.Checked = False
 		' Keeps exactly one size item checked. Only the size changes; family and style stay.
-		ReportText.Font = VB6.FontChangeSize(ReportText.Font, 8)
+		R1.Font = VB6.FontChangeSize(R1.Font, 8)
 	End Sub
 	Public Sub FontSize9Item_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSize9Item.Click
 		FontSize8Item.Checked = False
@@ -187,7 +187,7 @@ Friend Class Form33
 		FontSize11Item.Checked = False
 		FontSize12Item.Checked = False
 		FontSize14Item.Checked = False
-		ReportText.Font = VB6.FontChangeSize(ReportText.Font, 9)
+		R1.Font = VB6.FontChangeSize(R1.Font, 9)
 	End Sub
 	Public Sub FontSize10Item_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSize10Item.Click
 		FontSize8Item.Checked = False
@@ -196,7 +196,7 @@ Friend Class Form33
 		FontSize11Item.Checked = False
 		FontSize12Item.Checked = False
 		FontSize14Item.Checked = False
-		ReportText.Font = VB6.FontChangeSize(ReportText.Font, 10)
+		R1.Font = VB6.FontChangeSize(R1.Font, 10)
 	End Sub
 	Public Sub FontSize11Item_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSize11Item.Click
 		FontSize8Item.Checked = False
@@ -205,7 +205,7 @@ Friend Class Form33
 		FontSize11Item.Checked = True
 		FontSize12Item.Checked = False
 		FontSize14Item.Checked = False
-		ReportText.Font = VB6.FontChangeSize(ReportText.Font, 11)
+		R1.Font = VB6.FontChangeSize(R1.Font, 11)
 	End Sub
 	Public Sub FontSize12Item_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSize12Item.Click
 		FontSize8Item.Checked = False
@@ -214,7 +214,7 @@ Friend Class Form33
 		FontSize11Item.Checked = False
 		FontSize12Item.Checked = True
 		FontSize14Item.Checked = False
-		ReportText.Font = VB6.FontChangeSize(ReportText.Font, 12)
+		R1.Font = VB6.FontChangeSize(R1.Font, 12)
 	End Sub
 	Public Sub FontSize14Item_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSize14Item.Click
 		FontSize8Item.Checked = False
@@ -223,12 +223,12 @@ Friend Class Form33
 		FontSize11Item.Checked = False
 		FontSize12Item.Checked = False
 		FontSize14Item.Checked = True
-		ReportText.Font = VB6.FontChangeSize(ReportText.Font, 14)
+		R1.Font = VB6.FontChangeSize(R1.Font, 14)
 	End Sub
 
     Private Sub PunchingCalcItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PunchingCalcItem.Click
         On Error GoTo 546
-        ReportText.LoadFile(stempdir_ & "prod_sys$$$.rtf")
+        R1.LoadFile(stempdir_ & "prod_sys$$$.rtf")
 
         Exit Sub
 546:

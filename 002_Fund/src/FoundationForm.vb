@@ -1,6 +1,6 @@
 Imports Microsoft.VisualBasic.Compatibility
 
-Partial Friend Class FoundationForm
+Partial Friend Class sh_f
     Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Repaints columns 0-7 of every data row with alternating stripes. The selected row (ims11row)

@@ -154,7 +154,7 @@ Partial Class Fund
         Me.Input3Seventeen.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.Input3Seventeen.Font = New System.Drawing.Font("Times New Roman", 7.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Input3Seventeen.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.WideInputFields.SetIndex(Me.Input3Seventeen, CType(17, Short))
+        Me.Text3.SetIndex(Me.Input3Seventeen, CType(17, Short))
         Me.Input3Seventeen.Location = New System.Drawing.Point(30, 189)
         Me.Input3Seventeen.MaxLength = 0
         Me.Input3Seventeen.Name = "Input3Seventeen"
@@ -171,7 +171,7 @@ Partial Class Fund
         Me.Input3Sixteen.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.Input3Sixteen.Font = New System.Drawing.Font("Times New Roman", 7.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Input3Sixteen.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.WideInputFields.SetIndex(Me.Input3Sixteen, CType(16, Short))
+        Me.Text3.SetIndex(Me.Input3Sixteen, CType(16, Short))
         Me.Input3Sixteen.Location = New System.Drawing.Point(30, 177)
         Me.Input3Sixteen.MaxLength = 0
         Me.Input3Sixteen.Name = "Input3Sixteen"

@@ -93,10 +93,10 @@ Partial Friend Class Fund
 		' Both steps are shown as whole numbers, e.g. 150/200.
 		ColumnStepMenuItem.Text = Strings.Format(f(_selectedIndex, 60), "0") & "/" & Strings.Format(f(_selectedIndex, 73), "0") & " - Шаг арматуры в подколоннике по грани А/В, мм"
 	End Sub
-	Public Sub gtrhy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles gtrhy.Click
+	Public Sub gtrhy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem43.Click
 		MsgBox("Проверка фундамента как ленточного производится при отношении длины к ширине (L/b)>5, поэтому для ленточного фундамента необходимо задавать фундамент длиной L>b*5. При проверке на сдвиг и включенной настройке дополнительно учитывается боковая сила от полезной нагрузки (с одной стороны).", vbInformation, "Сейсмика")
 	End Sub
-	Private Sub gvgvu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles gvgvu.Click
+	Private Sub gvgvu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ConfirmButton.Click
 		' Copies rows 1 to 7 of column 1 into sbuf(1..7), so sbuf needs an upper bound of at least
 		' 7.
 		GridFive.Col = 1
@@ -160,7 +160,7 @@ Partial Friend Class Fund
 		Label10.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFF0000)
 		Label13.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFF0000)
 	End Sub
-	Public Sub kg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles kg.Click
+	Public Sub kg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ApplyMomentMenuItem.Click
 		If _selectedIndex = 0 Then Exit Sub
 		Dim xx, i, ii As Short
 		Dim sr6, sr7 As String
@@ -284,7 +284,7 @@ Partial Friend Class Fund
 			pocaz()
 		End If
 	End Sub
-	Public Sub m_kl_ish_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_kl_ish.Click
+	Public Sub m_kl_ish_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles KlIshItem.Click
 		Dim keySubPath As String
 		Dim subKeyCount As Integer
 		Dim keyHandle As Microsoft.Win32.RegistryKey
@@ -445,7 +445,7 @@ Partial Friend Class Fund
 2:
         Resume 3
     End Sub
-    Public Sub kpr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles kpr.Click
+    Public Sub kpr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles KprMenuItem.Click
 		sys9 = sys8
 		If _selectedIndex = 0 Then
 			MsgBox("Не заданы фундаменты.", vbExclamation, "Сообщение")

@@ -317,34 +317,34 @@ Partial Friend Class Fund
         table_k.GroupBox1.Width = table_k.Width - 35
         table_k.GroupBox1.Height = table_k.Height - 60
 
-        table_k.dgv1.Location = New System.Drawing.Point(12, 20)
-        table_k.dgv1.Width = table_k.Width - 60
-        table_k.dgv1.Height = table_k.Height - 90 - table_k.GroupBox2.Height - 25
+        table_k.NodeGrid.Location = New System.Drawing.Point(12, 20)
+        table_k.NodeGrid.Width = table_k.Width - 60
+        table_k.NodeGrid.Height = table_k.Height - 90 - table_k.GroupBox2.Height - 25
 
         table_k.Text = "Нагрузки из комбинатора"
 
         ' Later code uses these column indexes: 0 node, 1 X, 2 Y, 3 prototype, 4 mark by node
         ' name, 5 mark by coordinates, 6 load scenario, 7 scheme scenario, 8 result.
-        table_k.dgv1.ColumnCount = 0
+        table_k.NodeGrid.ColumnCount = 0
 
         ddw1.HeaderText = "Номер узла"
         ddw1.ReadOnly = True
-        table_k.dgv1.Columns.Add(CType(ddw1, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(ddw1, DataGridViewColumn))
 
         ddw2.HeaderText = "Кордината Х"
         ddw2.ReadOnly = True
-        table_k.dgv1.Columns.Add(CType(ddw2, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(ddw2, DataGridViewColumn))
 
 
         ddw3.HeaderText = "Координата Y"
         ddw3.ReadOnly = True
-        table_k.dgv1.Columns.Add(CType(ddw3, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(ddw3, DataGridViewColumn))
 
         dgw.HeaderText = "Марка прототип"
         dgw.MaxDropDownItems = 20
         dgw.Sorted = True
         dgw.ReadOnly = False
-        table_k.dgv1.Columns.Add(CType(dgw, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(dgw, DataGridViewColumn))
 
         'заполнение массива прототипов
 
@@ -363,12 +363,12 @@ Partial Friend Class Fund
 
         ddw4.HeaderText = "Марка по названию узла"
         ddw4.ReadOnly = True
-        table_k.dgv1.Columns.Add(CType(ddw4, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(ddw4, DataGridViewColumn))
 
 
         ddw5.HeaderText = "Марка по схеме по координатам"
         ddw5.ReadOnly = True
-        table_k.dgv1.Columns.Add(CType(ddw5, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(ddw5, DataGridViewColumn))
 
 
         dov.HeaderText = "Сценарий по нагрузкам"
@@ -380,24 +380,24 @@ Partial Friend Class Fund
         dov.Items.Add("[4] Заменить нагрузки в марке по названию")
         dov.Items.Add("[5] Заменить нагрузки в марке по схеме")
         dov.Items.Add("[6] Нечего не делать с нагрузками")
-        table_k.dgv1.Columns.Add(CType(dov, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(dov, DataGridViewColumn))
 
         dfw.HeaderText = "Сценарий по схеме"
         dfw.ReadOnly = False
         dfw.Sorted = False
         dfw.Items.Add("[1] Разместить марку на схеме, если ее нет на схеме")
         dfw.Items.Add("[2] Не размещать марку на схеме")
-        table_k.dgv1.Columns.Add(CType(dfw, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(dfw, DataGridViewColumn))
 
 
         ddw7.HeaderText = "Результат"
         ddw7.ReadOnly = True
-        table_k.dgv1.Columns.Add(CType(ddw7, DataGridViewColumn))
+        table_k.NodeGrid.Columns.Add(CType(ddw7, DataGridViewColumn))
 
 
         'заполняем первую колонку
 
-        table_k.dgv1.RowCount = 0
+        table_k.NodeGrid.RowCount = 0
         s = My.Computer.Clipboard.GetText
         s1 = ""
         ic = 0
@@ -417,16 +417,16 @@ Partial Friend Class Fund
                 ' With no "&" at all, the grid gets no rows.
                 s1 = Mid$(s, i + 1, Len(s) - i - 1)
             End If
-            table_k.dgv1.Rows.Add()
-            table_k.dgv1.Item(0, ic).Value = s1
+            table_k.NodeGrid.Rows.Add()
+            table_k.NodeGrid.Item(0, ic).Value = s1
             ic = ic + 1
 
             If g > 0 Then GoTo 100
         End If
 
-        table_k.dgv1.EditMode = DataGridViewEditMode.EditOnKeystroke
+        table_k.NodeGrid.EditMode = DataGridViewEditMode.EditOnKeystroke
 
-        For i1 = 0 To table_k.dgv1.Rows.Count - 1
+        For i1 = 0 To table_k.NodeGrid.Rows.Count - 1
 
             For ib = 0 To dgw.Items.Count - 1
 
@@ -435,20 +435,20 @@ Partial Friend Class Fund
                 ' wins.
                 If table_k.RadioButton3.Checked = True Then
 
-                    If InStr(dgw.Items.Item(ib).ToString, table_k.dgv1.Item(0, i1).Value.ToString) > 0 Then
+                    If InStr(dgw.Items.Item(ib).ToString, table_k.NodeGrid.Item(0, i1).Value.ToString) > 0 Then
 
-                        table_k.dgv1.Item(4, i1).Value = dgw.Items.Item(ib).ToString
+                        table_k.NodeGrid.Item(4, i1).Value = dgw.Items.Item(ib).ToString
 
-                        table_k.dgv1.Item(4, i1).Style.BackColor = Drawing.Color.White
+                        table_k.NodeGrid.Item(4, i1).Style.BackColor = Drawing.Color.White
                         GoTo 120
 
                     End If
                 Else
-                    If dgw.Items.Item(ib).ToString = table_k.dgv1.Item(0, i1).Value.ToString Then
+                    If dgw.Items.Item(ib).ToString = table_k.NodeGrid.Item(0, i1).Value.ToString Then
 
-                        table_k.dgv1.Item(4, i1).Value = dgw.Items.Item(ib).ToString
+                        table_k.NodeGrid.Item(4, i1).Value = dgw.Items.Item(ib).ToString
 
-                        table_k.dgv1.Item(4, i1).Style.BackColor = Drawing.Color.White
+                        table_k.NodeGrid.Item(4, i1).Style.BackColor = Drawing.Color.White
                         GoTo 120
 
                     End If
@@ -458,22 +458,22 @@ Partial Friend Class Fund
             ' match jumps to 120 past this block.
             If ib = dgw.Items.Count Then
 
-                table_k.dgv1.Item(4, i1).Value = "-"
+                table_k.NodeGrid.Item(4, i1).Value = "-"
 
-                table_k.dgv1.Item(4, i1).Style.BackColor = Drawing.Color.LemonChiffon
+                table_k.NodeGrid.Item(4, i1).Style.BackColor = Drawing.Color.LemonChiffon
             End If
 
 120:    Next i1
 
-        For i1 = 0 To table_k.dgv1.Rows.Count - 1
-            table_k.cb1.Items.Add(table_k.dgv1.Item(0, i1).Value.ToString)
+        For i1 = 0 To table_k.NodeGrid.Rows.Count - 1
+            table_k.NodeComboBox.Items.Add(table_k.NodeGrid.Item(0, i1).Value.ToString)
 
-            table_k.dgv1.Item(1, i1).Style.BackColor = Drawing.Color.LemonChiffon
-            table_k.dgv1.Item(2, i1).Style.BackColor = Drawing.Color.LemonChiffon
-            table_k.dgv1.Item(5, i1).Style.BackColor = Drawing.Color.LemonChiffon
-            table_k.dgv1.Item(1, i1).Value = "-"
-            table_k.dgv1.Item(2, i1).Value = "-"
-            table_k.dgv1.Item(5, i1).Value = "-"
+            table_k.NodeGrid.Item(1, i1).Style.BackColor = Drawing.Color.LemonChiffon
+            table_k.NodeGrid.Item(2, i1).Style.BackColor = Drawing.Color.LemonChiffon
+            table_k.NodeGrid.Item(5, i1).Style.BackColor = Drawing.Color.LemonChiffon
+            table_k.NodeGrid.Item(1, i1).Value = "-"
+            table_k.NodeGrid.Item(2, i1).Value = "-"
+            table_k.NodeGrid.Item(5, i1).Value = "-"
         Next i1
 
 
@@ -484,7 +484,7 @@ Partial Friend Class Fund
             sh_bt.MS1.Col = 0
             sh_bt.MS1.Row = i1
 
-            table_k.cb2.Items.Add(sh_bt.MS1.Text)
+            table_k.PointComboBox.Items.Add(sh_bt.MS1.Text)
         Next i1
         If i >= 0 Then sh_bt.MS1.Row = i
 
@@ -495,11 +495,11 @@ Partial Friend Class Fund
 
         ' The unit label "т, тм" selects rb3, and any other text selects rb4.
         If Label34(1).Text = "т, тм" Then
-            table_k.rb3.Checked = True
-            table_k.rb4.Checked = False
+            table_k.TonnesRadio.Checked = True
+            table_k.KilonewtonRadio.Checked = False
         Else
-            table_k.rb4.Checked = True
-            table_k.rb3.Checked = False
+            table_k.KilonewtonRadio.Checked = True
+            table_k.TonnesRadio.Checked = False
 
         End If
 

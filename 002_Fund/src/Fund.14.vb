@@ -63,7 +63,7 @@ Partial Friend Class Fund
 		FlexGrid2.Visible = False
 	End Sub
 	
-	Private Sub MS7_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MS7.DblClick
+	Private Sub MS7_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GridPictureB.DblClick
 		MsgBox("Таблица заполняется автоматически.", MsgBoxStyle.Information, "Справка")
 	End Sub
 	
@@ -128,21 +128,21 @@ Partial Friend Class Fund
 		Next i
 		' The loops below move the current row, so the selection is kept here and restored before
 		' closing.
-		irow_b = skvaj.WellListGrid.Row
-		irow_s = skvaj.LayerTypeGrid.Row
+		irow_b = skvaj.BoreholeGrid.Row
+		irow_s = skvaj.DetailGrid1.Row
 		' Raw row counts are written, but the loops cover rows 1 to Rows-2. With Rows = 5, only
 		' rows 1-3 are saved.
-		WriteLine(1, skvaj.WellListGrid.Rows)
-		WriteLine(1, skvaj.LayerTypeGrid.Rows)
+		WriteLine(1, skvaj.BoreholeGrid.Rows)
+		WriteLine(1, skvaj.DetailGrid1.Rows)
 		WriteLine(1, sh_bt.MS1.Rows)
-		For i = 1 To skvaj.WellListGrid.Rows - 2
-			skvaj.WellListGrid.Row = i
+		For i = 1 To skvaj.BoreholeGrid.Rows - 2
+			skvaj.BoreholeGrid.Row = i
 			For j = 0 To 3
-				skvaj.WellListGrid.Col = j
-				WriteLine(1, skvaj.WellListGrid.Text)
+				skvaj.BoreholeGrid.Col = j
+				WriteLine(1, skvaj.BoreholeGrid.Text)
 			Next j
 		Next i
-		For i = 1 To skvaj.WellListGrid.Rows - 2
+		For i = 1 To skvaj.BoreholeGrid.Rows - 2
 			' Column 1 holds the entry count. Each entry's pair is read from columns 1+j and 31+j,
 			' blocks 30 apart.
 			WriteLine(1, lskv(i, 1))
@@ -153,8 +153,8 @@ Partial Friend Class Fund
 			Next j
 		Next i
 		
-		irow_s = skvaj.LayerTypeGrid.Row
-		For i = 1 To skvaj.WellListGrid.Rows - 2
+		irow_s = skvaj.DetailGrid1.Row
+		For i = 1 To skvaj.BoreholeGrid.Rows - 2
 			' Five values per entry, in column blocks spaced 30 apart.
 			WriteLine(1, nskv(i, 1))
 			nuzel = CShort(nskv(i, 1))
@@ -166,11 +166,11 @@ Partial Friend Class Fund
 				WriteLine(1, nskv(i, 121 + j))
 			Next j
 		Next i
-		For i = 1 To skvaj.LayerTypeGrid.Rows - 2
-			skvaj.LayerTypeGrid.Row = i
+		For i = 1 To skvaj.DetailGrid1.Rows - 2
+			skvaj.DetailGrid1.Row = i
 			For j = 1 To 15
-				skvaj.LayerTypeGrid.Col = j
-				WriteLine(1, skvaj.LayerTypeGrid.Text)
+				skvaj.DetailGrid1.Col = j
+				WriteLine(1, skvaj.DetailGrid1.Text)
 			Next j
 		Next i
 		
@@ -188,13 +188,13 @@ Partial Friend Class Fund
 		Next i
 		
 		'Для забоя
-		WriteLine(1, sh_f.MS1.Rows - 1)
+		WriteLine(1, sh_f.FoundationGrid.Rows - 1)
 		' This grid and the next write Rows-1 and include the last row, unlike the grids above.
-		For i = 1 To sh_f.MS1.Rows - 1
-			sh_f.MS1.Row = i
+		For i = 1 To sh_f.FoundationGrid.Rows - 1
+			sh_f.FoundationGrid.Row = i
 			For j = 0 To 7
-				sh_f.MS1.Col = j
-				WriteLine(1, sh_f.MS1.Text)
+				sh_f.FoundationGrid.Col = j
+				WriteLine(1, sh_f.FoundationGrid.Text)
 			Next j
 		Next i
 		
@@ -259,8 +259,8 @@ Partial Friend Class Fund
 				WriteLine(1, sgem_z(i, j))
 			Next j
 		Next i
-		skvaj.WellListGrid.Row = irow_b
-		skvaj.LayerTypeGrid.Row = irow_s
+		skvaj.BoreholeGrid.Row = irow_b
+		skvaj.DetailGrid1.Row = irow_s
 		' Error trapping ends before the close, so a failure while closing is not caught here.
 		On Error GoTo 0
 		FileClose(1)

@@ -152,11 +152,11 @@ Partial Friend Class Fund
         If _printStep = 3 Or _printStep = 4 Then Exit Sub
 
         Form33.Show()
-        Form33.shr1.Visible = False
-        Form33.efewf.Visible = False
+        Form33.FontMenuItem.Visible = False
+        Form33.MainCalcItem.Visible = False
         Form33.erert.Visible = False
-        Form33.gerg.Visible = False
-        Form33.m_r_pr.Visible = False
+        Form33.PileMinCalcItem.Visible = False
+        Form33.PunchingCalcItem.Visible = False
         Form33.m_iuerr.Visible = False
         kprint = 0
         ' Reset so the next print starts at step 1.
@@ -170,7 +170,7 @@ Partial Friend Class Fund
         vnp_Click(PrintMenuItem, New System.EventArgs())
     End Sub
 
-    Public Sub vnp2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles vnp2.Click
+    Public Sub vnp2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VnpMenuItem2.Click
         Dim i As Short
         sys9 = sys8
 

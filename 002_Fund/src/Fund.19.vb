@@ -256,29 +256,29 @@ Partial Friend Class Fund
 		' And binds tighter than Or. A line shows if its offset is positive in preview, or
 		' non-zero in the matching mode 11, 12 or 13.
 		If _rebarOffset11 > 0 And iris < 4 Or Math.Abs(_rebarOffset11) > 0 And iris = 11 Then
-			Graff.DrawLine(LinePen, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas, Math.Abs(_rebarOffset11) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625))
+			Graff.DrawLine(LinePen, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)) - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas, Math.Abs(_rebarOffset11) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)))
 		End If
 		
 		If _rebarOffset1 > 0 And iris < 4 Or Math.Abs(_rebarOffset1) > 0 And iris = 11 Then
-			Graff.DrawLine(LinePen, ((FoundationWidth + f(_rowIndex, 20) / 1000) / 2 - Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas, (FoundationWidth - Math.Abs(_rebarOffset1)) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625))
+			Graff.DrawLine(LinePen, ((FoundationWidth + f(_rowIndex, 20) / 1000) / 2 - Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)) - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas, (FoundationWidth - Math.Abs(_rebarOffset1)) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)))
 		End If
 		
 		If _rebarOffset12 > 0 And iris < 4 Or Math.Abs(_rebarOffset12) > 0 And iris = 12 Then
 			' Equal horizontal and vertical runs of _layerHeight1 give a 45-degree punching line
 			' from the bottom edge at Height minus 625 twips.
-			Graff.DrawLine(LinePen, Math.Abs(_rebarOffset12) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625), (Math.Abs(_rebarOffset12) + _layerHeight1) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - (_layerHeight1) * dmas)
+			Graff.DrawLine(LinePen, Math.Abs(_rebarOffset12) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)), (Math.Abs(_rebarOffset12) + _layerHeight1) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)) - (_layerHeight1) * dmas)
 		End If
 		
 		If _rebarOffset2 > 0 And iris < 4 Or Math.Abs(_rebarOffset2) > 0 And iris = 12 Then
-			Graff.DrawLine(LinePen, (FoundationWidth - Math.Abs(_rebarOffset2)) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625), (FoundationWidth - Math.Abs(_rebarOffset2) - _layerHeight1) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - (_layerHeight1) * dmas)
+			Graff.DrawLine(LinePen, (FoundationWidth - Math.Abs(_rebarOffset2)) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - Math.Abs(_rebarOffset2) - _layerHeight1) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)) - (_layerHeight1) * dmas)
 		End If
 		
 		If _rebarOffset13 > 0 And iris < 4 Or Math.Abs(_rebarOffset13) > 0 And iris = 13 Then
-			Graff.DrawLine(LinePen, Math.Abs(_rebarOffset13) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625), (Math.Abs(_rebarOffset13) + _layerHeight1 + _layerHeight2) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - (_layerHeight1 + _layerHeight2) * dmas)
+			Graff.DrawLine(LinePen, Math.Abs(_rebarOffset13) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)), (Math.Abs(_rebarOffset13) + _layerHeight1 + _layerHeight2) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)) - (_layerHeight1 + _layerHeight2) * dmas)
 		End If
 		
 		If _rebarOffset3 > 0 And iris < 4 Or Math.Abs(_rebarOffset3) > 0 And iris = 13 Then
-			Graff.DrawLine(LinePen, (FoundationWidth - Math.Abs(_rebarOffset3)) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625), (FoundationWidth - Math.Abs(_rebarOffset3) - _layerHeight1 - _layerHeight2) * dmas, DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - (_layerHeight1 + _layerHeight2) * dmas)
+			Graff.DrawLine(LinePen, (FoundationWidth - Math.Abs(_rebarOffset3)) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - Math.Abs(_rebarOffset3) - _layerHeight1 - _layerHeight2) * dmas, DrawPanel.ClientRectangle.Height - CSng(VB6.TwipsToPixelsY(625)) - (_layerHeight1 + _layerHeight2) * dmas)
 		End If
 		
 	End Sub

@@ -28,9 +28,9 @@ Partial Friend Class Fund
         End If
         ' Filling only happens while iris < 4. The outline is drawn in every case.
         If iris < 4 Then
-            Graff.FillRectangle(_fillBrush, 0, (DrawPanel.ClientRectangle.Height - _layerHeight1 * dmas - VB6.TwipsToPixelsY(625)), FoundationWidth * dmas, _layerHeight1 * dmas)
+            Graff.FillRectangle(_fillBrush, 0, (DrawPanel.ClientRectangle.Height - _layerHeight1 * dmas - CSng(VB6.TwipsToPixelsY(625))), FoundationWidth * dmas, _layerHeight1 * dmas)
         End If
-        Graff.DrawRectangle(LinePen, 0, (DrawPanel.ClientRectangle.Height - _layerHeight1 * dmas - VB6.TwipsToPixelsY(625)), FoundationWidth * dmas, _layerHeight1 * dmas)
+        Graff.DrawRectangle(LinePen, 0, (DrawPanel.ClientRectangle.Height - _layerHeight1 * dmas - CSng(VB6.TwipsToPixelsY(625))), FoundationWidth * dmas, _layerHeight1 * dmas)
 
         DrawPanel.ForeColor = System.Drawing.Color.Black
 		LinePen.Color = System.Drawing.Color.Black
@@ -46,18 +46,18 @@ Partial Friend Class Fund
             ' 1.2. An OffsetB1 of 1.0 is handled below, where the left edge is clamped to 0.9.
             If OffsetB1 <= (FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000 Then
                 If iris < 4 Then
-                    Graff.FillRectangle(_fillBrush, OffsetB1 * dmas, (DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - VB6.TwipsToPixelsY(625)), (FoundationWidth - 2 * OffsetB1) * dmas, _layerHeight2 * dmas)
+                    Graff.FillRectangle(_fillBrush, OffsetB1 * dmas, (DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - CSng(VB6.TwipsToPixelsY(625))), (FoundationWidth - 2 * OffsetB1) * dmas, _layerHeight2 * dmas)
                 End If
-                Graff.DrawRectangle(LinePen, OffsetB1 * dmas, (DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - VB6.TwipsToPixelsY(625)), (FoundationWidth - 2 * OffsetB1) * dmas, _layerHeight2 * dmas)
+                Graff.DrawRectangle(LinePen, OffsetB1 * dmas, (DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - CSng(VB6.TwipsToPixelsY(625))), (FoundationWidth - 2 * OffsetB1) * dmas, _layerHeight2 * dmas)
 
             End If
             ' Past the limit only the right side keeps its offset. The step then runs from the
             ' limit to FoundationWidth - OffsetB1, which gives 0.5 in the example above.
             If OffsetB1 > (FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000 Then
                 If iris < 4 Then
-                    Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - VB6.TwipsToPixelsY(625), (FoundationWidth - OffsetB1) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight2 * dmas)
+                    Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - OffsetB1) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight2 * dmas)
                 End If
-                Graff.DrawRectangle(LinePen, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - VB6.TwipsToPixelsY(625), (FoundationWidth - OffsetB1) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight2 * dmas)
+                Graff.DrawRectangle(LinePen, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - OffsetB1) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight2 * dmas)
 
             End If
             ' Labels are drawn in black, then the pen goes back to colour 33023, because the next
@@ -69,7 +69,7 @@ Partial Friend Class Fund
                 LabelX = CInt((FoundationWidth - OffsetB1 + ExtraWidth) * dmas)
             End If
             LabelY = CInt(DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2) * dmas - VB6.TwipsToPixelsY(625))
-            Graff.DrawLine(LinePen, LabelX + VB6.TwipsToPixelsX(50), LabelY - VB6.TwipsToPixelsY(100), LabelX + VB6.TwipsToPixelsX(50), LabelY - VB6.TwipsToPixelsY(200))
+            Graff.DrawLine(LinePen, CSng(LabelX + VB6.TwipsToPixelsX(50)), CSng(LabelY - VB6.TwipsToPixelsY(100)), CSng(LabelX + VB6.TwipsToPixelsX(50)), CSng(LabelY - VB6.TwipsToPixelsY(200)))
             Graff.DrawString(" 4", drawFont1, Brushes.Black, CInt(LabelX + VB6.TwipsToPixelsX(50)), CInt(LabelY - VB6.TwipsToPixelsY(200)))
             Graff.DrawString(Format(_layerHeight2 * 1000, "0"), drawFont1, Brushes.Black, CInt(LabelX + VB6.TwipsToPixelsX(50)), CInt(LabelY))
 
@@ -79,16 +79,16 @@ Partial Friend Class Fund
         If _layerHeight3 <> 0 Then
             If OffsetB1 + OffsetB2 <= (FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000 Then
                 If iris < 4 Then
-                    Graff.FillRectangle(_fillBrush, (OffsetB1 + OffsetB2) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - VB6.TwipsToPixelsY(625), (FoundationWidth - 2 * OffsetB1 - 2 * OffsetB2) * dmas, _layerHeight3 * dmas)
+                    Graff.FillRectangle(_fillBrush, (OffsetB1 + OffsetB2) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - 2 * OffsetB1 - 2 * OffsetB2) * dmas, _layerHeight3 * dmas)
                 End If
-                Graff.DrawRectangle(LinePen, (OffsetB1 + OffsetB2) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - VB6.TwipsToPixelsY(625), (FoundationWidth - 2 * OffsetB1 - 2 * OffsetB2) * dmas, _layerHeight3 * dmas)
+                Graff.DrawRectangle(LinePen, (OffsetB1 + OffsetB2) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - 2 * OffsetB1 - 2 * OffsetB2) * dmas, _layerHeight3 * dmas)
 
             End If
             If OffsetB1 + OffsetB2 > (FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000 Then
                 If iris < 4 Then
-                    Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - VB6.TwipsToPixelsY(625), (FoundationWidth - OffsetB1 - OffsetB2) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight3 * dmas)
+                    Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - OffsetB1 - OffsetB2) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight3 * dmas)
                 End If
-                Graff.DrawRectangle(LinePen, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - VB6.TwipsToPixelsY(625), (FoundationWidth - OffsetB1 - OffsetB2) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight3 * dmas)
+                Graff.DrawRectangle(LinePen, ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - CSng(VB6.TwipsToPixelsY(625)), (FoundationWidth - OffsetB1 - OffsetB2) * dmas - ((FoundationWidth - f(_rowIndex, 20) / 1000) / 2 - System.Math.Abs(f(_rowIndex, 22)) / 1000) * dmas, _layerHeight3 * dmas)
 
             End If
             DrawPanel.ForeColor = System.Drawing.Color.Black
@@ -98,7 +98,7 @@ Partial Friend Class Fund
                 LabelX = CInt((FoundationWidth - OffsetB1 - OffsetB2 + ExtraWidth) * dmas)
             End If
             LabelY = DrawPanel.ClientRectangle.Height - (_layerHeight1 + _layerHeight2 + _layerHeight3) * dmas - VB6.TwipsToPixelsY(625)
-            Graff.DrawLine(LinePen, LabelX + VB6.TwipsToPixelsX(50), LabelY - VB6.TwipsToPixelsY(100), LabelX + VB6.TwipsToPixelsX(50), LabelY - VB6.TwipsToPixelsY(200))
+            Graff.DrawLine(LinePen, CSng(LabelX + VB6.TwipsToPixelsX(50)), CSng(LabelY - VB6.TwipsToPixelsY(100)), CSng(LabelX + VB6.TwipsToPixelsX(50)), CSng(LabelY - VB6.TwipsToPixelsY(200)))
             Graff.DrawString(" 5", drawFont1, Brushes.Black, CInt(LabelX + VB6.TwipsToPixelsX(50)), CInt(LabelY - VB6.TwipsToPixelsY(200)))
             Graff.DrawString(Format(_layerHeight3 * 1000, "0"), drawFont1, Brushes.Black, CInt(LabelX + VB6.TwipsToPixelsX(50)), CInt(LabelY))
             DrawPanel.ForeColor = System.Drawing.ColorTranslator.FromOle(33023)
@@ -119,7 +119,7 @@ Partial Friend Class Fund
         If ExtraWidth > 0 And (FoundationWidth - LabelX / dmas) > FoundationWidth / 2 - ExtraWidth / 2 - f(_rowIndex, 20) / 2000 + System.Math.Abs(f(_rowIndex, 22)) / 1000 Then
             LabelX = CInt((LabelX / dmas + ExtraWidth) * dmas)
         End If
-        Graff.DrawLine(LinePen, LabelX + VB6.TwipsToPixelsX(50), LabelY + VB6.TwipsToPixelsY(50), LabelX + VB6.TwipsToPixelsX(50), LabelY + VB6.TwipsToPixelsY(150))
+        Graff.DrawLine(LinePen, CSng(LabelX + VB6.TwipsToPixelsX(50)), CSng(LabelY + VB6.TwipsToPixelsY(50)), CSng(LabelX + VB6.TwipsToPixelsX(50)), CSng(LabelY + VB6.TwipsToPixelsY(150)))
         ' The closing number is one more than the number of step layers shown: 4 for the base
         ' only, 5 with two layers, 6 with three.
         If _layerHeight2 = 0 Then
@@ -332,7 +332,7 @@ Partial Friend Class Fund
             MeterLoadVs3 = MomentVsB
         End If
     End Sub
-	Public Sub vnp3_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles vnp3.Click
+	Public Sub vnp3_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles VnpMenuItem3.Click
 		Dim ixr As Short
 		If kk <= 0 Then
             MsgBox("Нет марок фундаментов !",  MsgBoxStyle.Information , "Сообщение")

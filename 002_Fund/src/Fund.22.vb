@@ -1577,7 +1577,7 @@ TakeAreaB:
 7832:
         If iris = 4 And MenuItem09.Checked And _selectedIndex = ind And i_startx = 1 Then
             My.Forms.Form33.erert.Enabled = False
-            My.Forms.Form33.gerg.Enabled = False
+            My.Forms.Form33.PileMinCalcItem.Enabled = False
         End If
         ndmCases = 0
         ' Load cases for the stress-strain module: one for uplift (nTens < 0) and one for zero or
@@ -1638,7 +1638,7 @@ TakeAreaB:
             If caseIdx = 1 And nTens < 0 Then
                 Text8.Text = Text8.Text & Format(nTens, "0.0####") & sep
                 If iris = 4 And MenuItem09.Checked And _selectedIndex = ind And i_ndm_otch = i_start Then
-                    My.Forms.Form33.gerg.Enabled = True
+                    My.Forms.Form33.PileMinCalcItem.Enabled = True
                 End If
             End If
             If caseIdx = 1 And nTens >= 0 Or caseIdx = 2 Then

@@ -77,9 +77,9 @@ L0:
 				auto_cb2 = -1
 				Me.MenuItem31.Visible = False
 				
-				aut.m_s245.Visible = False
-				aut.m_s255.Visible = False
-				aut.m_s355.Visible = False
+				aut.Option245MenuItem.Visible = False
+				aut.Option255MenuItem.Visible = False
+				aut.Option355MenuItem.Visible = False
 				
 				fact_m.m_pdb.Visible = False
 				aut.m_podg_tol.Visible = False

@@ -1,7 +1,6 @@
 Partial Class Fund
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As String) As Integer
 
     ''' <summary>
     ''' Pastes the load tables, diagrams and legends for the selected foundation into Form33.R1,

@@ -19,8 +19,8 @@ Partial Friend Class Fund
 			' The fill is skipped when iris is 4 or more, but the outline is always drawn. Height
 			' is the full height minus the three layer heights. Y counts up from the panel bottom,
 			' less a fixed 625-twip margin.
-			If iris < 4 Then Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - VB6.TwipsToPixelsY(625), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
-			Graff.DrawRectangle(LinePen, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - VB6.TwipsToPixelsY(625), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
+			If iris < 4 Then Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - CSng(VB6.TwipsToPixelsY(625)), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
+			Graff.DrawRectangle(LinePen, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - CSng(VB6.TwipsToPixelsY(625)), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
 
 			' Stored as the top-right corner of the pedestal, not its centre. Example:
 			' FoundationWidth 2.4 m, width 600, eccentricity 100 gives left 0.8 m, so _centerX is
@@ -32,10 +32,10 @@ Partial Friend Class Fund
 		' Modes 2 and 3 draw two pedestals, each shifted by half of f(,77) in mm (hence /2000)
 		' either side of the centre.
 		If f(SavedRow, 75) = 2 Or f(SavedRow, 75) = 3 Then
-			If iris < 4 Then Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 + f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - VB6.TwipsToPixelsY(625), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
-			Graff.DrawRectangle(LinePen, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 + f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - VB6.TwipsToPixelsY(625), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
-			If iris < 4 Then Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - VB6.TwipsToPixelsY(625), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
-			Graff.DrawRectangle(LinePen, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - VB6.TwipsToPixelsY(625), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
+			If iris < 4 Then Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 + f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - CSng(VB6.TwipsToPixelsY(625)), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
+			Graff.DrawRectangle(LinePen, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 + f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - CSng(VB6.TwipsToPixelsY(625)), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
+			If iris < 4 Then Graff.FillRectangle(_fillBrush, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - CSng(VB6.TwipsToPixelsY(625)), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
+			Graff.DrawRectangle(LinePen, ((FoundationWidth - f(SavedRow, 20) / 1000) / 2 - f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas, DrawPanel.ClientRectangle.Height - f(SavedRow, 3) * dmas - CSng(VB6.TwipsToPixelsY(625)), f(SavedRow, 20) / 1000 * dmas, (f(SavedRow, 3) - (_layerHeight1 + _layerHeight2 + _layerHeight3)) * dmas)
 
 			' Taken from the left-hand copy of the pair only.
 			_centerX = (FoundationWidth / 2 + f(SavedRow, 20) / 1000 / 2 - f(SavedRow, 77) / 2000 - System.Math.Abs(f(SavedRow, 22)) / 1000) * dmas : _centerY = DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625) - f(SavedRow, 3) * dmas

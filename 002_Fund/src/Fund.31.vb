@@ -48,7 +48,7 @@ Partial Friend Class Fund
 
         If MenuItem09.Checked Then stts = "<< Расчет стоимости строительства фундамента >>" & stt & stt
 
-        If skvaj.WellListGrid.Rows <= CInt(2) Then
+        If skvaj.BoreholeGrid.Rows <= CInt(2) Then
             If MenuItem09.Checked Then stts = stts & "Не заданы скважины" & stt & stt
             ' ioh is 0, so storing 1 / ioh in the Short ii raises an error. The handler set above
             ' jumps to L5, which marks the label as failed and still saves the report with this
@@ -69,25 +69,25 @@ Partial Friend Class Fund
         End If
 
         'Номер текущей строки в таблице скважин
-        hskv = skvaj.WellListGrid.Row
+        hskv = skvaj.BoreholeGrid.Row
         'Номер столбца таблицы скважин
-        skvaj.WellListGrid.Col = 0
+        skvaj.BoreholeGrid.Col = 0
 
         ' Rows - 2 leaves out the last grid row. With no match, the loop leaves i1 at Rows - 1,
         ' and that value becomes iskv.
-        For i1 = 1 To skvaj.WellListGrid.Rows - 2
+        For i1 = 1 To skvaj.BoreholeGrid.Rows - 2
             'Устанавливаем номер строки
-            skvaj.WellListGrid.Row = i1
-            If skv(_selectedIndex) = skvaj.WellListGrid.Text Then Exit For
+            skvaj.BoreholeGrid.Row = i1
+            If skv(_selectedIndex) = skvaj.BoreholeGrid.Text Then Exit For
         Next i1
 
         iskv = i1
 
         'Номер столбца таблицы скважин
-        skvaj.WellListGrid.Col = 1
+        skvaj.BoreholeGrid.Col = 1
         ' Reads column 1 of the row the search loop left selected. Example: 150.0 - (148.0 + 0.5 -
         ' 2.0) = 3.5 m of pit depth.
-        Asl = Val(skvaj.WellListGrid.Text) - (Val(skvaj.Text1.Text) + f(_selectedIndex, 38) - f(_selectedIndex, 3))
+        Asl = Val(skvaj.BoreholeGrid.Text) - (Val(skvaj.Text1.Text) + f(_selectedIndex, 38) - f(_selectedIndex, 3))
 
         'Коэф. уширения
         Hsl = 0
@@ -136,11 +136,11 @@ Partial Friend Class Fund
             For ii = 1 To lskv(iskv, 1)
 
                 'Номер строки таблицы скважин
-                skvaj.LayerTypeGrid.Row = lskv(iskv, ii + 1)
-                skvaj.LayerTypeGrid.Col = 1
-                If MenuItem09.Checked Then stts = stts + "Разработка грунта " + skvaj.LayerTypeGrid.Text + stt
-                skvaj.LayerTypeGrid.Col = 9
-                If MenuItem09.Checked Then stts = stts + "Категория разработки грунта " + Str(ibaza1(Val(skvaj.LayerTypeGrid.Text), 1)) + stt
+                skvaj.DetailGrid1.Row = lskv(iskv, ii + 1)
+                skvaj.DetailGrid1.Col = 1
+                If MenuItem09.Checked Then stts = stts + "Разработка грунта " + skvaj.DetailGrid1.Text + stt
+                skvaj.DetailGrid1.Col = 9
+                If MenuItem09.Checked Then stts = stts + "Категория разработки грунта " + Str(ibaza1(Val(skvaj.DetailGrid1.Text), 1)) + stt
 
                 ' ikrp is the depth already dug. The layer that reaches Asl is cut to the
                 ' remaining depth, so the priced thicknesses add up to Asl.
@@ -160,18 +160,18 @@ Partial Friend Class Fund
                 Vsl = a * b * Hsl1
                 Vsl1 = Vsl1 + Vsl
 
-                skvaj.LayerTypeGrid.Col = 4
+                skvaj.DetailGrid1.Col = 4
                 ' Column 4 times the volume is summed into sr, which is later reported as hauled
                 ' weight in tonnes.
-                sr = sr + Vsl * Val(skvaj.LayerTypeGrid.Text)
+                sr = sr + Vsl * Val(skvaj.DetailGrid1.Text)
 
-                skvaj.LayerTypeGrid.Col = 9
+                skvaj.DetailGrid1.Col = 9
                 'Стоимость разработки грунта
                 If MenuItem09.Checked Then stts = stts + "Объем разработки Vsl = " + Format(Vsl, "0.0##") + "м3" + stt
 
 
                 ' The category from column 9 selects a rate priced per 1000 m3.
-                hsl2 = ibaza2(ibaza1(Val(skvaj.LayerTypeGrid.Text), 1)) / 1000 * Vsl
+                hsl2 = ibaza2(ibaza1(Val(skvaj.DetailGrid1.Text), 1)) / 1000 * Vsl
                 h5 = h5 + hsl2
 
                 If MenuItem09.Checked Then stts = stts + "Стоимость (в базе) разработки Сsl = " + Format(hsl2, "0.0##") + "руб" + stt
@@ -481,9 +481,9 @@ L0:
 2435:   If skvaj.Check4.CheckState = CheckState.Checked And ibaza2(114) = 1 Then
 
             'Номер столбца таблицы скважин
-            skvaj.WellListGrid.Col = 2
+            skvaj.BoreholeGrid.Col = 2
             ' Column 2 of the same borehole row. Hsl places the level at the deepened base.
-            Asl = Val(skvaj.WellListGrid.Text) - (Val(skvaj.Text1.Text) + f(_selectedIndex, 38) - f(_selectedIndex, 3) + Hsl)
+            Asl = Val(skvaj.BoreholeGrid.Text) - (Val(skvaj.Text1.Text) + f(_selectedIndex, 38) - f(_selectedIndex, 3) + Hsl)
 
             If Asl > 0 Then
 
@@ -509,7 +509,7 @@ L0:
         If MenuItem09.Checked Then stts = stts + "Общая стоимость в текущих ценах Сtot = " + Format(h5 / 1000, "0.0##") + "тыс. руб" + stt
 
         'Номер строки таблицы скважин
-        skvaj.WellListGrid.Row = hskv
+        skvaj.BoreholeGrid.Row = hskv
         'на месте
 
 L1:

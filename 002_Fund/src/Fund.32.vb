@@ -7,7 +7,7 @@ Partial Friend Class Fund
 	Inherits System.Windows.Forms.Form
 	
 	'Элементы самого верхнего меню начало
-	Private Sub _nfi1_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _nfi1_3.Click
+	Private Sub _nfi1_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportMenuItem.Click
 		
 		Dim k As Short
 		Dim j As Short
@@ -71,7 +71,7 @@ Partial Friend Class Fund
 		' .fu0 is replaced when the day-of-month differs and .fu0 is not already this version.
 		' Only the Day() numbers are compared: last saved on the 3rd, today the 4th gives 1; the
 		' same day number in another month gives 0 and keeps .fu0.
-		If Math.Abs(Day(Today) - Day(irez)) >= 1 And irez <> File.GetLastWriteTime(VB.Left(SaveFilePath, Len(SaveFilePath) - 4) & ".fu0") Then GoTo 452
+		If Math.Abs(VB.Day(Today) - VB.Day(irez)) >= 1 And irez <> File.GetLastWriteTime(VB.Left(SaveFilePath, Len(SaveFilePath) - 4) & ".fu0") Then GoTo 452
 L1: 
 99: 
 		
@@ -350,20 +350,20 @@ L2:
 		WriteLine(1, Label28.Enabled)
 		WriteLine(1, Text6(2).Enabled)
 		WriteLine(1, SettingsToggleItem.Checked)
-		WriteLine(1, vzv.MS1.Rows)
-		For j = 1 To vzv.MS1.Rows - 1
+		WriteLine(1, vzv.LayerGrid1.Rows)
+		For j = 1 To vzv.LayerGrid1.Rows - 1
 			For k = 0 To 5
-				vzv.MS1.Col = k
-				vzv.MS1.Row = j
-				WriteLine(1, vzv.MS1.Text)
+				vzv.LayerGrid1.Col = k
+				vzv.LayerGrid1.Row = j
+				WriteLine(1, vzv.LayerGrid1.Text)
 			Next k
 		Next j
-		WriteLine(1, vzv.MS2.Rows)
-		For j = 1 To vzv.MS2.Rows - 1
+		WriteLine(1, vzv.LayerGrid2.Rows)
+		For j = 1 To vzv.LayerGrid2.Rows - 1
 			For k = 0 To 5
-				vzv.MS2.Col = k
-				vzv.MS2.Row = j
-				WriteLine(1, vzv.MS2.Text)
+				vzv.LayerGrid2.Col = k
+				vzv.LayerGrid2.Row = j
+				WriteLine(1, vzv.LayerGrid2.Text)
 			Next k
 		Next j
 		
@@ -455,15 +455,15 @@ L2:
 		WriteLine(1, skvaj.Check4.CheckState)
 		' Rows-1 here, unlike BoreholeGrid. Each well writes three cells, then exactly 61 lskv and
 		' 151 nskv values.
-		WriteLine(1, skvaj.WellListGrid.Rows - 1)
-		For j = 1 To skvaj.WellListGrid.Rows - 1
-			skvaj.WellListGrid.Row = j
-			skvaj.WellListGrid.Col = 0
-			WriteLine(1, skvaj.WellListGrid.Text)
-			skvaj.WellListGrid.Col = 1
-			WriteLine(1, skvaj.WellListGrid.Text)
-			skvaj.WellListGrid.Col = 2
-			WriteLine(1, skvaj.WellListGrid.Text)
+		WriteLine(1, skvaj.BoreholeGrid.Rows - 1)
+		For j = 1 To skvaj.BoreholeGrid.Rows - 1
+			skvaj.BoreholeGrid.Row = j
+			skvaj.BoreholeGrid.Col = 0
+			WriteLine(1, skvaj.BoreholeGrid.Text)
+			skvaj.BoreholeGrid.Col = 1
+			WriteLine(1, skvaj.BoreholeGrid.Text)
+			skvaj.BoreholeGrid.Col = 2
+			WriteLine(1, skvaj.BoreholeGrid.Text)
 			For k = 1 To 61
 				WriteLine(1, lskv(j, k))
 			Next k
@@ -474,21 +474,21 @@ L2:
 		
 		' Columns 0-12 only. Columns 13-19 come later, each as its own block that reuses this
 		' count.
-		WriteLine(1, skvaj.LayerTypeGrid.Rows - 1)
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
+		WriteLine(1, skvaj.DetailGrid1.Rows - 1)
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
 			For k = 0 To 12
-				skvaj.LayerTypeGrid.Col = k
-				WriteLine(1, skvaj.LayerTypeGrid.Text)
+				skvaj.DetailGrid1.Col = k
+				WriteLine(1, skvaj.DetailGrid1.Text)
 			Next k
 		Next j
 		
-		WriteLine(1, skvaj.SubsidenceGrid.Rows - 1)
-		For j = 1 To skvaj.SubsidenceGrid.Rows - 1
-			skvaj.SubsidenceGrid.Row = j
+		WriteLine(1, skvaj.BoreholeSummaryGrid.Rows - 1)
+		For j = 1 To skvaj.BoreholeSummaryGrid.Rows - 1
+			skvaj.BoreholeSummaryGrid.Row = j
 			For k = 0 To 5
-				skvaj.SubsidenceGrid.Col = k
-				WriteLine(1, skvaj.SubsidenceGrid.Text)
+				skvaj.BoreholeSummaryGrid.Col = k
+				WriteLine(1, skvaj.BoreholeSummaryGrid.Text)
 			Next k
 		Next j
 		
@@ -536,31 +536,31 @@ L2:
 		WriteLine(1, "###>>>3_Zenmetro_hole_start")
 		' Unlike the two sections above, this count and the foundation count use Str(Rows), header
 		' included, yet Rows-1 data rows follow.
-		WriteLine(1, Str(WellsForm.MS1.Rows) & " - количество скважин (строк)")
-		For j = 1 To WellsForm.MS1.Rows - 1
-			WellsForm.MS1.Row = j
+		WriteLine(1, Str(WellsForm.WellGrid.Rows) & " - количество скважин (строк)")
+		For j = 1 To WellsForm.WellGrid.Rows - 1
+			WellsForm.WellGrid.Row = j
 			For k = 0 To 3
-				WellsForm.MS1.Col = k
+				WellsForm.WellGrid.Col = k
 				If (k = 0) Then txt = " >>> номер скважины"
 				If (k = 1) Then txt = " >>> базовая точка"
 				If (k = 2) Then txt = " >>> привязка Х"
 				If (k = 3) Then txt = " >>> привязка Y"
-				WriteLine(1, WellsForm.MS1.Text & txt)
+				WriteLine(1, WellsForm.WellGrid.Text & txt)
 			Next k
 		Next j
 		WriteLine(1, "###>>>3_Zenmetro_hole_end")
 		
 		WriteLine(1, "###>>>4_Zenmetro_fund_start")
-		WriteLine(1, Str(sh_f.MS1.Rows) & " - количество фундаментов (строк)")
-		For j = 1 To sh_f.MS1.Rows - 1
-			sh_f.MS1.Row = j
+		WriteLine(1, Str(sh_f.FoundationGrid.Rows) & " - количество фундаментов (строк)")
+		For j = 1 To sh_f.FoundationGrid.Rows - 1
+			sh_f.FoundationGrid.Row = j
 			For k = 0 To 3
-				sh_f.MS1.Col = k
+				sh_f.FoundationGrid.Col = k
 				If (k = 0) Then txt = " >>> марка фундамента"
 				If (k = 1) Then txt = " >>> базовая точка"
 				If (k = 2) Then txt = " >>> привязка Х"
 				If (k = 3) Then txt = " >>> привязка Y"
-				WriteLine(1, sh_f.MS1.Text & txt)
+				WriteLine(1, sh_f.FoundationGrid.Text & txt)
 			Next k
 		Next j
 		WriteLine(1, "###>>>4_Zenmetro_fund_end")
@@ -578,12 +578,12 @@ L2:
 		WriteLine(1, " ")
 		WriteLine(1, EdwfrwMenuItem.Text)
 		WriteLine(1, mpro1.Text)
-		skvaj.LayerTypeGrid.Col = 13
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
+		skvaj.DetailGrid1.Col = 13
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
 			' Column 13 holds a colour, not text; its cell background is written as an OLE colour
 			' integer. Col is set once before the loop and stays 13 while Row changes.
-			WriteLine(1, ColorTranslator.ToOle(skvaj.LayerTypeGrid.CellBackColor))
+			WriteLine(1, ColorTranslator.ToOle(skvaj.DetailGrid1.CellBackColor))
 		Next j
 		WriteLine(1, PlanForm.Ch1.CheckState)
 		For j = 1 To kk
@@ -601,10 +601,10 @@ L2:
 		WriteLine(1, ModeMenuItems(7).Checked)
 		WriteLine(1, os.Check8.CheckState)
 		WriteLine(1, FlagOptionTwo.Checked)
-		skvaj.LayerTypeGrid.Col = 14
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
-			WriteLine(1, skvaj.LayerTypeGrid.Text)
+		skvaj.DetailGrid1.Col = 14
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
+			WriteLine(1, skvaj.DetailGrid1.Text)
 		Next j
 		WriteLine(1, IeuMenuItem.Text)
 		WriteLine(1, IeuMenuItemOne.Text)
@@ -632,10 +632,10 @@ L2:
 				WriteLine(1, f(j, k))
 			Next k
 		Next j
-		skvaj.LayerTypeGrid.Col = 15
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
-			WriteLine(1, skvaj.LayerTypeGrid.Text)
+		skvaj.DetailGrid1.Col = 15
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
+			WriteLine(1, skvaj.DetailGrid1.Text)
 		Next j
 		WriteLine(1, MenuItem03.Checked)
 		WriteLine(1, polez.Command2.Text)
@@ -658,10 +658,10 @@ L2:
 		WriteLine(1, os.Check9.CheckState)
 		WriteLine(1, os.Check10.CheckState)
 		' No count here; this reuses the Rows-1 written earlier for WellListGrid.
-		For j = 1 To skvaj.WellListGrid.Rows - 1
-			skvaj.WellListGrid.Row = j
-			skvaj.WellListGrid.Col = 3
-			WriteLine(1, skvaj.WellListGrid.Text)
+		For j = 1 To skvaj.BoreholeGrid.Rows - 1
+			skvaj.BoreholeGrid.Row = j
+			skvaj.BoreholeGrid.Col = 3
+			WriteLine(1, skvaj.BoreholeGrid.Text)
 		Next j
 		
 		WriteLine(1, skvaj.Text6.Text)
@@ -712,15 +712,15 @@ L2:
 		
 		' Walking the rows moves sh_f.MS1's current row. It is saved here and put back only when
 		' data rows exist.
-		k00 = sh_f.MS1.Row
-		For l = 1 To sh_f.MS1.Rows - 1
+		k00 = sh_f.FoundationGrid.Row
+		For l = 1 To sh_f.FoundationGrid.Rows - 1
 			For k = 4 To 6
-				sh_f.MS1.Row = l
-				sh_f.MS1.Col = k
-				WriteLine(1, sh_f.MS1.Text)
+				sh_f.FoundationGrid.Row = l
+				sh_f.FoundationGrid.Col = k
+				WriteLine(1, sh_f.FoundationGrid.Text)
 			Next k
 		Next l
-		If sh_f.MS1.Rows > 1 Then sh_f.MS1.Row = k00
+		If sh_f.FoundationGrid.Rows > 1 Then sh_f.FoundationGrid.Row = k00
 		
 		' ish_f goes out in fixed slices, whatever kk is: 1-1000 here, then 1001-3000 and
 		' 3001-6000 further down.
@@ -740,17 +740,17 @@ L2:
 		Next j
 		
 		WriteLine(1, lrabzonex1, lrabzonex2, lrabzoney1, lrabzoney2, w)
-		WriteLine(1, Str(sh_obj.MS1.Rows))
+		WriteLine(1, Str(sh_obj.ObjectsGrid.Rows))
 		' Columns 0-6 are written as text and column 7 as an OLE colour. Columns 8-9 come later
 		' and reuse this count.
-		For j = 1 To sh_obj.MS1.Rows - 1
-			sh_obj.MS1.Row = j
+		For j = 1 To sh_obj.ObjectsGrid.Rows - 1
+			sh_obj.ObjectsGrid.Row = j
 			For k = 0 To 7
-				sh_obj.MS1.Col = k
+				sh_obj.ObjectsGrid.Col = k
 				If k < 7 Then
-					WriteLine(1, sh_obj.MS1.Text)
+					WriteLine(1, sh_obj.ObjectsGrid.Text)
 				Else
-					WriteLine(1, ColorTranslator.ToOle(sh_obj.MS1.CellBackColor))
+					WriteLine(1, ColorTranslator.ToOle(sh_obj.ObjectsGrid.CellBackColor))
 				End If
 			Next k
 		Next j
@@ -770,15 +770,15 @@ L2:
 			'высото рам
 			WriteLine(1, f(j, 74))
 		Next j
-		k00 = sh_f.MS1.Row
-		For l = 1 To sh_f.MS1.Rows - 1
+		k00 = sh_f.FoundationGrid.Row
+		For l = 1 To sh_f.FoundationGrid.Rows - 1
 			For k = 7 To 7
-				sh_f.MS1.Row = l
-				sh_f.MS1.Col = k
-				WriteLine(1, sh_f.MS1.Text)
+				sh_f.FoundationGrid.Row = l
+				sh_f.FoundationGrid.Col = k
+				WriteLine(1, sh_f.FoundationGrid.Text)
 			Next k
 		Next l
-		If sh_f.MS1.Rows > 1 Then sh_f.MS1.Row = k00
+		If sh_f.FoundationGrid.Rows > 1 Then sh_f.FoundationGrid.Row = k00
 		
 		WriteLine(1, osad_vyravn.Text6.Text)
 		For j = 1 To kk
@@ -942,12 +942,12 @@ L2:
 			WriteLine(1, VB6.GetItemString(aut.Combo4, d - 1))
 		Next d
 		
-		WriteLine(1, WellsForm.MS3.Rows)
-		For j = 1 To WellsForm.MS3.Rows - 1
-			WellsForm.MS3.Row = j
+		WriteLine(1, WellsForm.ElevationGrid.Rows)
+		For j = 1 To WellsForm.ElevationGrid.Rows - 1
+			WellsForm.ElevationGrid.Row = j
 			For k = 0 To 4
-				WellsForm.MS3.Col = k
-				WriteLine(1, WellsForm.MS3.Text)
+				WellsForm.ElevationGrid.Col = k
+				WriteLine(1, WellsForm.ElevationGrid.Text)
 			Next k
 		Next j
 		
@@ -964,7 +964,7 @@ L2:
 		
 		WriteLine(1, aut.Text1(15).Text)
 		For l = 1 To 3
-			WriteLine(1, aut.m_b(l).Checked)
+			WriteLine(1, aut.MenuItemsExtra(l).Checked)
 		Next l
 		
 		WriteLine(1, aut.Check2.CheckState)
@@ -1007,15 +1007,15 @@ L2:
 		Next j
 		
 		For l = 1 To 5
-			WriteLine(1, aut.m_ar1(l).Checked)
+			WriteLine(1, aut.MenuArrayOne(l).Checked)
 		Next l
 		
-		WriteLine(1, aut.m_sh1.Text)
-		WriteLine(1, aut.m_sh2.Text)
-		WriteLine(1, aut.m_sh3.Text)
+		WriteLine(1, aut.ShowItem1.Text)
+		WriteLine(1, aut.ShowItem2.Text)
+		WriteLine(1, aut.ShowItem3.Text)
 		
 		For l = 0 To 4
-			WriteLine(1, aut.m_xom(l).Checked)
+			WriteLine(1, aut.MenuItemsExit(l).Checked)
 		Next l
 		
 		WriteLine(1, aut.m_shhom.Text)
@@ -1029,8 +1029,8 @@ L2:
 		WriteLine(1, aut.Image2.Visible)
 		WriteLine(1, aut.Image3.Visible)
 		
-		WriteLine(1, aut.m_hom1.Checked)
-		WriteLine(1, aut.m_um.Text)
+		WriteLine(1, aut.RoundToStepMenuItem.Checked)
+		WriteLine(1, aut.UtilMenuItem.Text)
 		
 		For j = 1 To kk
 			WriteLine(1, f(j, 89))
@@ -1038,10 +1038,10 @@ L2:
 		For j = 1 To kk
 			WriteLine(1, f(j, 90))
 		Next j
-		WriteLine(1, skvaj.LayerTypeGrid.Visible)
-		WriteLine(1, skvaj.HiddenLayerGrid.Visible)
-		WriteLine(1, skvaj.SubsidenceGrid.Visible)
-		WriteLine(1, skvaj.SubsidenceHiddenGrid.Visible)
+		WriteLine(1, skvaj.DetailGrid1.Visible)
+		WriteLine(1, skvaj.BackupGrid.Visible)
+		WriteLine(1, skvaj.BoreholeSummaryGrid.Visible)
+		WriteLine(1, skvaj.BoreholeDetailGrid.Visible)
 		
 		WriteLine(1, Label34(1).Text)
 		WriteLine(1, ColorTranslator.ToOle(Label34(1).BackColor))
@@ -1063,12 +1063,12 @@ L2:
 		For k = 11 To 14
 			WriteLine(1, acad.Text2(k).Text)
 		Next k
-		WriteLine(1, aut.m_f0.Text)
-		WriteLine(1, aut.m_w0.Text)
-		WriteLine(1, aut.m_f1.Text)
-		WriteLine(1, aut.m_w1.Text)
-		WriteLine(1, aut.m_f2.Text)
-		WriteLine(1, aut.m_w2.Text)
+		WriteLine(1, aut.FilterItem.Text)
+		WriteLine(1, aut.WindowItem.Text)
+		WriteLine(1, aut.FileOpenMenuItem.Text)
+		WriteLine(1, aut.WindowCascadeMenuItem.Text)
+		WriteLine(1, aut.FileExitMenuItem.Text)
+		WriteLine(1, aut.WindowTileMenuItem.Text)
 		' Written out of index order: 165, 163, 164.
 		WriteLine(1, ibaza2(165))
 		WriteLine(1, ibaza2(163))
@@ -1170,11 +1170,11 @@ L2:
 		WriteLine(1, d3_4)
 		WriteLine(1, d3_5)
 		
-		For j = 1 To sh_obj.MS1.Rows - 1
-			sh_obj.MS1.Row = j
+		For j = 1 To sh_obj.ObjectsGrid.Rows - 1
+			sh_obj.ObjectsGrid.Row = j
 			For k = 8 To 9
-				sh_obj.MS1.Col = k
-				WriteLine(1, sh_obj.MS1.Text)
+				sh_obj.ObjectsGrid.Col = k
+				WriteLine(1, sh_obj.ObjectsGrid.Text)
 			Next k
 		Next j
 		'</11.05.21>
@@ -1233,21 +1233,21 @@ L2:
 			WriteLine(1, f(j, 113))
 			WriteLine(1, f(j, 114))
 		Next j
-		skvaj.LayerTypeGrid.Col = 16
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
-			WriteLine(1, skvaj.LayerTypeGrid.Text)
+		skvaj.DetailGrid1.Col = 16
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
+			WriteLine(1, skvaj.DetailGrid1.Text)
 		Next j
-		skvaj.LayerTypeGrid.Col = 17
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
-			WriteLine(1, skvaj.LayerTypeGrid.Text)
+		skvaj.DetailGrid1.Col = 17
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
+			WriteLine(1, skvaj.DetailGrid1.Text)
 		Next j
 		
-		skvaj.LayerTypeGrid.Col = 18
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
-			WriteLine(1, skvaj.LayerTypeGrid.Text)
+		skvaj.DetailGrid1.Col = 18
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
+			WriteLine(1, skvaj.DetailGrid1.Text)
 		Next j
 		For j = 1 To kk
 			WriteLine(1, f(j, 115))
@@ -1317,7 +1317,7 @@ L2:
 		Next j
 		WriteLine(1, os.CheckBox10.Checked)
 		WriteLine(1, m_opti.Checked)
-		WriteLine(1, aut.m_hom2.Text)
+		WriteLine(1, aut.HomeMenuItem.Text)
 		WriteLine(1, acad.Text4.Text)
 		For j = 1 To kk
 			WriteLine(1, f(j, 122))
@@ -1357,10 +1357,10 @@ L2:
 		
 		WriteLine(1, promerz.TextBox2.Text)
 		WriteLine(1, promerz.TextBox3.Text)
-		skvaj.LayerTypeGrid.Col = 19
-		For j = 1 To skvaj.LayerTypeGrid.Rows - 1
-			skvaj.LayerTypeGrid.Row = j
-			WriteLine(1, skvaj.LayerTypeGrid.Text)
+		skvaj.DetailGrid1.Col = 19
+		For j = 1 To skvaj.DetailGrid1.Rows - 1
+			skvaj.DetailGrid1.Row = j
+			WriteLine(1, skvaj.DetailGrid1.Text)
 		Next j
 		
 		WriteLine(1, s_public_plan_skv_tb1)
@@ -1468,71 +1468,71 @@ L2:
 		WriteLine(1, m_nesush.Checked)
 		WriteLine(1, QSp63Item.Checked)
 		WriteLine(1, b_fom_plus)
-		WriteLine(1, stoyka.cb2.SelectedIndex)
-		WriteLine(1, stoyka.tb6.Text)
-		WriteLine(1, stoyka.tb5.Text)
-		WriteLine(1, stoyka.tb4.Text)
-		WriteLine(1, stoyka.rb6.Checked)
-		WriteLine(1, stoyka.rb5.Checked)
+		WriteLine(1, stoyka.SecondaryComboBox.SelectedIndex)
+		WriteLine(1, stoyka.TextBoxSix.Text)
+		WriteLine(1, stoyka.TextBoxFive.Text)
+		WriteLine(1, stoyka.TextBoxFour.Text)
+		WriteLine(1, stoyka.RadioButtonSix.Checked)
+		WriteLine(1, stoyka.RadioButtonFive.Checked)
 		WriteLine(1, stoyka.TextBox3.Text)
-		WriteLine(1, stoyka.tb9.Text)
-		WriteLine(1, stoyka.tb10.Text)
-		WriteLine(1, stoyka.tb11.Text)
-		WriteLine(1, stoyka.tb24.Text)
-		WriteLine(1, stoyka.tb12.Text)
-		WriteLine(1, stoyka.tb13.Text)
-		WriteLine(1, stoyka.tb14.Text)
-		WriteLine(1, stoyka.tb26.Text)
-		WriteLine(1, stoyka.tb15.Text)
-		WriteLine(1, stoyka.tb16.Text)
-		WriteLine(1, stoyka.tb17.Text)
-		WriteLine(1, stoyka.tb25.Text)
-		WriteLine(1, stoyka.tb18.Text)
-		WriteLine(1, stoyka.tb19.Text)
-		WriteLine(1, stoyka.tb20.Text)
-		WriteLine(1, stoyka.tb27.Text)
-		WriteLine(1, stoyka.tb21.Text)
-		WriteLine(1, stoyka.tb22.Text)
-		WriteLine(1, stoyka.tb23.Text)
-		WriteLine(1, stoyka.chb2.Checked)
-		WriteLine(1, stoyka.cb3.SelectedIndex)
+		WriteLine(1, stoyka.TextBoxNine.Text)
+		WriteLine(1, stoyka.TextBoxTen.Text)
+		WriteLine(1, stoyka.TextBoxEleven.Text)
+		WriteLine(1, stoyka.ParameterTextBox24.Text)
+		WriteLine(1, stoyka.TextBoxTwelve.Text)
+		WriteLine(1, stoyka.TextBoxThirteen.Text)
+		WriteLine(1, stoyka.TextBoxFourteen.Text)
+		WriteLine(1, stoyka.ParameterTextBox26.Text)
+		WriteLine(1, stoyka.ParameterTextBox15.Text)
+		WriteLine(1, stoyka.TextBoxSixteen.Text)
+		WriteLine(1, stoyka.ParameterTextBox17.Text)
+		WriteLine(1, stoyka.ParameterTextBox25.Text)
+		WriteLine(1, stoyka.TextBoxEighteen.Text)
+		WriteLine(1, stoyka.TextBoxNineteen.Text)
+		WriteLine(1, stoyka.TextBoxTwenty.Text)
+		WriteLine(1, stoyka.ParameterTextBox27.Text)
+		WriteLine(1, stoyka.ParameterTextBox21.Text)
+		WriteLine(1, stoyka.ParameterTextBox22.Text)
+		WriteLine(1, stoyka.ParameterTextBox23.Text)
+		WriteLine(1, stoyka.OptionCheckBox2.Checked)
+		WriteLine(1, stoyka.ParameterComboBox3.SelectedIndex)
 		WriteLine(1, stoyka.Button7.Text)
 		WriteLine(1, b_mno)
-		WriteLine(1, stoyka.cb1.SelectedIndex)
-		WriteLine(1, stoyka.rb1.Checked)
-		WriteLine(1, stoyka.rb2.Checked)
-		WriteLine(1, stoyka.tb1.Text)
-		WriteLine(1, stoyka.tb7.Text)
-		WriteLine(1, stoyka.tb2.Text)
-		WriteLine(1, stoyka.tb8.Text)
-		WriteLine(1, stoyka.tb3.Text)
-		WriteLine(1, stoyka.tb28.Text)
+		WriteLine(1, stoyka.PrimaryComboBox.SelectedIndex)
+		WriteLine(1, stoyka.RadioButtonOne.Checked)
+		WriteLine(1, stoyka.RadioButtonTwo.Checked)
+		WriteLine(1, stoyka.TextBoxOne.Text)
+		WriteLine(1, stoyka.TextBoxSeven.Text)
+		WriteLine(1, stoyka.TextBoxTwo.Text)
+		WriteLine(1, stoyka.TextBoxEight.Text)
+		WriteLine(1, stoyka.TextBoxThree.Text)
+		WriteLine(1, stoyka.ParameterTextBox28.Text)
 		WriteLine(1, stoyka.TextBox32.Text)
 		
-		WriteLine(1, stoyka.rb7.Checked)
-		WriteLine(1, stoyka.rb8.Checked)
-		WriteLine(1, stoyka.rb3.Checked)
-		WriteLine(1, stoyka.rb4.Checked)
+		WriteLine(1, stoyka.RadioButtonSeven.Checked)
+		WriteLine(1, stoyka.RadioButtonEight.Checked)
+		WriteLine(1, stoyka.RadioButtonThree.Checked)
+		WriteLine(1, stoyka.RadioButtonFour.Checked)
 		
-		WriteLine(1, stoyka.cb4.SelectedIndex)
+		WriteLine(1, stoyka.ParameterComboBox4.SelectedIndex)
 		'<29.08.2024>
-		WriteLine(1, stoyka.dg1.RowCount)
+		WriteLine(1, stoyka.ItemsGrid.RowCount)
 		' Same rule as for sh_kot.dg1: RowCount-1 rows of five fields each, and dg2 below has
 		' eleven.
-		For j = 0 To stoyka.dg1.RowCount - 2
+		For j = 0 To stoyka.ItemsGrid.RowCount - 2
 			For k = 0 To 4
-				If stoyka.dg1.Item(k, j).Value <> Nothing Then
-					WriteLine(1, stoyka.dg1.Item(k, j).Value)
+				If stoyka.ItemsGrid.Item(k, j).Value <> Nothing Then
+					WriteLine(1, stoyka.ItemsGrid.Item(k, j).Value)
 				Else
 					WriteLine(1, "")
 				End If
 			Next k
 		Next j
-		WriteLine(1, stoyka.dg2.RowCount)
-		For j = 0 To stoyka.dg2.RowCount - 2
+		WriteLine(1, stoyka.LoadDataGrid2.RowCount)
+		For j = 0 To stoyka.LoadDataGrid2.RowCount - 2
 			For k = 0 To 10
-				If stoyka.dg2.Item(k, j).Value <> Nothing Then
-					WriteLine(1, stoyka.dg2.Item(k, j).Value)
+				If stoyka.LoadDataGrid2.Item(k, j).Value <> Nothing Then
+					WriteLine(1, stoyka.LoadDataGrid2.Item(k, j).Value)
 				Else
 					WriteLine(1, "")
 				End If

@@ -24,24 +24,24 @@ Partial Friend Class Fund
                 WriteLine(1, "?")
             End If
             WriteLine(1, "A240")
-            If aut._m_ar1_1.Checked = True Then WriteLine(1, aut._m_ar1_1.Text)
-            If aut._m_ar1_2.Checked = True Then WriteLine(1, aut._m_ar1_2.Text)
-            If aut._m_ar1_3.Checked = True Then WriteLine(1, aut._m_ar1_3.Text)
-            If aut._m_ar1_4.Checked = True Then WriteLine(1, aut._m_ar1_4.Text)
-            If aut._m_ar1_5.Checked = True Then WriteLine(1, aut._m_ar1_5.Text)
+            If aut.ArchiveItem1.Checked = True Then WriteLine(1, aut.ArchiveItem1.Text)
+            If aut.ArchiveItem2.Checked = True Then WriteLine(1, aut.ArchiveItem2.Text)
+            If aut.ArchiveItem3.Checked = True Then WriteLine(1, aut.ArchiveItem3.Text)
+            If aut.ArchiveItem4.Checked = True Then WriteLine(1, aut.ArchiveItem4.Text)
+            If aut.ArchiveItem5.Checked = True Then WriteLine(1, aut.ArchiveItem5.Text)
             WriteLine(1, "A240")  'таблицы форма всякое т.п.
             FileClose(1)
             FileOpen(1, s_rev, OpenMode.Append)
-            Dim r As Short = sh_f.MS1.Row
+            Dim r As Short = sh_f.FoundationGrid.Row
             Dim j As Short, k As Short
             If s_torevit_name = "" Then
-                sh_f.MS1.Col = 1
-                Dim n As Short = sh_f.MS1.Rows - 1
-                For j = 1 To sh_f.MS1.Rows - 1
-                    sh_f.MS1.Row = j
+                sh_f.FoundationGrid.Col = 1
+                Dim n As Short = sh_f.FoundationGrid.Rows - 1
+                For j = 1 To sh_f.FoundationGrid.Rows - 1
+                    sh_f.FoundationGrid.Row = j
                     ' Rows whose first column starts with "*" or reads as zero are not exported,
                     ' so they are left out of the count written on the next line.
-                    If Strings.Left(sh_f.MS1.Text, 1) = "*" Or Val(sh_f.MS1.Text) = 0.0 Then n = n - 1
+                    If Strings.Left(sh_f.FoundationGrid.Text, 1) = "*" Or Val(sh_f.FoundationGrid.Text) = 0.0 Then n = n - 1
                 Next j
                 WriteLine(1, n)
             End If
@@ -50,7 +50,7 @@ Partial Friend Class Fund
             If s_torevit_name <> "" Then WriteLine(1, 1) 'torevit все в одной странице, исходя из настроек
             FileClose(1)
             k = 1 'форма в первую строку
-            sh_f.MS1.Row = k
+            sh_f.FoundationGrid.Row = k
             PlanForm.PB1.Min = 1
             PlanForm.PB1.Value = 1
             If kk > 2 Then
@@ -67,12 +67,12 @@ Partial Friend Class Fund
 
                 ' In single-mark mode both the array index and the grid row are moved to the
                 ' preset mark before exporting.
-                If s_torevit_name <> "" Then j = i_torevitstr_ms1 : sh_f.MS1.Row = i_torevitstr_sh
+                If s_torevit_name <> "" Then j = i_torevitstr_ms1 : sh_f.FoundationGrid.Row = i_torevitstr_sh
 
-34:             sh_f.MS1.Col = 1
+34:             sh_f.FoundationGrid.Col = 1
                 ' The same skip rule as the row count above, so the number of sections written
                 ' matches the header count.
-                If Strings.Left(sh_f.MS1.Text, 1) = "*" Or Val(sh_f.MS1.Text) = 0.0 Then GoTo 35
+                If Strings.Left(sh_f.FoundationGrid.Text, 1) = "*" Or Val(sh_f.FoundationGrid.Text) = 0.0 Then GoTo 35
                 i_rev = 1
                 FileOpen(1, s_rev, OpenMode.Append)
                 If si <> "" Then WriteLine(1, si)     '"next"
@@ -95,24 +95,24 @@ Partial Friend Class Fund
                 ' The first character of the menu text is dropped and the rest read with Val.
                 ' "F150" gives " F150", while a zero or non-numeric rest appends nothing. The menu
                 ' text must not be empty.
-                Dim as2 As String : as2 = Strings.Right(aut.m_f1.Text, Len(aut.m_f1.Text) - 1)
+                Dim as2 As String : as2 = Strings.Right(aut.FileOpenMenuItem.Text, Len(aut.FileOpenMenuItem.Text) - 1)
                 If Val(as2) > 0 Then as1 = as1 & " F" & Format(Val(as2), "0")
-                as2 = Strings.Right(aut.m_w1.Text, Len(aut.m_w1.Text) - 1)
+                as2 = Strings.Right(aut.WindowCascadeMenuItem.Text, Len(aut.WindowCascadeMenuItem.Text) - 1)
                 If Val(as2) > 0 Then as1 = as1 & " W" & Format(Val(as2), "0")
                 WriteLine(1, as1)
                 as1 = ""
                 For t = 1 To 3
-                    If aut.m_b(t).Checked = True Then as1 = aut.m_b(t).Text
+                    If aut.MenuItemsExtra(t).Checked = True Then as1 = aut.MenuItemsExtra(t).Text
                 Next
-                as2 = Strings.Right(aut.m_f0.Text, Len(aut.m_f0.Text) - 1)
+                as2 = Strings.Right(aut.FilterItem.Text, Len(aut.FilterItem.Text) - 1)
                 If Val(as2) > 0 Then as1 = as1 & " F" & Format(Val(as2), "0")
-                as2 = Strings.Right(aut.m_w0.Text, Len(aut.m_w0.Text) - 1)
+                as2 = Strings.Right(aut.WindowItem.Text, Len(aut.WindowItem.Text) - 1)
                 If Val(as2) > 0 Then as1 = as1 & " W" & Format(Val(as2), "0")
                 WriteLine(1, "Бетон " & as1)
                 as1 = ""
-                as2 = Strings.Right(aut.m_f2.Text, Len(aut.m_f2.Text) - 1)
+                as2 = Strings.Right(aut.FileExitMenuItem.Text, Len(aut.FileExitMenuItem.Text) - 1)
                 If Val(as2) > 0 Then as1 = as1 & " F" & Format(Val(as2), "0")
-                as2 = Strings.Right(aut.m_w2.Text, Len(aut.m_w2.Text) - 1)
+                as2 = Strings.Right(aut.WindowTileMenuItem.Text, Len(aut.WindowTileMenuItem.Text) - 1)
                 If Val(as2) > 0 Then as1 = as1 & " W" & Format(Val(as2), "0")
                 WriteLine(1, "Бетон B7.5" & as1)
                 as1 = ""
@@ -131,17 +131,17 @@ Partial Friend Class Fund
                 i_rev = 1
                 If s_torevit_name <> "" Then Exit For
                 sn = sname(j)
-35:             If Not (k + 1 > sh_f.MS1.Rows - 1) Then
+35:             If Not (k + 1 > sh_f.FoundationGrid.Rows - 1) Then
                     k = k + 1
-                    sh_f.MS1.Row = k : sh_f.MS1.Col = 0
-                    If sh_f.MS1.Text = sname(j) Then GoTo 34
+                    sh_f.FoundationGrid.Row = k : sh_f.FoundationGrid.Col = 0
+                    If sh_f.FoundationGrid.Text = sname(j) Then GoTo 34
                 End If
                 PlanForm.PB1.Value = j
                 PlanForm.PB1.Refresh()
 36:         Next j
 30:         d3mod.Close()
             PlanForm.PB1.Visible = False
-            sh_f.MS1.Row = r
+            sh_f.FoundationGrid.Row = r
             i_rev = 0
             FileOpen(1, s_rev, OpenMode.Append)
             WriteLine(1, "end") : FileClose(1)
@@ -288,10 +288,10 @@ Partial Friend Class Fund
             MenuItemN1.Image = IconMenuItem.Image
         End If
     End Sub
-    Private Sub _m_qp_6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _m_qp_6.Click
+    Private Sub _m_qp_6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EleventhMenuItem.Click
 
     End Sub
-    Private Sub m_umn_ma_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_umn_ma.Click
+    Private Sub m_umn_ma_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles UmnItemA.Click
         On Error GoTo 4
         Dim k As Short, kz As Short
         ' The multiplier applies to Ma of every row sharing the selected mark's name.
@@ -308,7 +308,7 @@ Partial Friend Class Fund
 44:     On Error GoTo 0 : Exit Sub
 4:      MsgBox("Ошибка выполнения операции", MsgBoxStyle.Critical, "Значение Ма") : GoTo 44
     End Sub
-    Private Sub m_umn_mb_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_umn_mb.Click
+    Private Sub m_umn_mb_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles UmnItemB.Click
         On Error GoTo 4
         Dim k As Short, kz As Short
         Dim nan As String : nan = InputBox("Задайте множитель к значению Мb текущей марки", "Нагрузки")
@@ -323,10 +323,10 @@ Partial Friend Class Fund
 44:     On Error GoTo 0 : Exit Sub
 4:      MsgBox("Ошибка выполнения операции", MsgBoxStyle.Critical, "Значение Мb") : GoTo 44
     End Sub
-    Private Sub _m_11_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _m_11.Click
+    Private Sub _m_11_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItemSlot11.Click
 
     End Sub
-    Private Sub m_kl_loc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_kl_loc.Click
+    Private Sub m_kl_loc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles KlLocItem.Click
         Dim si As Short
         si = MsgBox("У вас есть ответный локальный ключ для регистрации ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Ключ")
         ' 7 is the No button, so registration stops there.

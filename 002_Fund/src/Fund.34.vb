@@ -100,7 +100,7 @@ Partial Friend Class Fund
 		pocaz()
 	End Sub
 	
-	Private Sub m_zam_und_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_zam_und.Click
+	Private Sub m_zam_und_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ZamUndItem.Click
 		If _selectedIndex <= 0 Then Exit Sub
 		Dim i, tket As Short
 		' Style 36 is a Yes/No question box, and a return of 7 means No.
@@ -135,7 +135,7 @@ Partial Friend Class Fund
 		bt2_Click(SecondPanelButton, New System.EventArgs())
 	End Sub
 	
-	Private Sub VS1_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles VS1.Scroll
+	Private Sub VS1_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles MarkScrollBar.Scroll
 		
 	End Sub
 	Private Sub m_seism_fkor_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_seism_fkor.Click
@@ -150,7 +150,7 @@ Partial Friend Class Fund
 	Private Sub _Label21_1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Label21_1.Click
 		
 	End Sub
-	Private Sub jsdhfu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles jsdhfu.Click
+	Private Sub jsdhfu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles JsdhfuMenuItem.Click
 		If _selectedIndex <= 0 Then Exit Sub
 		Dim i As Short
 		' CShort rounds column 129 to a whole number. Any value outside 1 to 16 leaves every grade

@@ -301,9 +301,9 @@ Partial Friend Class Fund
                     ' Val stops at the ± sign and returns 0, so the checks above have just cleared
                     ' both parts. This override must stay after them. The magnitude goes in with
                     ' both signs, so either direction is covered.
-                    If Left(polez.MS3.Text, 1) = Chr(177) Then
-                        resuz = Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
-                        resiz = -Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                    If Strings.Left(polez.MS3.Text, 1) = Chr(177) Then
+                        resuz = Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                        resiz = -Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
                     End If
 
                     polez.MS3.Col = 10
@@ -319,9 +319,9 @@ Partial Friend Class Fund
                         resuz_y = 0
                         resux_y = 0
                     End If
-                    If Left(polez.MS3.Text, 1) = Chr(177) Then
-                        resuz_y = Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
-                        resux_y = -Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                    If Strings.Left(polez.MS3.Text, 1) = Chr(177) Then
+                        resuz_y = Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                        resux_y = -Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
                     End If
 
                     polez.MS3.Col = 11
@@ -337,9 +337,9 @@ Partial Friend Class Fund
                         resu_y = 0
                         resi_y = 0
                     End If
-                    If Left(polez.MS3.Text, 1) = Chr(177) Then
-                        resu_y = Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
-                        resi_y = -Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                    If Strings.Left(polez.MS3.Text, 1) = Chr(177) Then
+                        resu_y = Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                        resi_y = -Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
                     End If
 
                     polez.MS3.Col = 12
@@ -355,9 +355,9 @@ Partial Friend Class Fund
                         resu_x = 0
                         resi_x = 0
                     End If
-                    If Left(polez.MS3.Text, 1) = Chr(177) Then
-                        resu_x = Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
-                        resi_x = -Val(Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                    If Strings.Left(polez.MS3.Text, 1) = Chr(177) Then
+                        resu_x = Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
+                        resi_x = -Val(Strings.Right(polez.MS3.Text, Len(polez.MS3.Text) - 1))
                     End If
 
                     j = 0

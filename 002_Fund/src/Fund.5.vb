@@ -226,25 +226,25 @@ l_rgt1:                 ss3 = VB.Right(ss3, Len(ss3) - 1)
             ' well in column 0 matches the chosen name.
             For ik1 = 1 To 1
 
-                skvaj.WellListGrid.Col = 0
-                Dim im1 As Short = skvaj.WellListGrid.Row
-                Dim im As Short = skvaj.WellListGrid.Col
+                skvaj.BoreholeGrid.Col = 0
+                Dim im1 As Short = skvaj.BoreholeGrid.Row
+                Dim im As Short = skvaj.BoreholeGrid.Col
                 Dim im2 As Short
                 ' Only rows 1 to Rows - 2 are searched, and the same range fills Combo1 at
                 ' 862.
-                For im2 = 1 To skvaj.WellListGrid.Rows - 2
-                    skvaj.WellListGrid.Row = im2
-                    If skvaj.WellListGrid.Text = Combo1(0).Text Then GoTo l3
+                For im2 = 1 To skvaj.BoreholeGrid.Rows - 2
+                    skvaj.BoreholeGrid.Row = im2
+                    If skvaj.BoreholeGrid.Text = Combo1(0).Text Then GoTo l3
                 Next im2
                 GoTo lab_exit3
 l3:
-                skvaj.WellListGrid.Col = 1
+                skvaj.BoreholeGrid.Col = 1
                 Text1(3).Text = Replace(Text1(3).Text, ",", ".")
                 Text1(17).Text = Replace(Text1(17).Text, ",", ".")
                 ' Column 1 of the matched well is checked against the footing levels. Results
                 ' more than 0.0001 above zero are refused, and the small allowance absorbs
                 ' rounding.
-                If Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - Val(skvaj.WellListGrid.Text) > 0.0001 Then
+                If Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - Val(skvaj.BoreholeGrid.Text) > 0.0001 Then
                     MsgBox("Подошва фундамента выше устья скважины.", MsgBoxStyle.Critical, "Сообщение")
                     inagr = 1
                     Exit Sub
@@ -252,8 +252,8 @@ l3:
 
                 ' The well grid is on another form and its Row/Col act as a shared cursor.
                 ' They are put back so that other code reading that grid sees the same cell.
-                skvaj.WellListGrid.Row = im1
-                skvaj.WellListGrid.Col = im
+                skvaj.BoreholeGrid.Row = im1
+                skvaj.BoreholeGrid.Col = im
 
             Next ik1
 
@@ -265,24 +265,24 @@ l3:
                 If if11_gp = 0 Then Exit For
                 If if12_gp = 0 Then Exit For
 
-                skvaj.WellListGrid.Col = 0
-                Dim im1 As Short = skvaj.WellListGrid.Row
-                Dim im As Short = skvaj.WellListGrid.Col
+                skvaj.BoreholeGrid.Col = 0
+                Dim im1 As Short = skvaj.BoreholeGrid.Row
+                Dim im As Short = skvaj.BoreholeGrid.Col
                 Dim im2 As Short
-                For im2 = 1 To skvaj.WellListGrid.Rows - 2
-                    skvaj.WellListGrid.Row = im2
-                    If skvaj.WellListGrid.Text = Combo1(0).Text Then GoTo l5
+                For im2 = 1 To skvaj.BoreholeGrid.Rows - 2
+                    skvaj.BoreholeGrid.Row = im2
+                    If skvaj.BoreholeGrid.Text = Combo1(0).Text Then GoTo l5
                 Next im2
                 GoTo lab_exit3
 l5:
-                skvaj.WellListGrid.Col = 2
+                skvaj.BoreholeGrid.Col = 2
                 Text1(3).Text = Replace(Text1(3).Text, ",", ".")
                 Text1(17).Text = Replace(Text1(17).Text, ",", ".")
                 ' Column 2 of the well row is compared with the bottom of cushion 1. Levels
                 ' strictly inside the cushion are refused, while levels within 0.0001 of
                 ' either boundary pass. if12_gp is divided by 1000 to compare it with the
                 ' metre values.
-                If Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - Val(skvaj.WellListGrid.Text) > 0.0001 And Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - Val(skvaj.WellListGrid.Text) < if12_gp / 1000 - 0.0001 Then
+                If Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - Val(skvaj.BoreholeGrid.Text) > 0.0001 And Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - Val(skvaj.BoreholeGrid.Text) < if12_gp / 1000 - 0.0001 Then
                     MsgBox("УГВ не на границе грунтовой подушки.", MsgBoxStyle.Critical, "Сообщение")
                     inagr = 1
                     Exit Sub
@@ -291,15 +291,15 @@ l5:
                 If if21_gp <> 0 And if22_gp <> 0 Then
                     ' When cushion 2 is set, the same rule applies below cushion 1, for a band
                     ' as thick as if22_gp.
-                    If Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - if12_gp / 1000 - Val(skvaj.WellListGrid.Text) > 0.0001 And Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - if12_gp / 1000 - Val(skvaj.WellListGrid.Text) < if22_gp / 1000 - 0.0001 Then
+                    If Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - if12_gp / 1000 - Val(skvaj.BoreholeGrid.Text) > 0.0001 And Val(skvaj.Text1.Text) + Val(Text1(17).Text) - Val(Text1(3).Text) - if12_gp / 1000 - Val(skvaj.BoreholeGrid.Text) < if22_gp / 1000 - 0.0001 Then
                         MsgBox("УГВ не на границе грунтовой подушки.", MsgBoxStyle.Critical, "Сообщение")
                         inagr = 1
                         Exit Sub
                     End If
                 End If
 
-                skvaj.WellListGrid.Row = im1
-                skvaj.WellListGrid.Col = im
+                skvaj.BoreholeGrid.Row = im1
+                skvaj.BoreholeGrid.Col = im
 
             Next i1
 
@@ -941,11 +941,11 @@ lab7:
             ' skv(kr1) is reselected by name. If that name is no longer in the grid, nothing
             ' is selected.
             Combo1(0).Items.Clear()
-            skvaj.WellListGrid.Col = 0
+            skvaj.BoreholeGrid.Col = 0
             Dim ik1 As Short
-            For ik1 = 1 To skvaj.WellListGrid.Rows - 2
-                skvaj.WellListGrid.Row = ik1
-                Combo1(0).Items.Add(skvaj.WellListGrid.Text)
+            For ik1 = 1 To skvaj.BoreholeGrid.Rows - 2
+                skvaj.BoreholeGrid.Row = ik1
+                Combo1(0).Items.Add(skvaj.BoreholeGrid.Text)
             Next ik1
             If kr1 <> 0 Then
 
@@ -964,12 +964,12 @@ lab7:
             ' "Нет" takes index 0, so a cushion soil type equals its Combo2 index. That index
             ' is stored in f(65) and if11_gp.
             Combo2.Items.Add("Нет")
-            skvaj.LayerTypeGrid.Col = 1
+            skvaj.DetailGrid1.Col = 1
 
             Dim ik3 As Short
-            For ik3 = 1 To skvaj.LayerTypeGrid.Rows - 2
-                skvaj.LayerTypeGrid.Row = ik3
-                Combo2.Items.Add(skvaj.LayerTypeGrid.Text)
+            For ik3 = 1 To skvaj.DetailGrid1.Rows - 2
+                skvaj.DetailGrid1.Row = ik3
+                Combo2.Items.Add(skvaj.DetailGrid1.Text)
             Next ik3
 
             ' i_combo2 is 1 only while Combo2 is set from code, and 0 afterwards.

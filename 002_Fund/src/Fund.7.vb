@@ -51,10 +51,10 @@ Partial Friend Class Fund
 		
         ivibor_x = -1
         ivibor = -1
-        If os.Check11.CheckState = CheckState.Checked And os.Check2.CheckState = CheckState.Checked And sh_f.MS1.Rows > 1 Then
+        If os.Check11.CheckState = CheckState.Checked And os.Check2.CheckState = CheckState.Checked And sh_f.FoundationGrid.Rows > 1 Then
             ' The scheme grid's first row is not counted, so the scheme is incomplete when it has
             ' fewer rows than k_rf.
-            If CInt(sh_f.MS1.Rows - 1) < k_rf Then
+            If CInt(sh_f.FoundationGrid.Rows - 1) < k_rf Then
                 MsgBox("Включен расчет осадки с учетом влияния, при этом схема расположения фундаментов пользователем не закончена. Необходимо завершить схему или отключить учет влияния.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Отчет по осадке")
                 If wr_p = 12 Then wr_p = 17
                 Exit Sub
@@ -69,8 +69,8 @@ Partial Friend Class Fund
             ' vib_or re-enables it.
             If i_tutu = -1 Then
                 Me.Enabled = False
-                vib_or.Show()
-                vib_or.Activate()
+                PositionPickerForm.Show()
+                PositionPickerForm.Activate()
                 Do While Me.Enabled = False
                     System.Windows.Forms.Application.DoEvents()
                 Loop

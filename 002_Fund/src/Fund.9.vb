@@ -76,7 +76,7 @@ Partial Class Fund
 
 
         For i = 1 To 8
-            aut.b(i).Checked = False
+            aut.MenuItemsPrimary(i).Checked = False
         Next i
 
     End Sub

@@ -106,11 +106,11 @@ Partial Friend Class Fund
         _horizontalForce1 = ttt
         _horizontalForce2 = uuu
     End Sub
-    Private Sub c6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles c6.Click
+    Private Sub c6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PanelButton6.Click
         dfgfdgh_Click(DfgfdghMenuItem, New System.EventArgs())
         sys9 = sys8
     End Sub
-    Private Sub c6_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles c6.MouseMove
+    Private Sub c6_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PanelButton6.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = PixelsToTwipsX(eventArgs.X)
@@ -131,11 +131,11 @@ e_0:
 err_Renamed:
         MsgBox("Не могу загрузить файл справки raz_pt.rtf", MsgBoxStyle.Exclamation, "Помощь")
     End Sub
-    Private Sub c7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles c7.Click
+    Private Sub c7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PanelButton7.Click
         sys9 = sys8
         welui_Click(welui, New System.EventArgs())
     End Sub
-    Private Sub c7_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles c7.MouseMove
+    Private Sub c7_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PanelButton7.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = PixelsToTwipsX(eventArgs.X)
@@ -153,11 +153,11 @@ e_0:
 err_Renamed:
         MsgBox("Не могу загрузить файл справки raz_m.rtf", MsgBoxStyle.Exclamation, "Помощь")
     End Sub
-    Private Sub c8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles c8.Click
+    Private Sub c8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PanelButton8.Click
         sys9 = sys8
         ljgsd_Click(LjgsdMenuItem, New System.EventArgs())
     End Sub
-    Private Sub c8_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles c8.MouseMove
+    Private Sub c8_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PanelButton8.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = PixelsToTwipsX(eventArgs.X)
@@ -175,7 +175,7 @@ e_0:
 err_Renamed:
         MsgBox("Не могу загрузить файл справки raz_m.rtf", MsgBoxStyle.Exclamation, "Помощь")
     End Sub
-    Private Sub c9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles c9.Click
+    Private Sub c9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PanelButton9.Click
         sys9 = sys8
         kg_Click(ApplyMomentMenuItem, New System.EventArgs())
     End Sub
@@ -245,28 +245,28 @@ met100:
         'для удобства расчета i сетка
         For k = TwipsToPixelsY(645 * 2) To TwipsToPixelsY(645 * 4) Step Val(Command10.Text) / lraz * TwipsToPixelsY(645 * 4)
             LinePen.Color = System.Drawing.Color.White
-            Graff.DrawLine(LinePen, 0, k, TwipsToPixelsX(645 * 4), k)
+            Graff.DrawLine(LinePen, 0, k, CSng(TwipsToPixelsX(645 * 4)), k)
             ' The same k is used as x, so vertical lines match the horizontal ones only because
             ' the plot is square (645*4 twips each way).
-            Graff.DrawLine(LinePen, k, 0, k, TwipsToPixelsY(645 * 4))
+            Graff.DrawLine(LinePen, k, 0, k, CSng(TwipsToPixelsY(645 * 4)))
         Next k
         'для удобства расчета i сетка
         For k = TwipsToPixelsY(645 * 2) To 0 Step -Val(Command10.Text) / lraz * TwipsToPixelsY(645 * 4)
             ' The pen is still white from the first loop. The centre line is drawn by both loops.
-            Graff.DrawLine(LinePen, 0, k, TwipsToPixelsX(645 * 4), k)
-            Graff.DrawLine(LinePen, k, 0, k, TwipsToPixelsY(645 * 4))
+            Graff.DrawLine(LinePen, 0, k, CSng(TwipsToPixelsX(645 * 4)), k)
+            Graff.DrawLine(LinePen, k, 0, k, CSng(TwipsToPixelsY(645 * 4)))
         Next k
 met200:
 
         LinePen.DashStyle = Drawing2D.DashStyle.Dash
         LinePen.Color = Color.Blue
-        Graff.DrawLine(LinePen, 0, TwipsToPixelsY(645 * 2), TwipsToPixelsX(645 * 4), TwipsToPixelsY(645 * 2))
-        Graff.DrawLine(LinePen, TwipsToPixelsX(1290 + 0), 0, TwipsToPixelsX(1290 + 0), TwipsToPixelsY(2580))
+        Graff.DrawLine(LinePen, 0, CSng(TwipsToPixelsY(645 * 2)), CSng(TwipsToPixelsX(645 * 4)), CSng(TwipsToPixelsY(645 * 2)))
+        Graff.DrawLine(LinePen, CSng(TwipsToPixelsX(1290 + 0)), 0, CSng(TwipsToPixelsX(1290 + 0)), CSng(TwipsToPixelsY(2580)))
 
 
         LinePen.Width = 3
         LinePen.DashStyle = Drawing2D.DashStyle.Solid
-        Graff.DrawRectangle(LinePen, 0, 0, TwipsToPixelsX(645 * 4), TwipsToPixelsY(645 * 4))
+        Graff.DrawRectangle(LinePen, 0, 0, CSng(TwipsToPixelsX(645 * 4)), CSng(TwipsToPixelsY(645 * 4)))
         If lrazk = 0 Then GoTo met300
         LinePen.Width = 1
         _fillBrush.Color = System.Drawing.Color.Lime
@@ -283,10 +283,10 @@ met250:
             _fillBrush.Color = System.Drawing.Color.Lime
             ' The plot centre is 1290 twips, and one unit is 2580/lraz twips. Y is flipped so
             ' positive yt goes up. The circle is 100 twips wide, hence the -50 offset.
-            Graff.FillEllipse(_fillBrush, TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz - 50), TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz)) - 50), TwipsToPixelsX(100), TwipsToPixelsY(100))
-            Graff.DrawEllipse(LinePen, TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz - 50), TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz)) - 50), TwipsToPixelsX(100), TwipsToPixelsY(100))
-            Graff.DrawLine(LinePen, TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz - 100), TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz))), TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz + 100), TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz))))
-            Graff.DrawLine(LinePen, TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz), TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz - 100))), TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz), TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz + 100))))
+            Graff.FillEllipse(_fillBrush, CSng(TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz - 50)), CSng(TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz)) - 50)), CSng(TwipsToPixelsX(100)), CSng(TwipsToPixelsY(100)))
+            Graff.DrawEllipse(LinePen, CSng(TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz - 50)), CSng(TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz)) - 50)), CSng(TwipsToPixelsX(100)), CSng(TwipsToPixelsY(100)))
+            Graff.DrawLine(LinePen, CSng(TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz - 100)), CSng(TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz)))), CSng(TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz + 100)), CSng(TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz)))))
+            Graff.DrawLine(LinePen, CSng(TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz)), CSng(TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz - 100)))), CSng(TwipsToPixelsX(645 * 2 + (xt * (645 * 4)) / lraz)), CSng(TwipsToPixelsY(645 * 4 - ((645 * 2 + (yt * (645 * 4)) / lraz + 100)))))
             LinePen.Color = System.Drawing.Color.Black
             _fillBrush.Color = System.Drawing.Color.Black
             ' Column 0 holds the borehole label.
@@ -346,7 +346,7 @@ met300:
             DrawGraph()
         End If
     End Sub
-    Private Sub c9_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles c9.MouseMove
+    Private Sub c9_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PanelButton9.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = PixelsToTwipsX(eventArgs.X)

@@ -96,9 +96,9 @@ Friend Class osad_vyravn
 		i_tm13 = 0
 		' i_tm1 is reused to hold the grid's current row, which is restored after the result is
 		' read.
-		i_tm1 = sh_f.MS1.Row
-		sh_f.MS1.Row = kr2
-		sh_f.MS1.Col = 4
+		i_tm1 = sh_f.FoundationGrid.Row
+		sh_f.FoundationGrid.Row = kr2
+		sh_f.FoundationGrid.Col = 4
 		If f(kr1, 14) < 0 Or f(kr3, 14) < 0 Or Text8.Text = "-1" Then
 			MsgBox("Не удалось подобрать размер подошвы для заданного значения относительной разности осадок!", MsgBoxStyle.Exclamation, "Выранивание осадки")
 			Exit Sub
@@ -110,11 +110,11 @@ Friend Class osad_vyravn
 				f(kr1, 1) = f(kr1, 13)
 				Label5.Text = Label5.Text & "Amin = " & Format(f(kr1, 14), "0.0##") & " | Bmin = " & Format(f(kr1, 13), "0.0##") & Chr(13) & Chr(10)
 				Label5.Text = Label5.Text & "A = " & Format(f(kr1, 14), "0.0##") & " | B = " & Format(f(kr1, 13), "0.0##") & Chr(13) & Chr(10)
-				Text9.Text = sh_f.MS1.Text
+				Text9.Text = sh_f.FoundationGrid.Text
 				' Grid text containing this word is shown as a failed settlement instead of a
 				' number.
-				If InStr(1, sh_f.MS1.Text, "ошибк") <= 0 Then
-					Label5.Text = Label5.Text & "Осадка = " & Format(Val(sh_f.MS1.Text), "0.0##") & Chr(13) & Chr(10)
+				If InStr(1, sh_f.FoundationGrid.Text, "ошибк") <= 0 Then
+					Label5.Text = Label5.Text & "Осадка = " & Format(Val(sh_f.FoundationGrid.Text), "0.0##") & Chr(13) & Chr(10)
 					Label5.Text = Label5.Text & "Отн.разн.осадок = " & Format(Math.Abs(Val(Text9.Text) - Val(Text10.Text)) / Val(Text5.Text), "0.0##########") & Chr(13) & Chr(10)
 				Else
 					Label5.Text = Label5.Text & "Осадка = ОШИБКА !" & Chr(13) & Chr(10)
@@ -125,16 +125,16 @@ Friend Class osad_vyravn
 				Label4.Text = "Новый результат:" & Chr(13) & Chr(10)
 				Label4.Text = Label4.Text & "Amin = " & Format(f(kr3, 14), "0.0##") & " | Bmin = " & Format(f(kr3, 13), "0.0##") & Chr(13) & Chr(10)
 				Label4.Text = Label4.Text & "A = " & Format(f(kr3, 14), "0.0##") & " | B = " & Format(f(kr3, 13), "0.0##") & Chr(13) & Chr(10)
-				sh_f.MS1.Row = kr4
-				Text10.Text = sh_f.MS1.Text
-				If InStr(1, LCase(sh_f.MS1.Text), "ошибка") <= 0 Then
-					Label4.Text = Label4.Text & "Осадка = " & Format(Val(sh_f.MS1.Text), "0.0##") & Chr(13) & Chr(10)
+				sh_f.FoundationGrid.Row = kr4
+				Text10.Text = sh_f.FoundationGrid.Text
+				If InStr(1, LCase(sh_f.FoundationGrid.Text), "ошибка") <= 0 Then
+					Label4.Text = Label4.Text & "Осадка = " & Format(Val(sh_f.FoundationGrid.Text), "0.0##") & Chr(13) & Chr(10)
 					Label4.Text = Label4.Text & "Отн.разн.осадок = " & Format(Math.Abs(Val(Text9.Text) - Val(Text10.Text)) / Val(Text5.Text), "0.0##########") & Chr(13) & Chr(10)
 				Else
 					Label4.Text = Label4.Text & "Осадка = ОШИБКА !" & Chr(13) & Chr(10)
 				End If
 			End If
-			sh_f.MS1.Row = i_tm1
+			sh_f.FoundationGrid.Row = i_tm1
 			' Only one recalculation per showing; Activated enables the button again.
 			Command1.Enabled = False
 		End If
@@ -167,21 +167,21 @@ Friend Class osad_vyravn
 		Label1.Text = Label1.Text & "A = " & VB6.Format(f(kr1, 14), "0.0##") & " | B = " & VB6.Format(f(kr1, 13), "0.0##") & Chr(13) & Chr(10)
 		Label2.Text = Label2.Text & "A = " & VB6.Format(f(kr3, 14), "0.0##") & " | B = " & VB6.Format(f(kr3, 13), "0.0##") & Chr(13) & Chr(10)
 		' Grid row and column are moved to read settlements; the row is put back afterwards.
-		ye1 = sh_f.MS1.Row
-		sh_f.MS1.Row = kr2
-		sh_f.MS1.Col = 4
-		Label1.Text = Label1.Text & "Осадка = " & VB6.Format(Val(sh_f.MS1.Text), "0.0##") & Chr(13) & Chr(10)
-		ZZZ = sh_f.MS1.Text
+		ye1 = sh_f.FoundationGrid.Row
+		sh_f.FoundationGrid.Row = kr2
+		sh_f.FoundationGrid.Col = 4
+		Label1.Text = Label1.Text & "Осадка = " & VB6.Format(Val(sh_f.FoundationGrid.Text), "0.0##") & Chr(13) & Chr(10)
+		ZZZ = sh_f.FoundationGrid.Text
 		Text9.Text = ZZZ
-		sh_f.MS1.Row = kr4
-		Label2.Text = Label2.Text & "Осадка = " & VB6.Format(Val(sh_f.MS1.Text), "0.0##") & Chr(13) & Chr(10)
-		If Val(ZZZ) > Val(sh_f.MS1.Text) Then
+		sh_f.FoundationGrid.Row = kr4
+		Label2.Text = Label2.Text & "Осадка = " & VB6.Format(Val(sh_f.FoundationGrid.Text), "0.0##") & Chr(13) & Chr(10)
+		If Val(ZZZ) > Val(sh_f.FoundationGrid.Text) Then
 			i_tyt = 1
 		Else
 			i_tyt = 2
 		End If
-		Text10.Text = sh_f.MS1.Text
-		sh_f.MS1.Row = ye1
+		Text10.Text = sh_f.FoundationGrid.Text
+		sh_f.FoundationGrid.Row = ye1
 		Label1.Text = Label1.Text & "Отн.разн.осадок = " & VB6.Format(Val(Text7.Text), "0.0##########") & Chr(13) & Chr(10)
 		Label2.Text = Label2.Text & "Отн.разн.осадок = " & VB6.Format(Val(Text7.Text), "0.0##########") & Chr(13) & Chr(10)
 		

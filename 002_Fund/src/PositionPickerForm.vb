@@ -24,21 +24,21 @@ Friend Class PositionPickerForm
     Private Sub PositionPickerForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         PositionGrid.Rows = 1 : Dim i As Short
         ' The loop moves the cursor of sh_f.MS1, so its row is restored afterwards.
-        Dim k As Short = My.Forms.sh_f.MS1.Row
+        Dim k As Short = My.Forms.sh_f.FoundationGrid.Row
 
-        My.Forms.sh_f.MS1.Col = 0
-        For i = 1 To My.Forms.sh_f.MS1.Rows - 1
-            My.Forms.sh_f.MS1.Row = i
-            If s_ss1 = My.Forms.sh_f.MS1.Text Then
+        My.Forms.sh_f.FoundationGrid.Col = 0
+        For i = 1 To My.Forms.sh_f.FoundationGrid.Rows - 1
+            My.Forms.sh_f.FoundationGrid.Row = i
+            If s_ss1 = My.Forms.sh_f.FoundationGrid.Text Then
                 PositionGrid.Rows = PositionGrid.Rows + 1 : PositionGrid.Row = PositionGrid.Rows - 1 : Dim j As Short
                 For j = 0 To 3
-                    My.Forms.sh_f.MS1.Col = j : PositionGrid.Col = j : PositionGrid.Text = My.Forms.sh_f.MS1.Text
+                    My.Forms.sh_f.FoundationGrid.Col = j : PositionGrid.Col = j : PositionGrid.Text = My.Forms.sh_f.FoundationGrid.Text
                 Next j
                 ' Column 0 must be current again before the next row is compared.
-                My.Forms.sh_f.MS1.Col = 0
+                My.Forms.sh_f.FoundationGrid.Col = 0
             End If
         Next i
-        My.Forms.sh_f.MS1.Row = k : PositionGrid.Row = 0
+        My.Forms.sh_f.FoundationGrid.Row = k : PositionGrid.Row = 0
         ' With one match or none, ivibor is set to 1 and the form is hidden; Activated then closes
         ' it.
         If PositionGrid.Rows <= 2 Then ivibor = 1 : My.Forms.Fund.Enabled = True : Me.Visible = False

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class SoilUnitWeightForm
+Partial Class vzv
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
         MyBase.New()
@@ -44,7 +44,7 @@ Partial Class SoilUnitWeightForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SoilUnitWeightForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(vzv))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Text10 = New System.Windows.Forms.TextBox()
         Me.txtKey = New System.Windows.Forms.TextBox()

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports Microsoft.VisualBasic.Compatibility
-Friend Class SoilUnitWeightForm
+Friend Class vzv
 	Inherits System.Windows.Forms.Form
 	''' <summary>
 	''' Last weighted average computed; Command1 copies it out, and it is only complete when

@@ -1,7 +1,7 @@
 Imports System.Math
 Imports Microsoft.VisualBasic.Compatibility
 
-Partial Friend Class StiffnessForm
+Partial Friend Class jest
 	Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' True only after Load, so the Checked values set in InitializeComponent do not trigger the
@@ -622,38 +622,38 @@ Partial Friend Class StiffnessForm
             If Option7.Checked Or Option8.Checked Then
                 osi1 = ""
                 osi2 = ""
-                For i = 1 To sh_f.MS1.Rows - 1
-                    sh_f.MS1.Col = 0
-                    sh_f.MS1.Row = i
-                    If sh_f.MS1.Text = str0 Then
-                        sh_f.MS1.Col = 4
+                For i = 1 To sh_f.FoundationGrid.Rows - 1
+                    sh_f.FoundationGrid.Col = 0
+                    sh_f.FoundationGrid.Row = i
+                    If sh_f.FoundationGrid.Text = str0 Then
+                        sh_f.FoundationGrid.Col = 4
                         ' Applies only in grouped maximum-load mode. There, grid column 4 replaces
                         ' the settlement and the vertical stiffness is recomputed from it. A zero
                         ' in column 4 zeroes both.
-                        If Val(sh_f.MS1.Text) <> 0 And Not flag And Option3.Checked Then
-                            llx = Math.Abs((vneo0 + lx0) / Val(sh_f.MS1.Text) * 1000)
-                            pr = Val(sh_f.MS1.Text)
+                        If Val(sh_f.FoundationGrid.Text) <> 0 And Not flag And Option3.Checked Then
+                            llx = Math.Abs((vneo0 + lx0) / Val(sh_f.FoundationGrid.Text) * 1000)
+                            pr = Val(sh_f.FoundationGrid.Text)
                         End If
-                        If Val(sh_f.MS1.Text) = 0 And Not flag And Option3.Checked Then
+                        If Val(sh_f.FoundationGrid.Text) = 0 And Not flag And Option3.Checked Then
                             llx = 0
                             pr = 0
                         End If
-                        sh_f.MS1.Col = 1
+                        sh_f.FoundationGrid.Col = 1
                         ' A base-point index past the grid stops the report at this mark. 8585
                         ' still closes the file and opens what was written.
-                        If Val(sh_f.MS1.Text) > sh_bt.MS1.Rows - 1 Then
+                        If Val(sh_f.FoundationGrid.Text) > sh_bt.MS1.Rows - 1 Then
                             MsgBox("Для марки ошибка задания базовой точки на схеме.", 16, "Жесткости")
                             GoTo 8585
                         End If
-                        sh_bt.MS1.Row = Val(sh_f.MS1.Text)
+                        sh_bt.MS1.Row = Val(sh_f.FoundationGrid.Text)
                         sh_bt.MS1.Col = 1
                         xmin = Val(sh_bt.MS1.Text)
                         sh_bt.MS1.Col = 2
                         ymin = Val(sh_bt.MS1.Text)
-                        sh_f.MS1.Col = 2
-                        xmin = xmin + Val(sh_f.MS1.Text)
-                        sh_f.MS1.Col = 3
-                        ymin = ymin + Val(sh_f.MS1.Text)
+                        sh_f.FoundationGrid.Col = 2
+                        xmin = xmin + Val(sh_f.FoundationGrid.Text)
+                        sh_f.FoundationGrid.Col = 3
+                        ymin = ymin + Val(sh_f.FoundationGrid.Text)
                         ' The footprint is centred on the base point plus the offsets, with width
                         ' and length from columns 14 and 13 of the group's first row, scaled by
                         ' 1000. A centre of 5000 with sk = 2 spans 4000 to 6000.

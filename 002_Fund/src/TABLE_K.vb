@@ -319,25 +319,25 @@ nxt_m:
             x = Val(NodeGrid.Item(1, i).Value.ToString) * koef - corx_public + corx
             y = Val(NodeGrid.Item(2, i).Value.ToString) * koef - cory_public + cory
 
-            For k = 1 To sh_f.MS1.Rows - 1
-                sh_f.MS1.Col = 1
-                sh_f.MS1.Row = k
+            For k = 1 To sh_f.FoundationGrid.Rows - 1
+                sh_f.FoundationGrid.Col = 1
+                sh_f.FoundationGrid.Row = k
                 ' A schema row counts as placed only when column 1 holds a positive base point
                 ' row. Its position is that base point plus the offsets in columns 2 and 3.
-                If Val(sh_f.MS1.Text) > 0 Then
+                If Val(sh_f.FoundationGrid.Text) > 0 Then
                     sh_bt.MS1.Col = 1
-                    sh_bt.MS1.Row = Val(sh_f.MS1.Text)
-                    sh_f.MS1.Col = 2
-                    j2 = Val(sh_bt.MS1.Text) + Val(sh_f.MS1.Text)
+                    sh_bt.MS1.Row = Val(sh_f.FoundationGrid.Text)
+                    sh_f.FoundationGrid.Col = 2
+                    j2 = Val(sh_bt.MS1.Text) + Val(sh_f.FoundationGrid.Text)
                     sh_bt.MS1.Col = 2
-                    sh_f.MS1.Col = 3
-                    j3 = Val(sh_bt.MS1.Text) + Val(sh_f.MS1.Text)
+                    sh_f.FoundationGrid.Col = 3
+                    j3 = Val(sh_bt.MS1.Text) + Val(sh_f.FoundationGrid.Text)
                     ' x, y, j2 and j3 are Integer, so positions match only when they agree to the
                     ' whole millimetre after rounding.
                     If x = j2 And y = j3 Then
-                        sh_f.MS1.Col = 0
+                        sh_f.FoundationGrid.Col = 0
                         ik(i) = 0
-                        NodeGrid.Item(5, i).Value = sh_f.MS1.Text
+                        NodeGrid.Item(5, i).Value = sh_f.FoundationGrid.Text
 
                         ' PaleGreen means the name match and the position match are the same mark;
                         ' Coral means they differ. A position match with no name match leaves
@@ -355,11 +355,11 @@ nxt_m:
                             End If
                         End If
 
-                        sh_f.MS1.Col = 0
-                        s = sh_f.MS1.Text
-                        If k < sh_f.MS1.Rows - 1 Then
-                            sh_f.MS1.Row = k + 1
-                            s1 = sh_f.MS1.Text
+                        sh_f.FoundationGrid.Col = 0
+                        s = sh_f.FoundationGrid.Text
+                        If k < sh_f.FoundationGrid.Rows - 1 Then
+                            sh_f.FoundationGrid.Row = k + 1
+                            s1 = sh_f.FoundationGrid.Text
                         Else
                             s1 = ""
                         End If
@@ -373,8 +373,8 @@ nxt_m:
                         If k = 1 Then
                             GoTo nxt_u
                         End If
-                        sh_f.MS1.Row = k - 1
-                        s1 = sh_f.MS1.Text
+                        sh_f.FoundationGrid.Row = k - 1
+                        s1 = sh_f.FoundationGrid.Text
                         If s = s1 Then
                             ik(i) = 1
                         End If
@@ -395,7 +395,7 @@ nxt_u:
         End If
 
         If j >= 0 Then
-            sh_f.MS1.Row = j
+            sh_f.FoundationGrid.Row = j
         End If
 
 nxt_soob:
@@ -646,16 +646,16 @@ nxt_k:
                     s = NodeGrid.Item(4, i).Value.ToString
                 End If
                 k = sh_bt.MS1.Row
-                x1 = sh_f.MS1.Row
+                x1 = sh_f.FoundationGrid.Row
                 j2 = 0
                 j = 0
-                For j1 = 1 To sh_f.MS1.Rows - 1
-                    sh_f.MS1.Col = 0
-                    sh_f.MS1.Row = j1
-                    If s = sh_f.MS1.Text Then
+                For j1 = 1 To sh_f.FoundationGrid.Rows - 1
+                    sh_f.FoundationGrid.Col = 0
+                    sh_f.FoundationGrid.Row = j1
+                    If s = sh_f.FoundationGrid.Text Then
                         j2 += 1
-                        sh_f.MS1.Col = 1
-                        If Val(sh_f.MS1.Text) <> 0 Then j = 1
+                        sh_f.FoundationGrid.Col = 1
+                        If Val(sh_f.FoundationGrid.Text) <> 0 Then j = 1
                     End If
                     If j = 1 Then
                         NodeGrid.Item(8, i).Value = "марка " & s & " уже размещена на схеме"
@@ -674,7 +674,7 @@ nxt_k:
                 Next
                 ' Both grids' current rows are restored because the search above moves them.
                 If k >= 0 Then sh_bt.MS1.Row = k
-                If x1 >= 0 Then sh_f.MS1.Row = x1
+                If x1 >= 0 Then sh_f.FoundationGrid.Row = x1
             End If
 
 nxt_i:

@@ -150,8 +150,8 @@ edi:
     Private Sub sh_skv_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Dim co, i, ii, rw, Row, col, cl As Short
         WellGrid.Visible = False
-        i = skvaj.MS3.Row
-        col = skvaj.MS3.Col
+        i = skvaj.BoreholeGrid.Row
+        col = skvaj.BoreholeGrid.Col
 
 
         rw = WellGrid.Row
@@ -169,13 +169,13 @@ edi:
         WellGrid.Rows = 1
         ' skvaj.MS3 has one trailing row beyond its data, so WellGrid gets one row fewer and the
         ' loop stops at Rows - 2.
-        WellGrid.Rows = skvaj.MS3.Rows - 1
-        skvaj.MS3.Col = 0
-        For ii = 1 To skvaj.MS3.Rows - 2
+        WellGrid.Rows = skvaj.BoreholeGrid.Rows - 1
+        skvaj.BoreholeGrid.Col = 0
+        For ii = 1 To skvaj.BoreholeGrid.Rows - 2
             WellGrid.Row = ii
-            skvaj.MS3.Row = ii
+            skvaj.BoreholeGrid.Row = ii
             WellGrid.Col = 0
-            WellGrid.Text = skvaj.MS3.Text
+            WellGrid.Text = skvaj.BoreholeGrid.Text
             For Row = 1 To BufferGrid.Rows - 1
                 BufferGrid.Row = Row
                 BufferGrid.Col = 0
@@ -196,8 +196,8 @@ ed:
         Next ii
 
 
-        skvaj.MS3.Row = i
-        skvaj.MS3.Col = col
+        skvaj.BoreholeGrid.Row = i
+        skvaj.BoreholeGrid.Col = col
         If WellGrid.Rows > 1 Then
             If WellGrid.Rows >= rw + 1 Then WellGrid.Row = rw
             WellGrid.Col = cl
@@ -304,7 +304,7 @@ m1:
 
         a = My.Computer.Clipboard.GetText
 
-        If Strings.Left(a, 10) = "Zenmetro^v01_" Then
+        If Strings.Left(a, 13) = "Zenmetro^v01_" Then
             er = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Вставка таблицы")
             If er = 7 Then Exit Sub
         Else
@@ -314,7 +314,7 @@ m1:
 
         ' Fields are read one character at a time up to each '~', filling five columns per row. No
         ' rows are added, so the table must already have as many rows as the pasted data.
-        a = Strings.Right(a, Len(a) - 10)
+        a = Strings.Right(a, Len(a) - 13)
         z = ""
         ElevationGrid.Col = 0
         ElevationGrid.Row = 1
@@ -383,7 +383,7 @@ m1:
         Dim er As Short
         Dim n1, a1, n2, a2 As String
         a = My.Computer.Clipboard.GetText
-        If Strings.Left(a, 20) = "Zenmetro^007_15_03_2026" Then
+        If Strings.Left(a, 23) = "Zenmetro^007_15_03_2026" Then
             er = MsgBox("Будут заменены базовые точки и координаты у скважин из буфера обмена. Вставить таблицу из буфера обмена ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Вставка таблицы")
             If er = 7 Then Exit Sub
         Else
@@ -391,7 +391,7 @@ m1:
             Exit Sub
         End If
         WellGrid.Visible = False
-        a = Strings.Right(a, Len(a) - 20)
+        a = Strings.Right(a, Len(a) - 23)
         z = ""
         ar = WellGrid.Row
         y = 0

@@ -36,26 +36,26 @@ Public Class plan_skv
         Dim kstr_f, kstr_bt, kstr_skv As Short
         ' ob_tab moves the shared row cursors of three grids, so their rows are saved here and
         ' restored at the end if still in range.
-        kstr_f = sh_f.MS1.Row
-        kstr_skv = WellsForm.MS1.Row
+        kstr_f = sh_f.FoundationGrid.Row
+        kstr_skv = WellsForm.WellGrid.Row
         kstr_bt = sh_bt.MS1.Row
         ' This holds off CellClick while the grid is being filled.
         b_jd = True
         ' Row 0 of sh_f.MS1 is a header, so grid row i-1 shows sh_f row i.
-        FoundationsGrid.RowCount = sh_f.MS1.Rows - 1
-        For i = 1 To sh_f.MS1.Rows - 1
+        FoundationsGrid.RowCount = sh_f.FoundationGrid.Rows - 1
+        For i = 1 To sh_f.FoundationGrid.Rows - 1
             Dim k, jxcm, jycm As Integer
-            sh_f.MS1.Row = i
-            sh_f.MS1.Col = 0
-            FoundationsGrid(0, i - 1).Value = sh_f.MS1.Text
-            sh_f.MS1.Col = 1
+            sh_f.FoundationGrid.Row = i
+            sh_f.FoundationGrid.Col = 0
+            FoundationsGrid(0, i - 1).Value = sh_f.FoundationGrid.Text
+            sh_f.FoundationGrid.Col = 1
             ' Column 1 holds the row number of the point in sh_bt. Zero means the foundation has
             ' no point on the plan.
-            If Val(sh_f.MS1.Text) = 0 Then
+            If Val(sh_f.FoundationGrid.Text) = 0 Then
                 FoundationsGrid(1, i - 1).Value = "не отображается на схеме"
                 FoundationsGrid(2, i - 1).ReadOnly = True
             Else
-                sh_bt.MS1.Row = Val(sh_f.MS1.Text)         'определяю координаты центра подошвы
+                sh_bt.MS1.Row = Val(sh_f.FoundationGrid.Text)         'определяю координаты центра подошвы
                 sh_bt.MS1.Col = 1
                 lxc = Val(sh_bt.MS1.Text)
                 sh_bt.MS1.Col = 2
@@ -67,10 +67,10 @@ Public Class plan_skv
                     na_L = Val(sh_bt.MS1.Text)      'угол поворота намеченного фундамента
                 End If
                 If k2 = 1 Then
-                    sh_f.MS1.Col = 2
-                    jxcm = Val(sh_f.MS1.Text)
-                    sh_f.MS1.Col = 3
-                    jycm = Val(sh_f.MS1.Text)
+                    sh_f.FoundationGrid.Col = 2
+                    jxcm = Val(sh_f.FoundationGrid.Text)
+                    sh_f.FoundationGrid.Col = 3
+                    jycm = Val(sh_f.FoundationGrid.Text)
                     iparr(0).X = jxcm + lxc
                     iparr(0).Y = jycm + lyc
                     kbugp = 4                              'опции ротации фигур
@@ -81,25 +81,25 @@ Public Class plan_skv
                     jxcm = iparr(0).X
                     jycm = iparr(0).Y
                 Else
-                    sh_f.MS1.Col = 2
-                    jxcm = lxc + Val(sh_f.MS1.Text)
-                    sh_f.MS1.Col = 3
-                    jycm = lyc + Val(sh_f.MS1.Text)          'координаты центра подошвы фундамента
+                    sh_f.FoundationGrid.Col = 2
+                    jxcm = lxc + Val(sh_f.FoundationGrid.Text)
+                    sh_f.FoundationGrid.Col = 3
+                    jycm = lyc + Val(sh_f.FoundationGrid.Text)          'координаты центра подошвы фундамента
                 End If
                 Dim z_skv As String = ""
-                For j = 1 To WellsForm.MS1.Rows - 1                'в цикле перебираю все скважины
+                For j = 1 To WellsForm.WellGrid.Rows - 1                'в цикле перебираю все скважины
                     Dim jxk, jyk, jrr As Integer
-                    WellsForm.MS1.Row = j       'иду по скважинам
-                    WellsForm.MS1.Col = 1
-                    sh_bt.MS1.Row = Val(WellsForm.MS1.Text)      'номер точки
+                    WellsForm.WellGrid.Row = j       'иду по скважинам
+                    WellsForm.WellGrid.Col = 1
+                    sh_bt.MS1.Row = Val(WellsForm.WellGrid.Text)      'номер точки
                     sh_bt.MS1.Col = 1
                     jxk = Val(sh_bt.MS1.Text)
                     sh_bt.MS1.Col = 2
                     jyk = Val(sh_bt.MS1.Text)
-                    WellsForm.MS1.Col = 2      'корректировка
-                    jxk = jxk + Val(WellsForm.MS1.Text)
-                    WellsForm.MS1.Col = 3
-                    jyk = jyk + Val(WellsForm.MS1.Text)
+                    WellsForm.WellGrid.Col = 2      'корректировка
+                    jxk = jxk + Val(WellsForm.WellGrid.Text)
+                    WellsForm.WellGrid.Col = 3
+                    jyk = jyk + Val(WellsForm.WellGrid.Text)
                     ' The distance is computed as a Double and rounded when stored in an Integer.
                     ' For example, dx = 3 and dy = 4 give 5, and 2.5 rounds to 2 (banker's
                     ' rounding).
@@ -112,8 +112,8 @@ Public Class plan_skv
                         ' Val reads only a leading number with a dot decimal separator. Empty or
                         ' non-numeric text gives 0, so only a well at rounded distance 0 counts.
                         If k <= Val(Me.TextBox1.Text) Then
-                            WellsForm.MS1.Col = 0
-                            z_skv = WellsForm.MS1.Text
+                            WellsForm.WellGrid.Col = 0
+                            z_skv = WellsForm.WellGrid.Text
                         End If
                     End If
                 Next
@@ -138,8 +138,8 @@ Public Class plan_skv
             End If
             FoundationsGrid(1, i - 1).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         Next
-        If kstr_f > 0 And kstr_f <= sh_f.MS1.Rows - 1 Then sh_f.MS1.Row = kstr_f
-        If kstr_skv > 0 And kstr_skv <= WellsForm.MS1.Rows - 1 Then WellsForm.MS1.Row = kstr_skv
+        If kstr_f > 0 And kstr_f <= sh_f.FoundationGrid.Rows - 1 Then sh_f.FoundationGrid.Row = kstr_f
+        If kstr_skv > 0 And kstr_skv <= WellsForm.WellGrid.Rows - 1 Then WellsForm.WellGrid.Row = kstr_skv
         If kstr_bt > 0 And kstr_bt <= sh_bt.MS1.Rows - 2 Then sh_bt.MS1.Row = kstr_bt
         b_jd = False
     End Sub

@@ -459,11 +459,11 @@ Partial Public Class promerz
                 TextBox5.Enabled = False
                 ' Two rows or fewer count as no boreholes. Button1_Click also refuses the last
                 ' row, so boreholes are rows 1 to Rows - 2.
-                If skvaj.MS3.Rows <= 2 Then
+                If skvaj.BoreholeGrid.Rows <= 2 Then
                     ResultBox.Text = "Не заданы скважины"
                     Exit Sub
                 End If
-                If skvaj.MS3.Row < 1 Then
+                If skvaj.BoreholeGrid.Row < 1 Then
                     ResultBox.Text = "Выберите скважину"
                     Exit Sub
                 End If
@@ -483,15 +483,15 @@ Partial Public Class promerz
             ' material above the mouth is asked for.
             dvz = Val(TextBox1.Text) + Val(skvaj.Text1.Text)
             ' Leaves MS3.Col at 1. Button1_Click sets the column it needs before each read.
-            skvaj.MS3.Col = 1
-            cd = Val(skvaj.MS3.Text)
+            skvaj.BoreholeGrid.Col = 1
+            cd = Val(skvaj.BoreholeGrid.Text)
             If RadioButton3.Checked = True Then
                 CheckBox1.Enabled = True
-                If skvaj.MS3.Rows <= 2 Then
+                If skvaj.BoreholeGrid.Rows <= 2 Then
                     ResultBox.Text = "Не заданы скважины"
                     Exit Sub
                 End If
-                If skvaj.MS3.Row < 1 Then
+                If skvaj.BoreholeGrid.Row < 1 Then
                     ResultBox.Text = "Выберите скважину"
                     Exit Sub
                 End If
@@ -549,12 +549,12 @@ Partial Public Class promerz
         s = s & "Исходные данные:" & cret
         '  Отметка поверхности
         dvz = CSng(Val(TextBox1.Text))
-        skvaj.MS3.Col = 2
+        skvaj.BoreholeGrid.Col = 2
         ' Groundwater level (h_izm) and mouth level (hsk) come from the selected MS3 row, made
         ' relative by subtracting skvaj.Text1.
-        h_izm = CSng(Val(skvaj.MS3.Text) - Val(skvaj.Text1.Text))
-        skvaj.MS3.Col = 1
-        hsk = CSng(Val(skvaj.MS3.Text) - Val(skvaj.Text1.Text))
+        h_izm = CSng(Val(skvaj.BoreholeGrid.Text) - Val(skvaj.Text1.Text))
+        skvaj.BoreholeGrid.Col = 1
+        hsk = CSng(Val(skvaj.BoreholeGrid.Text) - Val(skvaj.Text1.Text))
         If RadioButton1.Checked = True Then
             grz = Format(hsk, "0.00#")
             ' In mouth mode the surface is the mouth itself, so no backfill layer goes above it.
@@ -565,16 +565,16 @@ Partial Public Class promerz
         s = s & "Отметка поверхности Lg = " & grz & "м" & cret
         '  Скважина
         If RadioButton3.Checked = True Then
-            If skvaj.MS3.Rows <= 2 Then
+            If skvaj.BoreholeGrid.Rows <= 2 Then
                 ResultBox.Text = "Не заданы скважины"
                 Exit Sub
             End If
-            If skvaj.MS3.Row < 1 Or skvaj.MS3.Row = skvaj.MS3.Rows - 1 Then
+            If skvaj.BoreholeGrid.Row < 1 Or skvaj.BoreholeGrid.Row = skvaj.BoreholeGrid.Rows - 1 Then
                 ResultBox.Text = "Выберите скважину"
                 Exit Sub
             End If
-            skvaj.MS3.Col = 0
-            grz = skvaj.MS3.Text
+            skvaj.BoreholeGrid.Col = 0
+            grz = skvaj.BoreholeGrid.Text
             s = s & "Расчет выполняем по скважине " & grz & cret
             s = s & "Отметка устья скважины Ls = " & Format(hsk, "0.00#") & "м" & cret
             If RadioButton1.Checked = False And dvz > hsk Then
@@ -652,22 +652,22 @@ Partial Public Class promerz
             ' dropped and the second kept as 1.3 m.
             slh = hsk - dvz
             '  Цикл по слоям в скважине
-            For ng = 1 To lskv(skvaj.MS3.Row, 1)
+            For ng = 1 To lskv(skvaj.BoreholeGrid.Row, 1)
                 If RadioButton2.Checked = True And slh > 0 Then
                     '  Проверяем чтобы слой был полностью ниже зданий
-                    If slh > (lskv(skvaj.MS3.Row, 31 + ng) / 1000) Then
-                        slh = slh - (lskv(skvaj.MS3.Row, 31 + ng) / 1000)
+                    If slh > (lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000) Then
+                        slh = slh - (lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000)
                         Continue For
                     End If
                 End If
                 ' lskv(row, 1) is the layer count. Layer ng's ms1 row sits at column 1 + ng and
                 ' its thickness in mm at 31 + ng, so the two ranges stay apart only up to 30
                 ' layers.
-                gsk(slsk, 0) = lskv(skvaj.MS3.Row, 31 + ng) / 1000
-                ngsk(slsk, 0) = lskv(skvaj.MS3.Row, 1 + ng)
-                skvaj.ms1.Row = lskv(skvaj.MS3.Row, 1 + ng)
-                skvaj.ms1.Col = 9
-                ngsk(slsk, 1) = Val(skvaj.ms1.Text)
+                gsk(slsk, 0) = lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000
+                ngsk(slsk, 0) = lskv(skvaj.BoreholeGrid.Row, 1 + ng)
+                skvaj.DetailGrid1.Row = lskv(skvaj.BoreholeGrid.Row, 1 + ng)
+                skvaj.DetailGrid1.Col = 9
+                ngsk(slsk, 1) = Val(skvaj.DetailGrid1.Text)
                 If RadioButton2.Checked = True And slh > 0 Then
                     gsk(slsk, 0) = gsk(slsk, 0) - slh
                     slh = 0
@@ -718,19 +718,19 @@ Partial Public Class promerz
             If RadioButton3.Checked Then
                 slh = hsk - shk2
                 '  Цикл по слоям в скважине
-                For ng = 1 To lskv(skvaj.MS3.Row, 1)
+                For ng = 1 To lskv(skvaj.BoreholeGrid.Row, 1)
                     If slh > 0 Then
                         '  Проверяем чтобы слой был полностью ниже пола подвала
-                        If slh > (lskv(skvaj.MS3.Row, 31 + ng) / 1000) Then
-                            slh = slh - (lskv(skvaj.MS3.Row, 31 + ng) / 1000)
+                        If slh > (lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000) Then
+                            slh = slh - (lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000)
                             Continue For
                         End If
                     End If
-                    gsk2(slsk2, 0) = lskv(skvaj.MS3.Row, 31 + ng) / 1000
-                    nsk2(slsk2, 0) = lskv(skvaj.MS3.Row, 1 + ng)
-                    skvaj.ms1.Row = lskv(skvaj.MS3.Row, 1 + ng)
-                    skvaj.ms1.Col = 9
-                    nsk2(slsk2, 1) = Val(skvaj.ms1.Text)
+                    gsk2(slsk2, 0) = lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000
+                    nsk2(slsk2, 0) = lskv(skvaj.BoreholeGrid.Row, 1 + ng)
+                    skvaj.DetailGrid1.Row = lskv(skvaj.BoreholeGrid.Row, 1 + ng)
+                    skvaj.DetailGrid1.Col = 9
+                    nsk2(slsk2, 1) = Val(skvaj.DetailGrid1.Text)
                     If slh > 0 Then
                         gsk2(slsk2, 0) = gsk2(slsk2, 0) - slh
                         slh = 0
@@ -767,7 +767,7 @@ Partial Public Class promerz
             slsk = slsk + 1
         End If
         ' ms1 column 1 holds the layer name read in the listing below.
-        skvaj.ms1.Col = 1
+        skvaj.DetailGrid1.Col = 1
         '  Состав грунтовых слоев
         s = s & "Состав грунтовых слоев, начиная от поверхности: " & cret
         For ng = 1 To slsk
@@ -784,8 +784,8 @@ Partial Public Class promerz
                 If ng > 1 Then
                     s = s & "------------------------" & cret
                 End If
-                skvaj.ms1.Row = ngsk(ng - 1, 0)
-                s = s & Str(ng) & ": " & skvaj.ms1.Text & " ( d0 = " & Format(gsk(ng - 1, 1), "0.00") & "; hслоя = " & Format(gsk(ng - 1, 0), "0.00#") & "м )" & cret
+                skvaj.DetailGrid1.Row = ngsk(ng - 1, 0)
+                s = s & Str(ng) & ": " & skvaj.DetailGrid1.Text & " ( d0 = " & Format(gsk(ng - 1, 1), "0.00") & "; hслоя = " & Format(gsk(ng - 1, 0), "0.00#") & "м )" & cret
             End If
         Next ng
         s = s & cret
@@ -805,8 +805,8 @@ SloiKonec:
                     If ng > 1 Then
                         s = s & "------------------------" & cret
                     End If
-                    skvaj.ms1.Row = nsk2(ng - 1, 0)
-                    s = s & Str(ng) & ": " & skvaj.ms1.Text & " ( d0 = " & Format(gsk2(ng - 1, 1), "0.00") & "; hслоя = " & Format(gsk2(ng - 1, 0), "0.00#") & "м )" & cret
+                    skvaj.DetailGrid1.Row = nsk2(ng - 1, 0)
+                    s = s & Str(ng) & ": " & skvaj.DetailGrid1.Text & " ( d0 = " & Format(gsk2(ng - 1, 1), "0.00") & "; hслоя = " & Format(gsk2(ng - 1, 0), "0.00#") & "м )" & cret
                 End If
             Next ng
             s = s & cret
@@ -1141,16 +1141,16 @@ SloiKonec:
         ' soil.
         par0 = par0 + par1 + par2
         '  Определение перечня грунтовых слоев для ОФ
-        For ng = 1 To lskv(skvaj.MS3.Row, 1)
+        For ng = 1 To lskv(skvaj.BoreholeGrid.Row, 1)
             If par0 > 0 Then
-                If par0 > (lskv(skvaj.MS3.Row, 31 + ng) / 1000) Then
-                    par0 = par0 - (lskv(skvaj.MS3.Row, 31 + ng) / 1000)
+                If par0 > (lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000) Then
+                    par0 = par0 - (lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000)
                     Continue For
                 End If
             End If
             ' The first layer reaching past the skip is kept, cut by what remains of it.
-            gsk(slsk, 0) = lskv(skvaj.MS3.Row, 31 + ng) / 1000
-            ngsk(slsk, 0) = lskv(skvaj.MS3.Row, 1 + ng)
+            gsk(slsk, 0) = lskv(skvaj.BoreholeGrid.Row, 31 + ng) / 1000
+            ngsk(slsk, 0) = lskv(skvaj.BoreholeGrid.Row, 1 + ng)
             If par0 > 0 Then
                 gsk(slsk, 0) = gsk(slsk, 0) - par0
                 par0 = 0
@@ -1170,23 +1170,23 @@ SloiKonec:
                 s = s & Str(ng) & ": " & ComboBox2.Text & " ( hслоя = " & Format(gsk(ng - 1, 0), "0.00#") & "м )" & cret
             End If
             If ngsk(ng - 1, 0) > 0 Then
-                skvaj.ms1.Row = ngsk(ng - 1, 0)
+                skvaj.DetailGrid1.Row = ngsk(ng - 1, 0)
                 If ng > 1 Then
                     s = s & "------------------------" & cret
                 End If
-                skvaj.ms1.Col = 1
-                s = s & Str(ng) & ": " & skvaj.ms1.Text & " ( hслоя = " & Format(gsk(ng - 1, 0), "0.00#") & "м )" & cret
-                skvaj.ms1.Col = 9
+                skvaj.DetailGrid1.Col = 1
+                s = s & Str(ng) & ": " & skvaj.DetailGrid1.Text & " ( hслоя = " & Format(gsk(ng - 1, 0), "0.00#") & "м )" & cret
+                skvaj.DetailGrid1.Col = 9
                 ' The soil code, and for codes 5 and 9 the liquidity index from ms1 column 19, are
                 ' read here. The table 5.3 checks below depend on them.
-                ngsk(ng - 1, 1) = Val(skvaj.ms1.Text)
+                ngsk(ng - 1, 1) = Val(skvaj.DetailGrid1.Text)
                 If ngsk(ng - 1, 1) = 9 Then
-                    skvaj.ms1.Col = 19
-                    ngrnastr(ng - 1) = Val(skvaj.ms1.Text)
+                    skvaj.DetailGrid1.Col = 19
+                    ngrnastr(ng - 1) = Val(skvaj.DetailGrid1.Text)
                 End If
                 If ngsk(ng - 1, 1) = 5 Then
-                    skvaj.ms1.Col = 19
-                    ngrnastr(ng - 1) = Val(skvaj.ms1.Text)
+                    skvaj.DetailGrid1.Col = 19
+                    ngrnastr(ng - 1) = Val(skvaj.DetailGrid1.Text)
                 End If
                 ' Code 8 as the first layer under the base ends the report at this point.
                 If ngsk(ng - 1, 1) = 8 And ng = 1 Then
@@ -1508,29 +1508,29 @@ Itog:
         Dim scol, srow As Short
         Dim cd As Single
         Dim dr As String
-        scol = skvaj.MS4.Col
-        srow = skvaj.MS4.Row
+        scol = skvaj.DetailGrid4.Col
+        srow = skvaj.DetailGrid4.Row
         If ComboBox4.SelectedIndex >= 0 Then
-            skvaj.MS4.Row = ComboBox4.SelectedIndex + 1
-            skvaj.MS4.Col = 3
-            dr = skvaj.MS4.Text
+            skvaj.DetailGrid4.Row = ComboBox4.SelectedIndex + 1
+            skvaj.DetailGrid4.Col = 3
+            dr = skvaj.DetailGrid4.Text
             dr = Replace(dr, ",", ".")
             cd = CDbl(Val(dr))
-            skvaj.MS4.Col = 1
-            dr = skvaj.MS4.Text
+            skvaj.DetailGrid4.Col = 1
+            dr = skvaj.DetailGrid4.Text
             dr = Replace(dr, ",", ".")
             cd = cd - Val(dr)
             n_otm_pod = cd
-            skvaj.MS4.Col = 2
-            dr = skvaj.MS4.Text
+            skvaj.DetailGrid4.Col = 2
+            dr = skvaj.DetailGrid4.Text
             ' The base subtracts the part after "/" in column 2, or the whole text when there is
             ' no "/". The surface adds Val of the whole text, which stops at "/". Example: columns
             ' 3 and 1 of 0.0 and 1.5 with "0.3/0.1" give base -1.6 and surface -1.2.
             dr = Strings.Right(dr, Len(dr) - InStr(dr, "/"))
             dr = Replace(dr, ",", ".")
             n_otm_pod = n_otm_pod - Val(dr)
-            skvaj.MS4.Col = 2
-            dr = skvaj.MS4.Text
+            skvaj.DetailGrid4.Col = 2
+            dr = skvaj.DetailGrid4.Text
             dr = Replace(dr, ",", ".")
             cd = cd + Val(dr)
             ' Setting TextBox1 runs TextBox1_TextChanged and so check_1. KeyPress does not fire,
@@ -1543,10 +1543,10 @@ Itog:
             While b_skv
                 System.Windows.Forms.Application.DoEvents()
             End While
-            BoreholeImage.Image = skvaj.P1.Image
+            BoreholeImage.Image = skvaj.HeaderPicture.Image
         End If
         ' Restores the saved cell only if it is still in range.
-        If srow > 0 And srow <= skvaj.MS4.Rows - 1 Then skvaj.MS4.Row = srow
-        If scol > 0 And scol <= skvaj.MS4.Cols - 1 Then skvaj.MS4.Col = scol
+        If srow > 0 And srow <= skvaj.DetailGrid4.Rows - 1 Then skvaj.DetailGrid4.Row = srow
+        If scol > 0 And scol <= skvaj.DetailGrid4.Cols - 1 Then skvaj.DetailGrid4.Col = scol
     End Sub
 End Class

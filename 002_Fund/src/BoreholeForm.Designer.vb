@@ -1,0 +1,513 @@
+' Конструктор формы skvaj (BoreholeForm): элементы, объявленные в файлах BoreholeForm*.vb.
+Partial Friend Class skvaj
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.components = New System.ComponentModel.Container()
+		Me.ContentFrame = New System.Windows.Forms.GroupBox()
+		Me.Frame1 = New System.Windows.Forms.GroupBox()
+		Me.Frame10 = New System.Windows.Forms.GroupBox()
+		Me.Frame13 = New System.Windows.Forms.GroupBox()
+		Me.Frame2 = New System.Windows.Forms.GroupBox()
+		Me.Frame3 = New System.Windows.Forms.GroupBox()
+		Me.Frame4 = New System.Windows.Forms.GroupBox()
+		Me.Frame5 = New System.Windows.Forms.GroupBox()
+		Me.Frame6 = New System.Windows.Forms.GroupBox()
+		Me.Frame7 = New System.Windows.Forms.GroupBox()
+		Me.Frame8 = New System.Windows.Forms.GroupBox()
+		Me.Label1 = New System.Windows.Forms.Label()
+		Me.Label10 = New System.Windows.Forms.Label()
+		Me.Label11 = New System.Windows.Forms.Label()
+		Me.Label12 = New System.Windows.Forms.Label()
+		Me.Label13 = New System.Windows.Forms.Label()
+		Me.Label14 = New System.Windows.Forms.Label()
+		Me.Label15 = New System.Windows.Forms.Label()
+		Me.Label16 = New System.Windows.Forms.Label()
+		Me.Label17 = New System.Windows.Forms.Label()
+		Me.Label18 = New System.Windows.Forms.Label()
+		Me.Label19 = New System.Windows.Forms.Label()
+		Me.Label2 = New System.Windows.Forms.Label()
+		Me.Label20 = New System.Windows.Forms.Label()
+		Me.Label21 = New System.Windows.Forms.Label()
+		Me.Label22 = New System.Windows.Forms.Label()
+		Me.Label23 = New System.Windows.Forms.Label()
+		Me.Label25 = New System.Windows.Forms.Label()
+		Me.Label3 = New System.Windows.Forms.Label()
+		Me.Label31 = New System.Windows.Forms.Label()
+		Me.Label4 = New System.Windows.Forms.Label()
+		Me.Label5 = New System.Windows.Forms.Label()
+		Me.Label6 = New System.Windows.Forms.Label()
+		Me.Label7 = New System.Windows.Forms.Label()
+		Me.Label8 = New System.Windows.Forms.Label()
+		Me.Label9 = New System.Windows.Forms.Label()
+		Me.Text1 = New System.Windows.Forms.TextBox()
+		Me.Text10 = New System.Windows.Forms.TextBox()
+		Me.Text2 = New System.Windows.Forms.TextBox()
+		Me.Text3 = New System.Windows.Forms.TextBox()
+		Me.Text4 = New System.Windows.Forms.TextBox()
+		Me.Text5 = New System.Windows.Forms.TextBox()
+		Me.Text6 = New System.Windows.Forms.TextBox()
+		Me.Text7 = New System.Windows.Forms.TextBox()
+		Me.Text8 = New System.Windows.Forms.TextBox()
+		Me.Text9 = New System.Windows.Forms.TextBox()
+		Me.Check1 = New System.Windows.Forms.CheckBox()
+		Me.Check2 = New System.Windows.Forms.CheckBox()
+		Me.Check4 = New System.Windows.Forms.CheckBox()
+		Me.Option1 = New System.Windows.Forms.RadioButton()
+		Me.Option2 = New System.Windows.Forms.RadioButton()
+		Me.Option3 = New System.Windows.Forms.RadioButton()
+		Me.Option5 = New System.Windows.Forms.RadioButton()
+		Me.Button1 = New System.Windows.Forms.Button()
+		Me.Command1 = New System.Windows.Forms.Button()
+		Me.Command10 = New System.Windows.Forms.Button()
+		Me.Command2 = New System.Windows.Forms.Button()
+		Me.Command3 = New System.Windows.Forms.Button()
+		Me.Command4 = New System.Windows.Forms.Button()
+		Me.Command6 = New System.Windows.Forms.Button()
+		Me.List1 = New System.Windows.Forms.ListBox()
+		Me.HeaderPicture = New System.Windows.Forms.PictureBox()
+		Me.Image1 = New System.Windows.Forms.PictureBox()
+		Me.Image2 = New System.Windows.Forms.PictureBox()
+		Me.Image3 = New System.Windows.Forms.PictureBox()
+		Me.Image4 = New System.Windows.Forms.PictureBox()
+		Me.Image5 = New System.Windows.Forms.PictureBox()
+		Me.Image6 = New System.Windows.Forms.PictureBox()
+		Me.Image7 = New System.Windows.Forms.PictureBox()
+		Me.Image8 = New System.Windows.Forms.PictureBox()
+		Me.Image9 = New System.Windows.Forms.PictureBox()
+		Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+		Me.PictureBox2 = New System.Windows.Forms.PictureBox()
+		Me.BackupGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.BackupGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.BaseGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.BaseGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.BoreholeDetailGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.BoreholeDetailGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.BoreholeGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.BoreholeGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.BoreholeLayerGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.BoreholeLayerGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.BoreholeSummaryGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.BoreholeSummaryGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.DetailGrid1 = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.DetailGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.DetailGrid4 = New AxMSFlexGridLib.AxMSFlexGrid()
+		CType(Me.DetailGrid4, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.ProgressIndicator = New AxComctlLib.AxProgressBar()
+		CType(Me.ProgressIndicator, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.Cdia1Color = New System.Windows.Forms.ColorDialog()
+		Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+		Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+		Me.SuspendLayout()
+		Me.ContentFrame.Location = New System.Drawing.Point(8, 8)
+		Me.ContentFrame.Name = "ContentFrame"
+		Me.ContentFrame.Size = New System.Drawing.Size(190, 24)
+		Me.ContentFrame.Text = "ContentFrame"
+		Me.Frame1.Location = New System.Drawing.Point(208, 8)
+		Me.Frame1.Name = "Frame1"
+		Me.Frame1.Size = New System.Drawing.Size(190, 24)
+		Me.Frame1.Text = "Frame1"
+		Me.Frame10.Location = New System.Drawing.Point(408, 8)
+		Me.Frame10.Name = "Frame10"
+		Me.Frame10.Size = New System.Drawing.Size(190, 24)
+		Me.Frame10.Text = "Frame10"
+		Me.Frame13.Location = New System.Drawing.Point(608, 8)
+		Me.Frame13.Name = "Frame13"
+		Me.Frame13.Size = New System.Drawing.Size(190, 24)
+		Me.Frame13.Text = "Frame13"
+		Me.Frame2.Location = New System.Drawing.Point(8, 36)
+		Me.Frame2.Name = "Frame2"
+		Me.Frame2.Size = New System.Drawing.Size(190, 24)
+		Me.Frame2.Text = "Frame2"
+		Me.Frame3.Location = New System.Drawing.Point(208, 36)
+		Me.Frame3.Name = "Frame3"
+		Me.Frame3.Size = New System.Drawing.Size(190, 24)
+		Me.Frame3.Text = "Frame3"
+		Me.Frame4.Location = New System.Drawing.Point(408, 36)
+		Me.Frame4.Name = "Frame4"
+		Me.Frame4.Size = New System.Drawing.Size(190, 24)
+		Me.Frame4.Text = "Frame4"
+		Me.Frame5.Location = New System.Drawing.Point(608, 36)
+		Me.Frame5.Name = "Frame5"
+		Me.Frame5.Size = New System.Drawing.Size(190, 24)
+		Me.Frame5.Text = "Frame5"
+		Me.Frame6.Location = New System.Drawing.Point(8, 64)
+		Me.Frame6.Name = "Frame6"
+		Me.Frame6.Size = New System.Drawing.Size(190, 24)
+		Me.Frame6.Text = "Frame6"
+		Me.Frame7.Location = New System.Drawing.Point(208, 64)
+		Me.Frame7.Name = "Frame7"
+		Me.Frame7.Size = New System.Drawing.Size(190, 24)
+		Me.Frame7.Text = "Frame7"
+		Me.Frame8.Location = New System.Drawing.Point(408, 64)
+		Me.Frame8.Name = "Frame8"
+		Me.Frame8.Size = New System.Drawing.Size(190, 24)
+		Me.Frame8.Text = "Frame8"
+		Me.Label1.Location = New System.Drawing.Point(608, 64)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(190, 24)
+		Me.Label1.Text = "Label1"
+		Me.Label10.Location = New System.Drawing.Point(8, 92)
+		Me.Label10.Name = "Label10"
+		Me.Label10.Size = New System.Drawing.Size(190, 24)
+		Me.Label10.Text = "Label10"
+		Me.Label11.Location = New System.Drawing.Point(208, 92)
+		Me.Label11.Name = "Label11"
+		Me.Label11.Size = New System.Drawing.Size(190, 24)
+		Me.Label11.Text = "Label11"
+		Me.Label12.Location = New System.Drawing.Point(408, 92)
+		Me.Label12.Name = "Label12"
+		Me.Label12.Size = New System.Drawing.Size(190, 24)
+		Me.Label12.Text = "Label12"
+		Me.Label13.Location = New System.Drawing.Point(608, 92)
+		Me.Label13.Name = "Label13"
+		Me.Label13.Size = New System.Drawing.Size(190, 24)
+		Me.Label13.Text = "Label13"
+		Me.Label14.Location = New System.Drawing.Point(8, 120)
+		Me.Label14.Name = "Label14"
+		Me.Label14.Size = New System.Drawing.Size(190, 24)
+		Me.Label14.Text = "Label14"
+		Me.Label15.Location = New System.Drawing.Point(208, 120)
+		Me.Label15.Name = "Label15"
+		Me.Label15.Size = New System.Drawing.Size(190, 24)
+		Me.Label15.Text = "Label15"
+		Me.Label16.Location = New System.Drawing.Point(408, 120)
+		Me.Label16.Name = "Label16"
+		Me.Label16.Size = New System.Drawing.Size(190, 24)
+		Me.Label16.Text = "Label16"
+		Me.Label17.Location = New System.Drawing.Point(608, 120)
+		Me.Label17.Name = "Label17"
+		Me.Label17.Size = New System.Drawing.Size(190, 24)
+		Me.Label17.Text = "Label17"
+		Me.Label18.Location = New System.Drawing.Point(8, 148)
+		Me.Label18.Name = "Label18"
+		Me.Label18.Size = New System.Drawing.Size(190, 24)
+		Me.Label18.Text = "Label18"
+		Me.Label19.Location = New System.Drawing.Point(208, 148)
+		Me.Label19.Name = "Label19"
+		Me.Label19.Size = New System.Drawing.Size(190, 24)
+		Me.Label19.Text = "Label19"
+		Me.Label2.Location = New System.Drawing.Point(408, 148)
+		Me.Label2.Name = "Label2"
+		Me.Label2.Size = New System.Drawing.Size(190, 24)
+		Me.Label2.Text = "Label2"
+		Me.Label20.Location = New System.Drawing.Point(608, 148)
+		Me.Label20.Name = "Label20"
+		Me.Label20.Size = New System.Drawing.Size(190, 24)
+		Me.Label20.Text = "Label20"
+		Me.Label21.Location = New System.Drawing.Point(8, 176)
+		Me.Label21.Name = "Label21"
+		Me.Label21.Size = New System.Drawing.Size(190, 24)
+		Me.Label21.Text = "Label21"
+		Me.Label22.Location = New System.Drawing.Point(208, 176)
+		Me.Label22.Name = "Label22"
+		Me.Label22.Size = New System.Drawing.Size(190, 24)
+		Me.Label22.Text = "Label22"
+		Me.Label23.Location = New System.Drawing.Point(408, 176)
+		Me.Label23.Name = "Label23"
+		Me.Label23.Size = New System.Drawing.Size(190, 24)
+		Me.Label23.Text = "Label23"
+		Me.Label25.Location = New System.Drawing.Point(608, 176)
+		Me.Label25.Name = "Label25"
+		Me.Label25.Size = New System.Drawing.Size(190, 24)
+		Me.Label25.Text = "Label25"
+		Me.Label3.Location = New System.Drawing.Point(8, 204)
+		Me.Label3.Name = "Label3"
+		Me.Label3.Size = New System.Drawing.Size(190, 24)
+		Me.Label3.Text = "Label3"
+		Me.Label31.Location = New System.Drawing.Point(208, 204)
+		Me.Label31.Name = "Label31"
+		Me.Label31.Size = New System.Drawing.Size(190, 24)
+		Me.Label31.Text = "Label31"
+		Me.Label4.Location = New System.Drawing.Point(408, 204)
+		Me.Label4.Name = "Label4"
+		Me.Label4.Size = New System.Drawing.Size(190, 24)
+		Me.Label4.Text = "Label4"
+		Me.Label5.Location = New System.Drawing.Point(608, 204)
+		Me.Label5.Name = "Label5"
+		Me.Label5.Size = New System.Drawing.Size(190, 24)
+		Me.Label5.Text = "Label5"
+		Me.Label6.Location = New System.Drawing.Point(8, 232)
+		Me.Label6.Name = "Label6"
+		Me.Label6.Size = New System.Drawing.Size(190, 24)
+		Me.Label6.Text = "Label6"
+		Me.Label7.Location = New System.Drawing.Point(208, 232)
+		Me.Label7.Name = "Label7"
+		Me.Label7.Size = New System.Drawing.Size(190, 24)
+		Me.Label7.Text = "Label7"
+		Me.Label8.Location = New System.Drawing.Point(408, 232)
+		Me.Label8.Name = "Label8"
+		Me.Label8.Size = New System.Drawing.Size(190, 24)
+		Me.Label8.Text = "Label8"
+		Me.Label9.Location = New System.Drawing.Point(608, 232)
+		Me.Label9.Name = "Label9"
+		Me.Label9.Size = New System.Drawing.Size(190, 24)
+		Me.Label9.Text = "Label9"
+		Me.Text1.Location = New System.Drawing.Point(8, 260)
+		Me.Text1.Name = "Text1"
+		Me.Text1.Size = New System.Drawing.Size(190, 24)
+		Me.Text10.Location = New System.Drawing.Point(208, 260)
+		Me.Text10.Name = "Text10"
+		Me.Text10.Size = New System.Drawing.Size(190, 24)
+		Me.Text2.Location = New System.Drawing.Point(408, 260)
+		Me.Text2.Name = "Text2"
+		Me.Text2.Size = New System.Drawing.Size(190, 24)
+		Me.Text3.Location = New System.Drawing.Point(608, 260)
+		Me.Text3.Name = "Text3"
+		Me.Text3.Size = New System.Drawing.Size(190, 24)
+		Me.Text4.Location = New System.Drawing.Point(8, 288)
+		Me.Text4.Name = "Text4"
+		Me.Text4.Size = New System.Drawing.Size(190, 24)
+		Me.Text5.Location = New System.Drawing.Point(208, 288)
+		Me.Text5.Name = "Text5"
+		Me.Text5.Size = New System.Drawing.Size(190, 24)
+		Me.Text6.Location = New System.Drawing.Point(408, 288)
+		Me.Text6.Name = "Text6"
+		Me.Text6.Size = New System.Drawing.Size(190, 24)
+		Me.Text7.Location = New System.Drawing.Point(608, 288)
+		Me.Text7.Name = "Text7"
+		Me.Text7.Size = New System.Drawing.Size(190, 24)
+		Me.Text8.Location = New System.Drawing.Point(8, 316)
+		Me.Text8.Name = "Text8"
+		Me.Text8.Size = New System.Drawing.Size(190, 24)
+		Me.Text9.Location = New System.Drawing.Point(208, 316)
+		Me.Text9.Name = "Text9"
+		Me.Text9.Size = New System.Drawing.Size(190, 24)
+		Me.Check1.Location = New System.Drawing.Point(408, 316)
+		Me.Check1.Name = "Check1"
+		Me.Check1.Size = New System.Drawing.Size(190, 24)
+		Me.Check1.Text = "Check1"
+		Me.Check2.Location = New System.Drawing.Point(608, 316)
+		Me.Check2.Name = "Check2"
+		Me.Check2.Size = New System.Drawing.Size(190, 24)
+		Me.Check2.Text = "Check2"
+		Me.Check4.Location = New System.Drawing.Point(8, 344)
+		Me.Check4.Name = "Check4"
+		Me.Check4.Size = New System.Drawing.Size(190, 24)
+		Me.Check4.Text = "Check4"
+		Me.Option1.Location = New System.Drawing.Point(208, 344)
+		Me.Option1.Name = "Option1"
+		Me.Option1.Size = New System.Drawing.Size(190, 24)
+		Me.Option1.Text = "Option1"
+		Me.Option2.Location = New System.Drawing.Point(408, 344)
+		Me.Option2.Name = "Option2"
+		Me.Option2.Size = New System.Drawing.Size(190, 24)
+		Me.Option2.Text = "Option2"
+		Me.Option3.Location = New System.Drawing.Point(608, 344)
+		Me.Option3.Name = "Option3"
+		Me.Option3.Size = New System.Drawing.Size(190, 24)
+		Me.Option3.Text = "Option3"
+		Me.Option5.Location = New System.Drawing.Point(8, 372)
+		Me.Option5.Name = "Option5"
+		Me.Option5.Size = New System.Drawing.Size(190, 24)
+		Me.Option5.Text = "Option5"
+		Me.Button1.Location = New System.Drawing.Point(208, 372)
+		Me.Button1.Name = "Button1"
+		Me.Button1.Size = New System.Drawing.Size(190, 24)
+		Me.Button1.Text = "Button1"
+		Me.Command1.Location = New System.Drawing.Point(408, 372)
+		Me.Command1.Name = "Command1"
+		Me.Command1.Size = New System.Drawing.Size(190, 24)
+		Me.Command1.Text = "Command1"
+		Me.Command10.Location = New System.Drawing.Point(608, 372)
+		Me.Command10.Name = "Command10"
+		Me.Command10.Size = New System.Drawing.Size(190, 24)
+		Me.Command10.Text = "Command10"
+		Me.Command2.Location = New System.Drawing.Point(8, 400)
+		Me.Command2.Name = "Command2"
+		Me.Command2.Size = New System.Drawing.Size(190, 24)
+		Me.Command2.Text = "Command2"
+		Me.Command3.Location = New System.Drawing.Point(208, 400)
+		Me.Command3.Name = "Command3"
+		Me.Command3.Size = New System.Drawing.Size(190, 24)
+		Me.Command3.Text = "Command3"
+		Me.Command4.Location = New System.Drawing.Point(408, 400)
+		Me.Command4.Name = "Command4"
+		Me.Command4.Size = New System.Drawing.Size(190, 24)
+		Me.Command4.Text = "Command4"
+		Me.Command6.Location = New System.Drawing.Point(608, 400)
+		Me.Command6.Name = "Command6"
+		Me.Command6.Size = New System.Drawing.Size(190, 24)
+		Me.Command6.Text = "Command6"
+		Me.List1.Location = New System.Drawing.Point(8, 428)
+		Me.List1.Name = "List1"
+		Me.List1.Size = New System.Drawing.Size(190, 80)
+		Me.HeaderPicture.Location = New System.Drawing.Point(208, 428)
+		Me.HeaderPicture.Name = "HeaderPicture"
+		Me.HeaderPicture.Size = New System.Drawing.Size(190, 120)
+		Me.Image1.Location = New System.Drawing.Point(408, 428)
+		Me.Image1.Name = "Image1"
+		Me.Image1.Size = New System.Drawing.Size(190, 120)
+		Me.Image2.Location = New System.Drawing.Point(608, 428)
+		Me.Image2.Name = "Image2"
+		Me.Image2.Size = New System.Drawing.Size(190, 120)
+		Me.Image3.Location = New System.Drawing.Point(8, 456)
+		Me.Image3.Name = "Image3"
+		Me.Image3.Size = New System.Drawing.Size(190, 120)
+		Me.Image4.Location = New System.Drawing.Point(208, 456)
+		Me.Image4.Name = "Image4"
+		Me.Image4.Size = New System.Drawing.Size(190, 120)
+		Me.Image5.Location = New System.Drawing.Point(408, 456)
+		Me.Image5.Name = "Image5"
+		Me.Image5.Size = New System.Drawing.Size(190, 120)
+		Me.Image6.Location = New System.Drawing.Point(608, 456)
+		Me.Image6.Name = "Image6"
+		Me.Image6.Size = New System.Drawing.Size(190, 120)
+		Me.Image7.Location = New System.Drawing.Point(8, 484)
+		Me.Image7.Name = "Image7"
+		Me.Image7.Size = New System.Drawing.Size(190, 120)
+		Me.Image8.Location = New System.Drawing.Point(208, 484)
+		Me.Image8.Name = "Image8"
+		Me.Image8.Size = New System.Drawing.Size(190, 120)
+		Me.Image9.Location = New System.Drawing.Point(408, 484)
+		Me.Image9.Name = "Image9"
+		Me.Image9.Size = New System.Drawing.Size(190, 120)
+		Me.PictureBox1.Location = New System.Drawing.Point(608, 484)
+		Me.PictureBox1.Name = "PictureBox1"
+		Me.PictureBox1.Size = New System.Drawing.Size(190, 120)
+		Me.PictureBox2.Location = New System.Drawing.Point(8, 512)
+		Me.PictureBox2.Name = "PictureBox2"
+		Me.PictureBox2.Size = New System.Drawing.Size(190, 120)
+		Me.BackupGrid.Location = New System.Drawing.Point(8, 540)
+		Me.BackupGrid.Name = "BackupGrid"
+		Me.BackupGrid.Size = New System.Drawing.Size(796, 160)
+		CType(Me.BackupGrid, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.BackupGrid.Cols = 20
+		Me.BaseGrid.Location = New System.Drawing.Point(8, 706)
+		Me.BaseGrid.Name = "BaseGrid"
+		Me.BaseGrid.Size = New System.Drawing.Size(796, 160)
+		CType(Me.BaseGrid, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.BaseGrid.Rows = 17
+		Me.BaseGrid.Cols = 5
+		Me.BoreholeDetailGrid.Location = New System.Drawing.Point(8, 872)
+		Me.BoreholeDetailGrid.Name = "BoreholeDetailGrid"
+		Me.BoreholeDetailGrid.Size = New System.Drawing.Size(796, 160)
+		CType(Me.BoreholeDetailGrid, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.BoreholeDetailGrid.Cols = 6
+		Me.BoreholeGrid.Location = New System.Drawing.Point(8, 1038)
+		Me.BoreholeGrid.Name = "BoreholeGrid"
+		Me.BoreholeGrid.Size = New System.Drawing.Size(796, 160)
+		CType(Me.BoreholeGrid, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.BoreholeGrid.Cols = 4
+		Me.BoreholeGrid.FormatString = "Скважина|Отметка устья, м|УГВ, м|Водоупор, м"
+		Me.BoreholeLayerGrid.Location = New System.Drawing.Point(8, 1204)
+		Me.BoreholeLayerGrid.Name = "BoreholeLayerGrid"
+		Me.BoreholeLayerGrid.Size = New System.Drawing.Size(796, 160)
+		CType(Me.BoreholeLayerGrid, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.BoreholeLayerGrid.Cols = 3
+		Me.BoreholeLayerGrid.FormatString = "№|ИГЭ|Мощность слоя"
+		Me.BoreholeSummaryGrid.Location = New System.Drawing.Point(8, 1370)
+		Me.BoreholeSummaryGrid.Name = "BoreholeSummaryGrid"
+		Me.BoreholeSummaryGrid.Size = New System.Drawing.Size(796, 160)
+		CType(Me.BoreholeSummaryGrid, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.BoreholeSummaryGrid.Cols = 6
+		Me.DetailGrid1.Location = New System.Drawing.Point(8, 1536)
+		Me.DetailGrid1.Name = "DetailGrid1"
+		Me.DetailGrid1.Size = New System.Drawing.Size(796, 160)
+		CType(Me.DetailGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.DetailGrid1.Cols = 20
+		Me.DetailGrid1.FormatString = "№|Наименование грунта|Rгр|E/Ee, т/м2|YII, т/м3|фII, град|cII, т/м2|v|Просадочный|Тип|YI, т/м3|фI, град|cI, т/м2|Цвет|Rc,n|Выветрелость|Esw|psw|Усадка|IL"
+		Me.DetailGrid4.Location = New System.Drawing.Point(8, 1702)
+		Me.DetailGrid4.Name = "DetailGrid4"
+		Me.DetailGrid4.Size = New System.Drawing.Size(796, 160)
+		CType(Me.DetailGrid4, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.DetailGrid4.Cols = 4
+		Me.DetailGrid4.FormatString = "Марка фундамента|Высота, м|Заглубление, м|Отметка верха, м"
+		Me.ProgressIndicator.Location = New System.Drawing.Point(8, 1868)
+		Me.ProgressIndicator.Name = "ProgressIndicator"
+		Me.ProgressIndicator.Size = New System.Drawing.Size(796, 20)
+		CType(Me.ProgressIndicator, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.ClientSize = New System.Drawing.Size(816, 1894)
+		Me.Controls.Add(Me.ContentFrame)
+		Me.Controls.Add(Me.Frame1)
+		Me.Controls.Add(Me.Frame10)
+		Me.Controls.Add(Me.Frame13)
+		Me.Controls.Add(Me.Frame2)
+		Me.Controls.Add(Me.Frame3)
+		Me.Controls.Add(Me.Frame4)
+		Me.Controls.Add(Me.Frame5)
+		Me.Controls.Add(Me.Frame6)
+		Me.Controls.Add(Me.Frame7)
+		Me.Controls.Add(Me.Frame8)
+		Me.Controls.Add(Me.Label1)
+		Me.Controls.Add(Me.Label10)
+		Me.Controls.Add(Me.Label11)
+		Me.Controls.Add(Me.Label12)
+		Me.Controls.Add(Me.Label13)
+		Me.Controls.Add(Me.Label14)
+		Me.Controls.Add(Me.Label15)
+		Me.Controls.Add(Me.Label16)
+		Me.Controls.Add(Me.Label17)
+		Me.Controls.Add(Me.Label18)
+		Me.Controls.Add(Me.Label19)
+		Me.Controls.Add(Me.Label2)
+		Me.Controls.Add(Me.Label20)
+		Me.Controls.Add(Me.Label21)
+		Me.Controls.Add(Me.Label22)
+		Me.Controls.Add(Me.Label23)
+		Me.Controls.Add(Me.Label25)
+		Me.Controls.Add(Me.Label3)
+		Me.Controls.Add(Me.Label31)
+		Me.Controls.Add(Me.Label4)
+		Me.Controls.Add(Me.Label5)
+		Me.Controls.Add(Me.Label6)
+		Me.Controls.Add(Me.Label7)
+		Me.Controls.Add(Me.Label8)
+		Me.Controls.Add(Me.Label9)
+		Me.Controls.Add(Me.Text1)
+		Me.Controls.Add(Me.Text10)
+		Me.Controls.Add(Me.Text2)
+		Me.Controls.Add(Me.Text3)
+		Me.Controls.Add(Me.Text4)
+		Me.Controls.Add(Me.Text5)
+		Me.Controls.Add(Me.Text6)
+		Me.Controls.Add(Me.Text7)
+		Me.Controls.Add(Me.Text8)
+		Me.Controls.Add(Me.Text9)
+		Me.Controls.Add(Me.Check1)
+		Me.Controls.Add(Me.Check2)
+		Me.Controls.Add(Me.Check4)
+		Me.Controls.Add(Me.Option1)
+		Me.Controls.Add(Me.Option2)
+		Me.Controls.Add(Me.Option3)
+		Me.Controls.Add(Me.Option5)
+		Me.Controls.Add(Me.Button1)
+		Me.Controls.Add(Me.Command1)
+		Me.Controls.Add(Me.Command10)
+		Me.Controls.Add(Me.Command2)
+		Me.Controls.Add(Me.Command3)
+		Me.Controls.Add(Me.Command4)
+		Me.Controls.Add(Me.Command6)
+		Me.Controls.Add(Me.List1)
+		Me.Controls.Add(Me.HeaderPicture)
+		Me.Controls.Add(Me.Image1)
+		Me.Controls.Add(Me.Image2)
+		Me.Controls.Add(Me.Image3)
+		Me.Controls.Add(Me.Image4)
+		Me.Controls.Add(Me.Image5)
+		Me.Controls.Add(Me.Image6)
+		Me.Controls.Add(Me.Image7)
+		Me.Controls.Add(Me.Image8)
+		Me.Controls.Add(Me.Image9)
+		Me.Controls.Add(Me.PictureBox1)
+		Me.Controls.Add(Me.PictureBox2)
+		Me.Controls.Add(Me.BackupGrid)
+		Me.Controls.Add(Me.BaseGrid)
+		Me.Controls.Add(Me.BoreholeDetailGrid)
+		Me.Controls.Add(Me.BoreholeGrid)
+		Me.Controls.Add(Me.BoreholeLayerGrid)
+		Me.Controls.Add(Me.BoreholeSummaryGrid)
+		Me.Controls.Add(Me.DetailGrid1)
+		Me.Controls.Add(Me.DetailGrid4)
+		Me.Controls.Add(Me.ProgressIndicator)
+		Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+		Me.MaximizeBox = False
+		Me.Name = "skvaj"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Скважины"
+		Me.ResumeLayout(False)
+		Me.PerformLayout()
+	End Sub
+#End Region
+End Class

@@ -1,0 +1,430 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
+Partial Friend Class Fund
+	Inherits System.Windows.Forms.Form
+
+	' Кнопка "Текущий": подбор размеров подошвы текущей марки (комбинации).
+	' Стороны перебираются кратно 0.3 м от Amin (f(,2)) и Bmin (f(,1)) по режиму _checkIndex
+	' (f(,17)) и отношению сторон kmnu (f(,18)); для каждой пары проверяются давления под
+	' подошвой по СП 22.13330: Pср <= R, Pmax <= 1.2R, Pугл <= 1.5R, отрыв не более f(,15)%.
+	' Результат: f(,14) сторона А, f(,13) сторона В, f(,11) Gmax, f(,12) Gmin; при неудаче -30000.
+	Private Sub Co6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RecalcButton.Click
+		Dim s As Short
+		Dim A, B, A0, B0, Amax, otn, R, N, Ma, Mb, pm, pa, pb, pmax, pmin, ea, eb As Single
+		Dim na, nb, ia, ib As Short
+		Dim bOk As Boolean
+		Dim Abest, Bbest, pmaxb, pminb As Single
+		s = _selectedIndex
+		If s <= 0 Or s > kk Then Exit Sub
+		If Text1(1).Visible Then MsgBox("Закончите корректировку данных !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		sys9 = sys8
+		krgru = s : kr1 = s : krkf = s
+		sgrup = "" : sr11 = ""
+		' разложение нагрузок текущей комбинации
+		CalculateRazValues()
+		_verticalForce = qpdsvn
+		' коэффициенты надежности по нагрузке (P, M, T, полезная; по B - f(,127), f(,128))
+		fkp = f(s, 85) : fkm = f(s, 86) : fkt = f(s, 87) : fkq = f(s, 88) : fkmb = f(s, 127) : fktb = f(s, 128)
+		If fkp <= 0 Then fkp = 1
+		If fkm <= 0 Then fkm = 1
+		If fkt <= 0 Then fkt = 1
+		If fkq <= 0 Then fkq = 1
+		If fkmb <= 0 Then fkmb = 1
+		If fktb <= 0 Then fktb = 1
+		qh_tr = f(s, 3) : qy_tr = f(s, 4) : qh1_tr = f(s, 16)
+		A0 = f(s, 2) : B0 = f(s, 1)
+		If A0 < 0.3 Then A0 = 0.3
+		If B0 < 0.3 Then B0 = 0.3
+		If f(s, 89) = 1 Then B0 = A0
+		Amax = _maxSideSize
+		If Amax <= 0 Then Amax = 9.9
+		otn = kmnu_otn(CShort(f(s, 18)))
+		_checkIndex = f(s, 17)
+		na = Int((Amax - A0) / 0.3 + 0.0001) : nb = Int((Amax - B0) / 0.3 + 0.0001)
+		If na < 0 Then na = 0
+		If nb < 0 Then nb = 0
+		If _checkIndex = 1 Then na = 0 : nb = 0
+		If _checkIndex = 2 Then na = 0
+		If _checkIndex = 3 Then nb = 0
+		Abest = 0 : Bbest = 0
+		For ia = 0 To na
+			For ib = 0 To nb
+				A = A0 + ia * 0.3 : B = B0 + ib * 0.3
+				If f(s, 89) = 1 And ia <> ib Then GoTo nxt
+				If otn > 0 And (A / B > otn + 0.0001 Or B / A > otn + 0.0001) Then GoTo nxt
+				' из найденных - наименьшая площадь
+				If Abest > 0 And A * B >= Abest * Bbest - 0.0001 Then GoTo nxt
+				qa_dop = B : qb_dop = A : qa_tr = B : qb_tr = A
+				fndop = 0 : fmadop = 0 : fmbdop = 0
+				If f(s, 49) = 1 Then polez_na()
+				R = Rgrunta(s, B)
+				N = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * A * B
+				Ma = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
+				Mb = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
+				If N <= 0 Then GoTo nxt
+				ea = Ma / N : eb = Mb / N
+				pm = N / (A * B)
+				pa = pm * 6 * eb / A : pb = pm * 6 * ea / B
+				pmax = pm + pa + pb : pmin = pm - pa - pb
+				bOk = (pm <= R + 0.0001) And (pm + Math.Max(pa, pb) <= 1.2 * R + 0.0001) And (pmax <= 1.5 * R + 0.0001)
+				' отрыв: доля подошвы без контакта не более f(,15)%
+				If pmin < 0 Then
+					If f(s, 15) <= 0 Then
+						bOk = False
+					Else
+						If pmax / (pmax - pmin) < 1 - f(s, 15) / 100 Then bOk = False
+					End If
+				End If
+				' подбетонка: проверка напряжений под ней
+				If bOk And f(s, 82) > 0 Then
+					kotv_trans = 0
+					podbetonka()
+					If kotv_trans <> 0 Then bOk = False
+				End If
+				If bOk Then Abest = A : Bbest = B : pmaxb = pmax : pminb = pmin
+nxt:
+			Next ib
+		Next ia
+		If Abest = 0 Then
+			f(s, 11) = -30000 : f(s, 12) = -30000 : f(s, 13) = -30000 : f(s, 14) = -30000
+			If kprint = 0 Then MsgBox("Для марки " & sname(s) & " не удалось подобрать размеры подошвы !", MsgBoxStyle.Exclamation, "Расчет")
+		Else
+			f(s, 14) = Abest : f(s, 13) = Bbest : f(s, 11) = pmaxb : f(s, 12) = pminb
+			If f(s, 36) = 0 Then f(s, 10) = Rgrunta(s, Bbest)
+			qa_tr = Bbest : qb_tr = Abest : qa_dop = Bbest : qb_dop = Abest
+			fqa = Bbest : fqb = Abest : fqn = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * Abest * Bbest
+			fqam = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
+			fqbm = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
+			' проверка несущей способности основания (сейсмика - особое сочетание)
+			If f(s, 35) = 1 Then seism()
+			igemp(s, 1) = 0
+			On Error Resume Next
+			CalculateFoundationCost()
+			On Error GoTo 0
+		End If
+		If kprint = 0 Then pocaz()
+	End Sub
+
+	' R грунта: задано (f(,10)) или по скважине - формула 5.7 СП 22.13330 по слою под подошвой
+	' (таблица GridPictureB: кол.7 - угол трения, кол.8 - сцепление т/м2).
+	Private Function Rgrunta(ByVal s As Short, ByVal b As Single) As Single
+		Dim fi, c, g, mg, mq, mc, d, kz As Single
+		If f(s, 36) = 1 Or GridPictureB.Rows < 3 Then Rgrunta = f(s, 10) : Exit Function
+		GridPictureB.Row = 1
+		GridPictureB.Col = 7 : fi = Val(GridPictureB.Text) * Math.PI / 180
+		GridPictureB.Col = 8 : c = Val(GridPictureB.Text)
+		g = f(s, 4) : d = f(s, 16)
+		If fi <= 0 Then
+			mg = 0 : mq = 1 : mc = 3.14
+		Else
+			mg = 0.25 * Math.PI / (1 / Math.Tan(fi) + fi - Math.PI / 2)
+			mq = 1 + Math.PI / (1 / Math.Tan(fi) + fi - Math.PI / 2)
+			mc = Math.PI / Math.Tan(fi) / (1 / Math.Tan(fi) + fi - Math.PI / 2)
+		End If
+		If b < 10 Then kz = 1 Else kz = 8 / b + 0.2
+		Rgrunta = (mg * kz * b * g + mq * d * g + mc * c) / 1.1
+		If Rgrunta <= 0 Then Rgrunta = f(s, 10)
+	End Function
+
+	' Перерисовка картинки текущей марки по режиму iris (1 план, 2 А-А, 3 B-B, 4 подколонник)
+	' и отчет по ступеням и подколоннику (ReportStage = 3).
+	Private Sub vnp33_Click()
+		If _selectedIndex <= 0 Then Exit Sub
+		If f(_selectedIndex, 13) <= -30000 Then Exit Sub
+		_rowIndex = _selectedIndex
+		BaseWidth = f(_selectedIndex, 14)
+		FoundationWidth = f(_selectedIndex, 13)
+		Graff.Clear(DrawPanel.BackColor)
+		Select Case iris
+			Case 1
+				pod_plan()
+				risprod()
+			Case 2, 3
+				DrawLayers2And3()
+				DrawPodFill()
+			Case 4
+				raschog_Click()
+		End Select
+		DrawPanel.Image = imgf.Clone
+		If ReportStage = 3 Then
+			' отчет по ступеням и подколоннику всех марок
+			Dim i, isel As Short
+			isel = _selectedIndex
+			_reportText = ""
+			For i = 1 To kk
+				If i = 1 Or sname(i) <> sname(i - 1) Then
+					_rowIndex = i
+					otch1()
+				End If
+			Next i
+			_selectedIndex = isel
+			ReportStage = 0
+			Form33.Show()
+			Form33.R1.Text = _reportText
+		End If
+	End Sub
+
+	' "Вывод на печать \ Коэффициенты использования": таблица P2 в отчет.
+	Private Sub vnp5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ResultsListMenuItem.Click
+		If kk <= 0 Then MsgBox("Нет марок фундаментов !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		sys9 = sys8
+		P2_Click(P2Picture, New System.EventArgs())
+		Form33.Show()
+	End Sub
+
+	' "Новый": очистка проекта.
+	Private Sub nfi_Click()
+		Dim i, j As Short
+		If kk > 0 Then
+			i = MsgBox("Cохранить данные ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Новый проект")
+			If i = 2 Then Exit Sub
+			If i = 6 Then _nfi1_3_Click(ExportMenuItem, New System.EventArgs())
+		End If
+		For i = 1 To kk
+			For j = 0 To UBound(f, 2) : f(i, j) = 0 : Next j
+			sname(i) = ""
+			skv(i) = ""
+		Next i
+		kk = 0
+		_selectedIndex = 0
+		_scrollIndex = 0
+		SaveFilePath = ""
+		Me.Text = "ZENMETRO - фундамент ( )"
+		MarkScrollBar.Minimum = 0
+		MarkScrollBar.Maximum = 16
+		DrawPanel.Visible = False
+		pocaz()
+	End Sub
+
+	' Большая информационная таблица марок (форма table).
+	Private Sub bt2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SecondPanelButton.Click
+		Dim i, j As Short
+		If kk <= 0 Then MsgBox("Нет марок фундаментов !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		table.FirstGrid.Rows.Clear()
+		table.FirstGrid.ColumnCount = FlexGrid.Cols
+		pocaz()
+		FlexGrid.Row = 0
+		For j = 0 To FlexGrid.Cols - 1
+			FlexGrid.Col = j
+			table.FirstGrid.Columns(j).HeaderText = FlexGrid.Text
+		Next j
+		For i = 1 To kk
+			table.FirstGrid.Rows.Add()
+			FlexGrid.Row = i
+			For j = 0 To FlexGrid.Cols - 1
+				FlexGrid.Col = j
+				table.FirstGrid.Rows(i - 1).Cells(j).Value = FlexGrid.Text
+			Next j
+		Next i
+		table.Show()
+	End Sub
+
+	' "Внести данные последнего расчета": геометрия плиты из последнего расчета в GridFive,
+	' плита становится заданной (f(,30)=2).
+	Private Sub lkjdie_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButtons.Click
+		If ActionButtons.GetIndex(eventSender) <> 0 Then Exit Sub
+		If _selectedIndex <= 0 Then Exit Sub
+		If f(_selectedIndex, 13) <= -30000 Then MsgBox("Выполните расчет марки !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		Dim v() As Single = {f(_selectedIndex, 14), f(_selectedIndex, 13), _layerHeight1, _layerHeight2, _layerHeight3, OffsetA1, OffsetB1}
+		Dim i As Short
+		GridFive.Col = 1
+		For i = 1 To 7
+			GridFive.Row = i
+			If i <= 2 Then GridFive.Text = Format(v(i - 1), "0.0##") Else GridFive.Text = Format(v(i - 1) * 1000, "0")
+			sbuf(i) = GridFive.Text
+		Next i
+		f(_selectedIndex, 30) = 2
+	End Sub
+
+	' Кнопка "3D": модель марки; при выгрузке в Revit (i_rev=1) геометрия марки i_trans3
+	' дописывается в файл s_rev (мм, координаты от центра подошвы).
+	Private Sub Button2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button2.Click
+		Dim j As Short
+		Dim A, B, h1, hp As Single
+		If i_rev = 1 Then
+			j = i_trans3
+			A = f(j, 14) * 1000 : B = f(j, 13) * 1000
+			If A <= 0 Then A = f(j, 2) * 1000 : B = f(j, 1) * 1000
+			h1 = f(j, 57) : hp = f(j, 3) * 1000 - h1
+			FileOpen(1, s_rev, OpenMode.Append)
+			WriteLine(1, "-1")
+			If f(j, 82) > 0 Then WriteLine(1, "podg", 1, Format(-A / 2 - f(j, 84), "0"), Format(-B / 2 - f(j, 84), "0"), Format(-f(j, 82) * 1000, "0"), Format(A + 2 * f(j, 84), "0"), Format(B + 2 * f(j, 84), "0"), Format(f(j, 82) * 1000, "0"))
+			If f(j, 89) = 1 Then
+				WriteLine(1, "pl1", 100, 0, 0, 0, Format(A, "0"), "-", Format(h1, "0"))
+			Else
+				WriteLine(1, "pl1", 1, Format(-A / 2, "0"), Format(-B / 2, "0"), 0, Format(A, "0"), Format(B, "0"), Format(h1, "0"))
+			End If
+			If hp > 0 Then WriteLine(1, "podk", 1, Format(-f(j, 19) / 2 + f(j, 21), "0"), Format(-f(j, 20) / 2 + f(j, 22), "0"), Format(h1, "0"), Format(f(j, 19), "0"), Format(f(j, 20), "0"), Format(hp, "0"))
+			FileClose(1)
+			i_rev = 0
+		Else
+			If _selectedIndex <= 0 Then Exit Sub
+			i_trans3 = _selectedIndex
+			d3mod.Show()
+		End If
+	End Sub
+
+	' Отрисовка армирования подколонника (конструктор DWG, форма aut).
+	Private Sub risog()
+		Dim o As Object = aut
+		o.risog()
+	End Sub
+
+	' Установка надстройки MelvoNor для Revit: .addin в папку Addins выбранной версии.
+	Private Sub plaginrevit()
+		Dim sv, sp As String
+		sv = InputBox("Версия Revit (например 2019) :", "Установка плагина для Revit", "2019")
+		If sv = "" Then Exit Sub
+		sp = Environ("APPDATA") & "\Autodesk\Revit\Addins\" & sv & "\"
+		On Error GoTo 1
+		If Dir(sp, FileAttribute.Directory) = "" Then MkDir(sp)
+		FileOpen(1, sp & "MelvoNor.addin", OpenMode.Output)
+		PrintLine(1, "<?xml version=""1.0"" encoding=""utf-8""?>")
+		PrintLine(1, "<RevitAddIns>")
+		PrintLine(1, "  <AddIn Type=""Command"">")
+		PrintLine(1, "    <Assembly>" & sdir_ & "MelvoNor.dll</Assembly>")
+		PrintLine(1, "    <AddInId>6f0c5e4a-2b7d-4c7e-9d51-3a8e1f2b6c10</AddInId>")
+		PrintLine(1, "    <FullClassName>MelvoNor.NextSampleCommand</FullClassName>")
+		PrintLine(1, "    <Text>ZENMETRO</Text>")
+		PrintLine(1, "    <VendorId>ZENMETRO</VendorId>")
+		PrintLine(1, "  </AddIn>")
+		PrintLine(1, "</RevitAddIns>")
+		FileClose(1)
+		MsgBox("Плагин установлен: " & sp & "MelvoNor.addin", MsgBoxStyle.Information, "Плагин для Revit")
+		Exit Sub
+1:
+		FileClose(1)
+		MsgBox("Не удалось установить плагин: " & Err.Description, MsgBoxStyle.Critical, "Плагин для Revit")
+	End Sub
+
+	' Фундамент оборудования (тип 12): окно нагрузок оборудования Fom.
+	Private Sub fom1()
+		Me.Enabled = False
+		Fom.Show()
+	End Sub
+
+	' Нагрузки на уступы: текущая марка передается в форму polez.
+	Private Sub conver()
+		polez.Text = "Нагрузки на уступы - " & snamer1
+		b_polez_red = False
+	End Sub
+
+	' Размеры уступов для отчета: стороны подошвы марки и дополнительные нагрузки.
+	Private Sub ustup()
+		krgru = _selectedIndex
+		polez_na()
+	End Sub
+
+	' Передача строки запроса Text8 модулю НДМ (окно "Zenmetro_fd_xxx", дочернее "123").
+	Private Sub pr_hwd1()
+		Dim hwnd0, hWnd As Integer
+		Dim dret As Integer
+		hwnd0 = FindWindow(vbNullString, "Zenmetro_fd_xxx")
+		If hwnd0 <> 0 Then hWnd = FindWindowEx(hwnd0, 0, vbNullString, "123")
+		If hwnd0 = 0 Or hWnd = 0 Then
+			_zenmetroFdEnabled = 0
+			MsgBox("Не удалось подключить модуль расчета по НДМ.", MsgBoxStyle.Critical, "Сообщение")
+			Exit Sub
+		End If
+		dret = SendMessageSTRING(hWnd, 12, Len(Text8.Text), Text8.Text)
+	End Sub
+
+	' Вывод таблицы нагрузок в AutoCAD: скрипт AutoLISP fm.lsp (таблица марок и нагрузок).
+	Private Sub Command17_17()
+		Dim i As Short
+		Dim y As Single
+		If kk <= 0 Then MsgBox("Нет марок фундаментов !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		FileOpen(1, stempdir_ & "fm.lsp", OpenMode.Output)
+		PrintLine(1, "(setvar ""cmdecho"" 0)")
+		y = 0
+		PrintLine(1, "(command ""_text"" ""0,0"" ""250"" ""0"" ""Марка   P,т   Ma,тм   Mb,тм   Ta,т   Tb,т"")")
+		For i = 1 To kk
+			y = y - 400
+			PrintLine(1, "(command ""_text"" ""0," & Format(y, "0") & """ ""250"" ""0"" """ & sname(i) & "   " & Format(f(i, 5), "0.0##") & "   " & Format(f(i, 6), "0.0##") & "   " & Format(f(i, 7), "0.0##") & "   " & Format(f(i, 8), "0.0##") & "   " & Format(f(i, 9), "0.0##") & """)")
+		Next i
+		FileClose(1)
+		On Error Resume Next
+		FileCopy(stempdir_ & "fm.lsp", stempdir_common & "fm.lsp")
+		MsgBox("Таблица нагрузок записана в " & stempdir_common & "fm.lsp (загрузите в AutoCAD командой APPLOAD).", MsgBoxStyle.Information, "AutoCAD")
+	End Sub
+
+	' Анкеровка продольной арматуры подколонника (грань А / В), СП 63.13330 п.10.3.24:
+	' l0 = Rs*As/(Rbond*us), не менее 15d и 200 мм.
+	Private Sub ankerpodk_a()
+		If iris = 4 And MenuItem09.Checked Then _reportText &= "Длина анкеровки продольной арматуры (грань А) l0 = " & Format(ankerovka(qrdna), "0") & "мм" & vbCrLf
+	End Sub
+
+	Private Sub ankerpodk_b()
+		If iris = 4 And MenuItem09.Checked Then _reportText &= "Длина анкеровки продольной арматуры (грань B) l0 = " & Format(ankerovka(qrdnb), "0") & "мм" & vbCrLf
+	End Sub
+
+	Private Function ankerovka(ByVal dmm As Single) As Single
+		Dim rbond, l0 As Single
+		rbond = 2.5 * f(PedestalIndex, 131)
+		If rbond <= 0 Then ankerovka = 0 : Exit Function
+		' Rs (кг/см2 -> т/м2) * d / 4 / Rbond
+		l0 = Val(IeuMenuItem.Text) * 10 * (dmm / 1000) / 4 / rbond * 1000
+		If l0 < 15 * dmm Then l0 = 15 * dmm
+		If l0 < 200 Then l0 = 200
+		ankerovka = l0
+	End Function
+
+	' Растянутое сечение без момента: требуемая площадь арматуры As = N/Rs (см2).
+	Private Sub jjjfff()
+		If Val(IeuMenuItem.Text) <= 0 Then nfs1_ = 0 : Exit Sub
+		nfs1_ = Math.Abs(qpdn1_trans) * 1000 / Val(IeuMenuItem.Text)
+	End Sub
+
+	' Сжатая арматура, если Am >= Ar: As' = (Am - Ar)*Rb*b*h0^2/(Rsc*(h0-a')).
+	Private Sub pop()
+		If AreaOfSteel < ReinforcementRatio Or Val(IeuMenuItemOne.Text) <= 0 Then Exit Sub
+		nfs1_ = (AreaOfSteel - ReinforcementRatio) * f(PedestalIndex, 130) * f(PedestalIndex, 20) / 1000 * _effectiveDepth * _effectiveDepth / (Val(IeuMenuItemOne.Text) * 10 * (_effectiveDepth - Val(ZsavoMenuItem.Text) / 1000)) * 10000
+	End Sub
+
+	' Сетки косвенного армирования под опорной плитой (для отчета - марка i_trans).
+	Private Sub pr_sot()
+		If Val(Text17(1).Text) <= 0 Then Exit Sub
+		_reportText &= "Косвенное армирование сетками с шагом " & Text17(1).Text & "мм под опорной плитой " & Format(f(i_trans, 23), "0") & "x" & Format(f(i_trans, 24), "0") & "мм" & vbCrLf
+	End Sub
+
+	' Вес арматуры марки для стоимости (т): плита - сетки с шагом f(,61) в двух направлениях,
+	' подколонник - продольная арматура по процентам f(,62).
+	Private Sub parmpod()
+		Dim A, B, H, st, hp As Single
+		A = f(krgru, 14) : B = f(krgru, 13) : H = f(krgru, 3)
+		st = f(krgru, 61) / 1000
+		If st <= 0 Or A <= 0 Then Exit Sub
+		' стержни d12 (0.888 кг/м) в два слоя
+		dsro_trans = ((Int(A / st) + 1) * B + (Int(B / st) + 1) * A) * 2 * 0.888 / 1000
+		hp = H - f(krgru, 57) / 1000
+		If hp > 0 Then dsro_trans = dsro_trans + f(krgru, 19) / 1000 * f(krgru, 20) / 1000 * hp * f(krgru, 62) / 100 * 7.85
+	End Sub
+
+	' Метод эффективной площади для двухосного эксцентриситета с отрывом: qs1_tr - множитель
+	' краевого давления, qg1_tr - среднего; -1/-2 - эксцентриситет за пределами стороны a/b,
+	' -3 - площадь контакта меньше половины.
+	Private Sub rabinovich()
+		Dim ae, be As Single
+		If qa_tr <= 0 Or qb_tr <= 0 Then qg1_tr = -3 : Exit Sub
+		If 2 * Math.Abs(qe0x) >= qa_tr Then qg1_tr = -1 : Exit Sub
+		If 2 * Math.Abs(qe0y) >= qb_tr Then qg1_tr = -2 : Exit Sub
+		ae = qa_tr - 2 * Math.Abs(qe0x) : be = qb_tr - 2 * Math.Abs(qe0y)
+		If ae * be < 0.5 * qa_tr * qb_tr Then qg1_tr = -3 : Exit Sub
+		qg1_tr = qa_tr * qb_tr / (ae * be)
+		qs1_tr = 2 * qg1_tr
+	End Sub
+
+	' Цвет строк таблиц уступов (MS4/MS5) в отчете.
+	Private Sub ms_color_ms4_5()
+		Dim i, j As Short
+		For i = 1 To GridFour.Rows - 1
+			GridFour.Row = i
+			For j = 0 To GridFour.Cols - 1
+				GridFour.Col = j
+				GridFour.CellBackColor = Color.White
+			Next j
+		Next i
+	End Sub
+End Class
