@@ -189,7 +189,7 @@ nxt:
 		Next i
 		kk = 0
 		_selectedIndex = 0
-		_scrollIndex = 0
+		_scrollIndex = 1
 		SaveFilePath = ""
 		Me.Text = "ZENMETRO - фундамент ( )"
 		MarkScrollBar.Minimum = 0

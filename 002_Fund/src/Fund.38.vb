@@ -502,7 +502,7 @@ Partial Friend Class Fund
 			skvaj.DetailGrid1.Row = j
 			' Column 13 holds a colour, not text; its cell background is written as an OLE colour
 			' integer. Col is set once before the loop and stays 13 while Row changes.
-			Input(1, o_rd) : ColorTranslator.ToOle(skvaj.DetailGrid1.CellBackColor) = o_rd 
+			Input(1, o_rd) : skvaj.DetailGrid1.CellBackColor = ColorTranslator.FromOle(o_rd) 
 		Next j
 		Input(1, o_rd) : PlanForm.Ch1.CheckState = o_rd 
 		For j = 1 To kk
@@ -669,7 +669,7 @@ Partial Friend Class Fund
 				If k < 7 Then
 					Input(1, o_rd) : sh_obj.ObjectsGrid.Text = o_rd 
 				Else
-					Input(1, o_rd) : ColorTranslator.ToOle(sh_obj.ObjectsGrid.CellBackColor) = o_rd 
+					Input(1, o_rd) : sh_obj.ObjectsGrid.CellBackColor = ColorTranslator.FromOle(o_rd) 
 				End If
 			Next k
 		Next j
@@ -735,10 +735,10 @@ Partial Friend Class Fund
 			Input(1, s_rd) : AxesForm.List4.Items(j - 1) = s_rd 
 		Next j
 		
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Label1(0).BackColor) = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Label1(1).BackColor) = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Combo1(0).BackColor) = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Combo1(1).BackColor) = o_rd 
+		Input(1, o_rd) : acad.Label1(0).BackColor = ColorTranslator.FromOle(o_rd) 
+		Input(1, o_rd) : acad.Label1(1).BackColor = ColorTranslator.FromOle(o_rd) 
+		Input(1, o_rd) : acad.Combo1(0).BackColor = ColorTranslator.FromOle(o_rd) 
+		Input(1, o_rd) : acad.Combo1(1).BackColor = ColorTranslator.FromOle(o_rd) 
 		Input(1, o_rd) : acad.Check1.CheckState = o_rd 
 		Input(1, o_rd) : acad.Check2.CheckState = o_rd 
 		Input(1, o_rd) : acad.Combo1(0).SelectedIndex = o_rd 
@@ -747,8 +747,8 @@ Partial Friend Class Fund
 		Input(1, o_rd) : acad.Combo3.SelectedIndex = o_rd 
 		Input(1, o_rd) : acad.Check3.CheckState = o_rd 
 		
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Label1(2).BackColor) = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Combo1(2).BackColor) = o_rd 
+		Input(1, o_rd) : acad.Label1(2).BackColor = ColorTranslator.FromOle(o_rd) 
+		Input(1, o_rd) : acad.Combo1(2).BackColor = ColorTranslator.FromOle(o_rd) 
 		Input(1, o_rd) : acad.Combo1(2).SelectedIndex = o_rd 
 		For j = 1 To 3000
 			Input(1, f(j, 81)) 
@@ -775,8 +775,8 @@ Partial Friend Class Fund
 		Input(1, o_rd) : acad.Check4.CheckState = o_rd 
 		Input(1, o_rd) : acad.Check5.CheckState = o_rd 
 		
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Label1(3).BackColor) = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Combo1(3).BackColor) = o_rd 
+		Input(1, o_rd) : acad.Label1(3).BackColor = ColorTranslator.FromOle(o_rd) 
+		Input(1, o_rd) : acad.Combo1(3).BackColor = ColorTranslator.FromOle(o_rd) 
 		Input(1, o_rd) : acad.Combo1(3).SelectedIndex = o_rd 
 		Input(1, o_rd) : acad.Text1.Text = o_rd 
 		Input(1, o_rd) : acad.Check6.CheckState = o_rd 
@@ -889,13 +889,13 @@ Partial Friend Class Fund
 		Input(1, o_rd) : aut.Check2.CheckState = o_rd 
 		Input(1, o_rd) : aut.Check1.CheckState = o_rd 
 		
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Label1(4).BackColor) = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Combo1(6).BackColor) = o_rd 
+		Input(1, o_rd) : acad.Label1(4).BackColor = ColorTranslator.FromOle(o_rd) 
+		Input(1, o_rd) : acad.Combo1(6).BackColor = ColorTranslator.FromOle(o_rd) 
 		Input(1, o_rd) : acad.Combo1(6).SelectedIndex = o_rd 
 		Input(1, o_rd) : acad.Text2(10).Text = o_rd 
 		Input(1, o_rd) : aut.Check3.CheckState = o_rd 
 		
-		Input(1, o_rd) : ColorTranslator.ToOle(acad.Label1(5).BackColor) = o_rd 
+		Input(1, o_rd) : acad.Label1(5).BackColor = ColorTranslator.FromOle(o_rd) 
 		
 		For j = 1 To aut.Combo1.Items.Count
 			For g = 1 To 6
@@ -963,7 +963,7 @@ Partial Friend Class Fund
 		Input(1, o_rd) : skvaj.BoreholeDetailGrid.Visible = o_rd 
 		
 		Input(1, o_rd) : Label34(1).Text = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(Label34(1).BackColor) = o_rd 
+		Input(1, o_rd) : Label34(1).BackColor = ColorTranslator.FromOle(o_rd) 
 		
 		For l = 1 To 16
 			Input(1, ibaza1(l, 1)) : Input(1, ibaza1(l, 2)) : Input(1, ibaza1(l, 3)) : Input(1, ibaza1(l, 4)) 
@@ -1326,7 +1326,7 @@ Partial Friend Class Fund
 		'</18.06.2023 сохранение sfm1>
 		'<25.09.2023 ishf_zabivnoy>
 		Input(1, o_rd) : sh_f.TextBox1.Text = o_rd 
-		Input(1, o_rd) : ColorTranslator.ToOle(sh_f.Button2.BackColor) = o_rd 
+		Input(1, o_rd) : sh_f.Button2.BackColor = ColorTranslator.FromOle(o_rd) 
 		
 		'</25.09.2023 ishf_zabivnoy>
 		'<06.03.2024 NKIF>

@@ -898,7 +898,7 @@ Partial Friend Class Fund
     ''' returns a usable handle to that mutex, and the last error is ERROR_ALREADY_EXISTS. Read
     ''' Err.LastDllError straight after the call, before any other API call overwrites it.
     ''' </summary>
-    Private Declare Function CreateMutex Lib "kernel32" Alias "CreateMutexA" (ByVal lpMutexAttributes As Integer, ByVal bInitialOwner As Integer, ByRef lpName As String) As Integer
+    Private Declare Function CreateMutex Lib "kernel32" Alias "CreateMutexA" (ByVal lpMutexAttributes As Integer, ByVal bInitialOwner As Integer, ByVal lpName As String) As Integer
     ''' <summary>
     ''' ReleaseMutex fails unless the calling thread owns the mutex, so it must run on the thread
     ''' that acquired it.

@@ -15,12 +15,12 @@ Friend Class vzv
 
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 		If LayerGrid1.Visible = True Then
-			' The exact header text decides which zasyip box gets the result; any change to the
-			' header sends it to tb3 instead.
+			' The exact header text decides which Fund box gets the result; any change to the
+			' header sends it to ThirdTextBox instead.
 			If LayerGrid1.FormatString = "№     |  Высота слоя h, м  | Удельный вес частиц грунта Ys,т/м3| Коэффициент пористости e | Значение YI', т/м3 | Грунтовые воды" Then
-				My.Forms.zasyip._Text6_2.Text = VB6.Format(f, "0.0##")
+				My.Forms.Fund._Text6_2.Text = VB6.Format(f, "0.0##")
 			Else
-				My.Forms.zasyip.tb3.Text = VB6.Format(f, "0.0##")
+				My.Forms.Fund.ThirdTextBox.Text = VB6.Format(f, "0.0##")
 			End If
 		End If
 		If LayerGrid2.Visible = True Then My.Forms.skvaj.Text8.Text = VB6.Format(f, "0.0##")
@@ -551,8 +551,8 @@ Friend Class vzv
 	Private Sub vzv_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Visible = False
 		If My.Forms.Fund.ReportTextBox.Text <> "exit" Then e.Cancel = True
-		My.Forms.zasyip.Enabled = True
-		My.Forms.zasyip.Activate()
+		My.Forms.Fund.Enabled = True
+		My.Forms.Fund.Activate()
 		binz = False
 	End Sub
 End Class
