@@ -1,0 +1,110 @@
+Imports System.Reflection
+
+''' <summary>Jobs the main form's menus and buttons start, driven as a person would.</summary>
+Public Class HandlerTests
+    Private Shared Function Ready() As Global.Fund.Fund
+        Dim main = Ui.Main()
+        For i = 1 To 60
+            If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
+            Ui.Pump(100)
+        Next
+        Return main
+    End Function
+
+    ''' <summary>A click on a label (labels have no PerformClick).</summary>
+    Private Shared Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub Stoyka_CalculatesAndShowsItsReportInForm33()
+        Dim main = Ready()
+        Ui.Run(Sub() main.m_stoyka.PerformClick())
+        Dim st = Ui.Run(Function() Global.Fund.My.MyProject.Forms.stoyka)
+        Assert.True(Ui.Run(Function() st.Visible AndAlso Not main.Enabled))
+        Ui.Run(Sub()
+                   st.ItemsGrid.Rows.Add("10", "5", "2", "0", "0")
+                   st.PrimaryComboBox.SelectedIndex = 0
+                   st.RadioButtonOne.Checked = True
+                   st.SecondaryComboBox.SelectedIndex = 0
+                   st.TextBoxFour.Text = "2000"
+                   st.TextBoxFive.Text = "300"
+                   st.TextBoxSix.Text = "300"
+                   st.ParameterComboBox3.SelectedIndex = 0
+                   st.TextBox3.Text = "0,01"
+                   st.OptionCheckBox.Checked = True
+                   st.Button4.PerformClick()
+               End Sub)
+        Ui.Pump(300)
+        Dim report = Ui.Run(Function() Global.Fund.My.MyProject.Forms.Form33.R1.Text)
+        Assert.Equal("0.01", Ui.Run(Function() st.TextBox3.Text))
+        Assert.Contains("Расчет закрепления стоечной опоры", report)
+        Ui.Run(Sub()
+                   Global.Fund.My.MyProject.Forms.Form33.Close()
+                   st.Close()
+               End Sub)
+        Assert.True(Ui.Run(Function() main.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub SeismicAndSoilCategoryChoicesAreSavedWithTheProject()
+        Dim main = Ready()
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "zen_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim file = Path.Combine(dir, "seys.fun")
+        Dim fi = GetType(Global.Fund.Fund).GetField("SaveFilePath", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim bk = GetType(Global.Fund.Fund).GetField("_selectedBackupFile", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Ui.Run(Sub()
+                   main.seys2.PerformClick()
+                   main.seys6(8).PerformClick()
+                   main.seys33.PerformClick()
+               End Sub)
+        Assert.True(Ui.Run(Function() main.seys2.Checked AndAlso Not main.seys1.Checked AndAlso main.seys6(8).Checked AndAlso Not main.seys6(6).Checked AndAlso main.seys33.Checked AndAlso Not main.seys22.Checked))
+        Ui.Run(Sub()
+                   fi.SetValue(main, file)
+                   main.ExportMenuItem.PerformClick()
+                   main.seys1.PerformClick()
+                   main.seys6(7).PerformClick()
+                   main.seys11.PerformClick()
+                   bk.SetValue(main, file)
+                   main.Nfi1Item2.PerformClick()
+                   bk.SetValue(main, "")
+               End Sub)
+        Assert.True(Ui.Run(Function() main.seys2.Checked AndAlso Not main.seys1.Checked AndAlso main.seys6(8).Checked AndAlso Not main.seys6(7).Checked AndAlso main.seys33.Checked AndAlso Not main.seys11.Checked))
+        Ui.Run(Sub()
+                   main.seys1.PerformClick()
+                   main.seys6(6).PerformClick()
+                   main.seys22.PerformClick()
+                   fi.SetValue(main, "")
+               End Sub)
+        Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
+    Public Sub CombinatorLoadsReplaceTheMarksLoadsThroughTableK()
+        Dim main = Ready()
+        Ui.Run(Sub()
+                   Global.Fund.Module1.kk = 1
+                   Global.Fund.Module1.sname(1) = "Ф1"
+                   Global.Fund.Module1.f(1, 5) = 1
+                   Clipboard.SetText("&Ф1 ZENMETRO 10 1 2 0.5 0.6" & vbCrLf & "12,5 3 4 1 1" & vbCrLf)
+                   Click(main.Label24)
+               End Sub)
+        Dim tk = Ui.Run(Function() Global.Fund.My.MyProject.Forms.table_k)
+        Assert.True(Ui.Run(Function() tk.Visible AndAlso CStr(tk.NodeGrid.Item(4, 0).Value) = "Ф1"))
+        Ui.Run(Sub()
+                   tk.NodeGrid.Item(6, 0).Value = "[4] Заменить нагрузки в марке по названию"
+                   tk.NodeGrid.Item(7, 0).Value = "[2] Не размещать марку на схеме"
+                   tk.Button3.PerformClick()
+               End Sub)
+        For i = 1 To 50
+            If Ui.Run(Function() main.Enabled) Then Exit For
+            Ui.Pump(100)
+        Next
+        Assert.Contains("Сценарии по нагрузкам выполнены.", Ui.Messages)
+        Assert.Equal(2, CInt(Global.Fund.Module1.kk))
+        Assert.Equal({10.0F, 1.0F, 2.0F, 0.5F, 0.6F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(1, k)))
+        Assert.Equal({12.5F, 3.0F, 4.0F, 1.0F, 1.0F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(2, k)))
+        Assert.Equal("Ф1", Global.Fund.Module1.sname(2))
+        Ui.Run(Sub() Global.Fund.Module1.kk = 0)
+    End Sub
+End Class
