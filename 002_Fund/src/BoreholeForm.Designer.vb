@@ -393,8 +393,8 @@ Partial Friend Class skvaj
 		Me.BoreholeLayerGrid.Name = "BoreholeLayerGrid"
 		Me.BoreholeLayerGrid.Size = New System.Drawing.Size(796, 160)
 		CType(Me.BoreholeLayerGrid, System.ComponentModel.ISupportInitialize).EndInit()
-		Me.BoreholeLayerGrid.Cols = 3
-		Me.BoreholeLayerGrid.FormatString = "№|ИГЭ|Мощность слоя"
+		Me.BoreholeLayerGrid.Cols = 2
+		Me.BoreholeLayerGrid.FormatString = "ИГЭ|Мощность слоя, мм"
 		Me.BoreholeSummaryGrid.Location = New System.Drawing.Point(8, 1370)
 		Me.BoreholeSummaryGrid.Name = "BoreholeSummaryGrid"
 		Me.BoreholeSummaryGrid.Size = New System.Drawing.Size(796, 160)

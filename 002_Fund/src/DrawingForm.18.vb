@@ -9,6 +9,12 @@ Partial Friend Class aut
 		IsInitializing = True
 	End Sub
 
+	' "Графика": настройка вывода в AutoCAD (окно acad при закрытии возвращает DWG Конструктор)
+	Private Sub m_nastr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_nastr.Click
+		Me.Enabled = False
+		acad.Show()
+	End Sub
+
 	''' <summary>
 	''' Writes the level in Text1(19) the way the drawings show it: sign and three decimals, "±0.000"
 	''' for zero (Val reads the text back unchanged).

@@ -453,11 +453,12 @@ Partial Friend Class Fund
 		MenuItem09.Checked = True
 		_displaySubMode = 1
 		Co6_Click(RecalcButton, New System.EventArgs())
-		MenuItem09.Checked = bo
-		If wr_p <> 0 Then Exit Sub
+		If wr_p <> 0 Then MenuItem09.Checked = bo : Exit Sub
 		_printStep = 4
 		vnp_Click(PrintMenuItem, New System.EventArgs())
 		_printStep = 0
+		kprint = 0
+		MenuItem09.Checked = bo
 		Form33.Show()
 		Form33.R1.Text = sgrup & sr11
 	End Sub

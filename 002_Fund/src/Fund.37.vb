@@ -15,7 +15,7 @@ Partial Friend Class Fund
 		Dim A, B, A0, B0, Amax, otn, R, N, Ma, Mb, pm, pa, pb, pmax, pmin, ea, eb As Single
 		Dim na, nb, ia, ib As Short
 		Dim bOk As Boolean
-		Dim Abest, Bbest, pmaxb, pminb As Single
+		Dim Abest, Bbest, pmaxb, pminb, pmb, pkrb As Single
 		s = _selectedIndex
 		If s <= 0 Or s > kk Then Exit Sub
 		If Text1(1).Visible Then MsgBox("Закончите корректировку данных !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
@@ -83,13 +83,14 @@ Partial Friend Class Fund
 					podbetonka()
 					If kotv_trans <> 0 Then bOk = False
 				End If
-				If bOk Then Abest = A : Bbest = B : pmaxb = pmax : pminb = pmin
+				If bOk Then Abest = A : Bbest = B : pmaxb = pmax : pminb = pmin : pmb = pm : pkrb = pm + Math.Max(pa, pb)
 nxt:
 			Next ib
 		Next ia
 		If Abest = 0 Then
 			f(s, 11) = -30000 : f(s, 12) = -30000 : f(s, 13) = -30000 : f(s, 14) = -30000
 			If kprint = 0 Then MsgBox("Для марки " & sname(s) & " не удалось подобрать размеры подошвы !", MsgBoxStyle.Exclamation, "Расчет")
+			If MenuItem09.Checked Then sr11 = sr11 & "Для марки " & sname(s) & " размеры подошвы не подобраны (сторона до " & Format(Amax, "0.0##") & "м)." & vbNewLine
 		Else
 			f(s, 14) = Abest : f(s, 13) = Bbest : f(s, 11) = pmaxb : f(s, 12) = pminb
 			If f(s, 36) = 0 Then f(s, 10) = Rgrunta(s, Bbest)
@@ -97,6 +98,17 @@ nxt:
 			fqa = Bbest : fqb = Abest : fqn = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * Abest * Bbest
 			fqam = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
 			fqbm = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
+			If MenuItem09.Checked Then
+				R = Rgrunta(s, Bbest)
+				sr11 = sr11 & "{ Подбор размеров подошвы марки " & sname(s) & " по давлениям под подошвой (СП 22.13330) }" & vbNewLine & vbNewLine
+				sr11 = sr11 & "Размеры подошвы A = " & Format(Abest, "0.0##") & "м, B = " & Format(Bbest, "0.0##") & "м" & vbNewLine
+				sr11 = sr11 & "Полная вертикальная сила N = " & Format(fqn, "0.0##") & "т; моменты в уровне подошвы Ma = " & Format(fqam, "0.0##") & "тм, Mb = " & Format(fqbm, "0.0##") & "тм" & vbNewLine
+				sr11 = sr11 & "Расчетное сопротивление грунта основания R = " & Format(R, "0.0##") & "т/м2" & vbNewLine
+				sr11 = sr11 & "Среднее давление Pср = " & Format(pmb, "0.0##") & "т/м2 <= R" & vbNewLine
+				sr11 = sr11 & "Краевое давление Pкр = " & Format(pkrb, "0.0##") & "т/м2 <= 1.2R = " & Format(1.2 * R, "0.0##") & "т/м2" & vbNewLine
+				sr11 = sr11 & "Угловое давление Pугл = " & Format(pmaxb, "0.0##") & "т/м2 <= 1.5R = " & Format(1.5 * R, "0.0##") & "т/м2" & vbNewLine
+				sr11 = sr11 & "Минимальное давление Pmin = " & Format(pminb, "0.0##") & "т/м2" & vbNewLine & vbNewLine
+			End If
 			' проверка несущей способности основания (сейсмика - особое сочетание)
 			If f(s, 35) = 1 Then seism()
 			igemp(s, 1) = 0

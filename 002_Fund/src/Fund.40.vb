@@ -48,6 +48,7 @@ Partial Friend Class Fund
 		m_redak.Enabled = False
 		dott = 3
 		Timer10.Enabled = True
+		_scrollIndex = 1
 		IsInitializing = True
 		Fund_Resize(Me, New System.EventArgs())
 	End Sub

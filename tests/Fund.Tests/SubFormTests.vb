@@ -1,0 +1,227 @@
+Imports System.Reflection
+Imports Fund.Module1
+
+''' <summary>
+''' The jobs of the geology window (skvaj, opened by the main form's "Скважины" button), of the
+''' frost depth window it opens, and of the stiffness window from the Утилиты menu. Open-file
+''' dialogs get their path from a timer, as a person would type it.
+''' </summary>
+Public Class SubFormTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "fundsub-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly main As Global.Fund.Fund
+    Private ReadOnly kkBefore As Short
+    Private Shared started As Boolean
+    Private ReadOnly messagesBefore As Integer = Ui.Messages.Count
+
+    Public Sub New()
+        Directory.CreateDirectory(dir)
+        main = Ui.Main()
+        ' The countdown opens the menus, then tells that the other modules are missing.
+        If Not started Then
+            For i = 1 To 60
+                If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
+                Ui.Pump(100)
+            Next
+            Ui.Pump(1000)
+            started = True
+        End If
+        kkBefore = kk
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub()
+                   For Each w In New Form() {Global.Fund.My.MyProject.Forms.promerz, Global.Fund.My.MyProject.Forms.skvaj, Global.Fund.My.MyProject.Forms.jest}
+                       If w.Visible Then w.Close()
+                   Next
+                   kk = kkBefore
+               End Sub)
+        Directory.Delete(dir, True)
+    End Sub
+
+    ''' <summary>What the program said during this test.</summary>
+    Private Function Said() As IEnumerable(Of String)
+        Return Ui.Messages.Skip(messagesBefore)
+    End Function
+
+    ''' <summary>A click of a label, picture or grid cell, as the mouse gives it.</summary>
+    Private Shared Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Cell(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, c As Integer) As String
+        g.Row = r : g.Col = c
+        Return g.Text
+    End Function
+
+    Private Shared Sub SetRow(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, ParamArray texts As String())
+        g.Row = r
+        For c = 0 To texts.Length - 1
+            g.Col = c : g.Text = texts(c)
+        Next
+    End Sub
+
+    ''' <summary>Opens the geology window with the main form's "Скважины" button.</summary>
+    Private Function OpenBoreholes() As Global.Fund.skvaj
+        Return Ui.Run(Function()
+                          main.Command15.PerformClick()
+                          Return Global.Fund.My.MyProject.Forms.skvaj
+                      End Function)
+    End Function
+
+    ''' <summary>One borehole С1 (mouth 152.35, УГВ 151) of one 5 m layer of soil set row 1 (type 2).</summary>
+    Private Shared Sub OneBorehole(s As Global.Fund.skvaj)
+        s.DetailGrid1.Rows = 3
+        SetRow(s.DetailGrid1, 1, "1", "Суглинок", "25", "1200/3600", "1.9", "20", "2", "0.35", "Нет", "2")
+        s.DetailGrid1.Col = 13 : s.DetailGrid1.CellBackColor = Drawing.Color.FromArgb(200, 150, 100)
+        s.BoreholeGrid.Rows = 3
+        SetRow(s.BoreholeGrid, 1, "С1", "152.35", "151", "140")
+        lskv(1, 1) = 1 : lskv(1, 2) = 1 : lskv(1, 32) = 5000
+        nskv(1, 1) = 0
+        s.BoreholeGrid.Row = 1
+    End Sub
+
+    ''' <summary>Runs a step that opens Fund's open-file dialog and types the path into it.</summary>
+    Private Sub WithOpenFile(file As String, stepAction As Action)
+        Ui.Run(Sub()
+                   Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                   Using timer As New Timer With {.Interval = 50}
+                       AddHandler timer.Tick,
+                           Sub()
+                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not seen.Contains(x) AndAlso x.Text = "Открытие файла").ToList()
+                                   seen.Add(w)
+                                   w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                   CType(w.AcceptButton, Button).PerformClick()
+                               Next
+                           End Sub
+                       timer.Start()
+                       stepAction()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BoreholeSet_SavedToFgeAndReadBack()
+        Dim s = OpenBoreholes()
+        Dim fge = Path.Combine(dir, "calc.fge")
+        Ui.Run(Sub()
+                   kk = 1
+                   OneBorehole(s)
+                   nskv(1, 1) = -1 : nskv(1, 2) = 1.5
+                   s.Text10.Text = Path.Combine(dir, "calc.fun")
+                   s.Command3.PerformClick()
+                   s.BoreholeGrid.Rows = 2
+                   s.DetailGrid1.Rows = 2
+                   lskv(1, 32) = 0 : nskv(1, 2) = 0
+               End Sub)
+        Assert.Contains("Файл " & fge & " успешно создан.", Said())
+
+        WithOpenFile(fge, Sub() s.Command4.PerformClick())
+
+        Assert.Contains("Файл успешно загружен.", Said())
+        Ui.Run(Sub()
+                   Assert.Equal({"С1", "152.35", "151", "140"}, Enumerable.Range(0, 4).Select(Function(c) Cell(s.BoreholeGrid, 1, c)))
+                   Assert.Equal("Суглинок", Cell(s.DetailGrid1, 1, 1))
+                   Cell(s.DetailGrid1, 1, 13)
+                   Assert.Equal(Drawing.Color.FromArgb(200, 150, 100).ToArgb(), s.DetailGrid1.CellBackColor.ToArgb())
+                   Assert.Equal("Суглинок", Cell(s.BackupGrid, 1, 1))
+               End Sub)
+        Assert.Equal(5000, lskv(1, 32))
+        Assert.Equal({-1.0F, 1.5F}, {nskv(1, 1), nskv(1, 2)})
+    End Sub
+
+    <Fact>
+    Public Sub GeologyTxt_FillsSoilSetBoreholesLayersSplitAtWaterAndCollapse()
+        Dim txt = Path.Combine(dir, "geo.txt")
+        File.WriteAllLines(txt, {
+            "заголовок", "zenmetro_geo_element_start",
+            "1,""Песок"",30,1500,4500,1.8,30,0.1,0.3,""Нет"",3,1.75,28,0.1,255,200,0,0,0,0,0,0,0.5,0",
+            "1,""Песок водонасыщенный"",25,1200,3600,1.0,28,0.1,0.3,""Нет"",3,0.95,26,0.1,0,0,255,0,1,0,0,0,0.6,1",
+            "zenmetro_geo_element_end",
+            "zenmetro_geo_skvaj_start",
+            """Г1"",160.5,159.15,150.0,1,1,2500",
+            "zenmetro_geo_skvaj_end",
+            "zenmetro_geo_prosad_start",
+            """Г1"",1,2,1.0,9.806652,3,4,5",
+            "zenmetro_geo_prosad_end"})
+        Dim s = OpenBoreholes()
+
+        WithOpenFile(txt, Sub() Click(s.Label17))
+
+        Ui.Run(Sub()
+                   Assert.Equal({"Г1", "160.5", "159.15", "150"}, Enumerable.Range(0, 4).Select(Function(c) Cell(s.BoreholeGrid, 1, c)))
+                   Assert.Equal(3, s.BoreholeGrid.Rows)
+                   Assert.Equal({"Песок", "1500/4500", "28"}, {Cell(s.DetailGrid1, 1, 1), Cell(s.DetailGrid1, 1, 3), Cell(s.DetailGrid1, 2, 5)})
+                   Assert.Equal("Песок водонасыщенный", Cell(s.DetailGrid1, 2, 1))
+                   Cell(s.DetailGrid1, 2, 13)
+                   Assert.Equal(Drawing.Color.FromArgb(0, 0, 255).ToArgb(), s.DetailGrid1.CellBackColor.ToArgb())
+                   Assert.Equal("слабовыветрелый", Cell(s.DetailGrid1, 2, 15))
+               End Sub)
+        ' 2500 mm from 160.5 cross the water at 159.15: 1350 mm of row 1 above, 1150 of row 2 below.
+        Assert.Equal({2S, 1S, 2S, 1350S, 1150S}, {lskv(1, 1), lskv(1, 2), lskv(1, 3), lskv(1, 32), lskv(1, 33)})
+        Assert.Equal({-1.0F, 1.0F, 1.0F, 5.0F}, {nskv(1, 1), nskv(1, 2), nskv(1, 32), nskv(1, 122)})
+    End Sub
+
+    <Fact>
+    Public Sub Stiffness_WritesTheTableForScad()
+        Dim file = stempdir_ & "жесткости.txt"
+        IO.File.Delete(file)
+        Dim mark = (sname(1), Enumerable.Range(0, 169).Select(Function(c) f(1, c)).ToArray())
+        Ui.Run(Sub()
+                   kk = 1 : sname(1) = "Ф1"
+                   For c = 1 To 168 : f(1, c) = 0 : Next
+                   f(1, 5) = 100 : f(1, 31) = 10
+                   main._yuty_5.PerformClick()
+                   Dim j = Global.Fund.My.MyProject.Forms.jest
+                   Assert.True(j.Visible)
+                   j.Option4.Checked = True
+                   j.Command1.PerformClick()
+               End Sub)
+        sname(1) = mark.Item1
+        For c = 0 To 168 : f(1, c) = mark.Item2(c) : Next
+        Dim lines = IO.File.ReadAllLines(file)
+        Assert.Equal("Марка" & vbTab & "Nmax,т" & vbTab & "S, мм" & vbTab & "Nmax/S, т/м", lines(0))
+        Assert.Equal("Ф1" & vbTab & "100.0" & vbTab & "10.0" & vbTab & "10000", lines(1).Replace(",", "."))
+    End Sub
+
+    <Fact>
+    Public Sub Frost_DepthForMoscowUnderTheBorehole()
+        Dim s = OpenBoreholes()
+        Dim p = Ui.Run(Function()
+                           OneBorehole(s)
+                           s.Text1.Text = "150"
+                           s.Button1.PerformClick()
+                           Dim pr = Global.Fund.My.MyProject.Forms.promerz
+                           pr.RadioButton1.Checked = True
+                           pr.Combo1.SelectedItem = "Москва"
+                           pr.Button1.PerformClick()
+                           Return pr.ResultBox.Text.Replace(",", ".")
+                       End Function)
+        ' d0 = 0.28 for soil type 2, Mt = 19.9: dfn = 0.28·√19.9, df = 1.1·dfn below the mouth, 2.35 above the zero 150.
+        Assert.Contains("Город: Москва", p)
+        Assert.Contains("dfn = d0*корень(Mt) = 1.249м", p)
+        Assert.Contains("df = kh*dfn = 1.374м (отн. отметка: 0.976м)", p)
+    End Sub
+
+    <Fact>
+    Public Sub CollapseTable_CopiedFromOneBoreholeAndPastedIntoAnother()
+        Dim s = OpenBoreholes()
+        Ui.Run(Sub()
+                   OneBorehole(s)
+                   s.BoreholeGrid.Rows = 4
+                   SetRow(s.BoreholeGrid, 2, "С2", "150", "149", "")
+                   lskv(2, 1) = 0
+                   nskv(1, 1) = 2 : nskv(1, 2) = 1 : nskv(1, 3) = 2.5 : nskv(1, 32) = 0.3 : nskv(1, 33) = 0.45
+                   For i = 1 To 151 : nskv(2, i) = 0 : Next
+                   s.BoreholeGrid.Row = 1 : Click(s.Label14)
+                   Click(s.Image1)
+                   s.BoreholeGrid.Row = 2 : Click(s.Label14)
+                   Click(s.Image2)
+                   Assert.Equal(3, s.BoreholeSummaryGrid.Rows)
+                   Assert.Equal("0.45", Cell(s.BoreholeSummaryGrid, 2, 2))
+               End Sub)
+        Assert.Contains("Таблица скопирована.", Said())
+        Assert.Equal({2.0F, 1.0F, 2.5F, 0.3F, 0.45F}, {nskv(2, 1), nskv(2, 2), nskv(2, 3), nskv(2, 32), nskv(2, 33)})
+    End Sub
+End Class
