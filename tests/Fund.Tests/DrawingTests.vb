@@ -1,0 +1,49 @@
+Imports M = Fund.Module1
+
+''' <summary>The DWG constructor (aut) as a person uses it: a calculated mark drawn into fm.lsp for AutoCAD.</summary>
+Public Class DrawingTests
+    <Fact>
+    Public Sub DwgConstructor_WritesFmLspWithTheMarksSoleOutline()
+        Dim main = Ui.Main()
+        For i = 1 To 80
+            If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
+            Ui.Pump(100)
+        Next
+        ' a mark typed in the main form and calculated ("Применить" twice, "Текущий")
+        Ui.Run(Sub()
+                   main.Text1(0).Text = "ФД"
+                   main.InputCommand0.PerformClick()
+                   If main.Command16.Text = "R по скважине" Then main.Command16.PerformClick()
+                   Dim v = {"ФД", "1.2", "1.2", "1.5/1.8/0", "2/0", "60", "4", "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
+                   For i = 1 To 17 : main.Text1(i).Text = v(i) : Next
+                   main.InputCommand0.PerformClick()
+                   main.RecalcButton.PerformClick()
+               End Sub)
+        Dim a = CInt(M.f(M.kk, 14) * 1000), b = CInt(M.f(M.kk, 13) * 1000)
+        Assert.True(a >= 1200 AndAlso b >= 1200, $"{a}x{b} " & String.Join("|", Ui.Messages))
+        Dim fm = M.stempdir_common & "fm.lsp", since = Date.Now.AddSeconds(-1)
+        Dim aut = Ui.Run(Function() Global.Fund.My.MyProject.Forms.aut)
+        Dim acad = Ui.Run(Function() Global.Fund.My.MyProject.Forms.acad)
+        Ui.Run(Sub()
+                   main._yuty_3.PerformClick()
+                   ' the mark with its sole A x B, one mark per sheet
+                   aut.Combo1.Text = "ФД"
+                   aut.Text1(0).Text = CStr(a)
+                   aut.Text1(1).Text = CStr(b)
+                   aut.Command1.PerformClick()
+                   aut.Text1(22).Text = "1"
+                   ' "Графика": the line types read from linetype.txt
+                   aut.m_nastr.PerformClick()
+                   For Each i In {0, 1, 3, 6} : acad.Combo1(i).SelectedIndex = 0 : Next
+                   acad.Close()
+                   aut.Command12.PerformClick()
+               End Sub)
+        Assert.True(File.Exists(fm) AndAlso File.GetLastWriteTime(fm) >= since, String.Join("|", Ui.Messages))
+        Dim lsp = File.ReadAllText(fm)
+        Ui.Run(Sub() aut.Close())
+        Assert.Contains($"(command ""_line"" (list (+ x1 0) (+ y1 {b})) (list (+ x1 0) (+ y1 0)) (list (+ x1 {a}) (+ y1 0)) (list (+ x1 {a}) (+ y1 {b})) (list (+ x1 0) (+ y1 {b})) _c)", lsp)
+        Assert.Contains("(setvar ""celtype"" ""CONTINUOUS"")", lsp)
+        Assert.Contains("(setvar ""pickbox"" x2 )", lsp)
+        Assert.True(Ui.Run(Function() main.Enabled))
+    End Sub
+End Class
