@@ -146,20 +146,32 @@ nxt:
 		If _selectedIndex <= 0 Then Exit Sub
 		If f(_selectedIndex, 13) <= -30000 Then Exit Sub
 		_rowIndex = _selectedIndex
+		SavedRow = _selectedIndex
 		BaseWidth = f(_selectedIndex, 14)
 		FoundationWidth = f(_selectedIndex, 13)
 		Graff.Clear(DrawPanel.BackColor)
+		' pod_plan/DrawPodFill начинают с podpod1 (возврат сохраненных podpod размеров подколонника)
+		If iris < 4 Then PedestalIndex = SavedRow : podpod()
 		Select Case iris
 			Case 1
+				' план подошвы B x A в масштабе окна (поля - как в разрезе otch7)
+				dmas = Math.Min((DrawPanel.ClientRectangle.Width - VB6.TwipsToPixelsX(525)) / BaseWidth, (DrawPanel.ClientRectangle.Height - VB6.TwipsToPixelsY(625)) / FoundationWidth)
+				LinePen.Color = Color.Black : LinePen.DashStyle = Drawing2D.DashStyle.Solid
+				Graff.DrawRectangle(LinePen, 0, 0, CInt(BaseWidth * dmas), CInt(FoundationWidth * dmas))
+				DrawLayers2And3()
 				pod_plan()
 				risprod()
 			Case 2, 3
-				DrawLayers2And3()
-				DrawPodFill()
+				' разрез: масштаб, ступени и подколонник (otch7)
+				LinePen.DashStyle = Drawing2D.DashStyle.Solid
+				otch7()
 			Case 4
 				raschog_Click()
 		End Select
+		If iris < 4 Then PedestalIndex = SavedRow : podpod1()
 		DrawPanel.Image = imgf.Clone
+		' картинка - в рамке "Схема" (P1), которую ToggleTablePanel при закрытии таблицы скважин скрыл
+		If iris > 0 Then DrawPanel.Visible = True
 		If ReportStage = 3 Then
 			' отчет по ступеням и подколоннику всех марок
 			Dim i, isel As Short

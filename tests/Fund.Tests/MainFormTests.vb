@@ -84,6 +84,12 @@ Public Class MainFormTests
         Dim r0 = Num(report, "R")
         Assert.True(r0 > 0 AndAlso Num(report, "Pср") <= r0 AndAlso Num(report, "Pкр") <= 1.2 * r0 AndAlso Num(report, "Pугл") <= 1.5 * r0 AndAlso Num(report, "Pmin") >= 0, report)
         Assert.Equal(M.f(1, 11), Num(report, "Pугл"), 2)
+        ' "План" draws the mark into the "Схема" frame's picture (P1) and shows it.
+        Assert.True(Ui.Run(Function()
+                               main.cmdrasch(0).PerformClick()
+                               Dim bmp = CType(main.DrawPanel.Image, Drawing.Bitmap)
+                               Return main.DrawPanel.Visible AndAlso Enumerable.Range(0, bmp.Width * bmp.Height).Any(Function(k) bmp.GetPixel(k Mod bmp.Width, k \ bmp.Width) <> bmp.GetPixel(0, 0))
+                           End Function))
         ' "Все" sizes every mark the same way.
         EnterMark("Ф2", "90")
         Ui.Run(Sub() main.cmdrasch(1).PerformClick())
