@@ -49,12 +49,13 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return Strings.Format(expression, style)
         End Function
 
+        ''' <summary>VB6 List(index): an index past the list gives an empty string.</summary>
         Public Function GetItemString(ByVal list As ComboBox, ByVal index As Integer) As String
-            Return list.GetItemText(list.Items(index))
+            Return If(index < list.Items.Count, list.GetItemText(list.Items(index)), "")
         End Function
 
         Public Function GetItemString(ByVal list As ListBox, ByVal index As Integer) As String
-            Return list.GetItemText(list.Items(index))
+            Return If(index < list.Items.Count, list.GetItemText(list.Items(index)), "")
         End Function
 
         Public Sub SetItemString(ByVal list As ComboBox, ByVal index As Integer, ByVal value As String)

@@ -4,21 +4,10 @@ Imports M = Fund.Module1
 Public Class DrawingTests
     <Fact>
     Public Sub DwgConstructor_WritesFmLspWithTheMarksSoleStepPedestalAndBolts()
-        Dim main = Ui.Main()
-        For i = 1 To 80
-            If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
-            Ui.Pump(100)
-        Next
-        ' a mark typed in the main form and calculated ("Применить" twice, "Текущий")
-        Ui.Run(Sub()
-                   main.Text1(0).Text = "ФД"
-                   main.InputCommand0.PerformClick()
-                   If main.Command16.Text = "R по скважине" Then main.Command16.PerformClick()
-                   Dim v = {"ФД", "1.2", "1.2", "1.5/1.8/0", "2/0", "60", "4", "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
-                   For i = 1 To 17 : main.Text1(i).Text = v(i) : Next
-                   main.InputCommand0.PerformClick()
-                   main.RecalcButton.PerformClick()
-               End Sub)
+        Dim main = Ui.StartAnew()
+        ' a mark typed in the main form and calculated ("Текущий")
+        Ui.EnterMark(main, "ФД", "60")
+        Ui.Run(Sub() main.RecalcButton.PerformClick())
         Dim a = CInt(M.f(M.kk, 14) * 1000), b = CInt(M.f(M.kk, 13) * 1000)
         Assert.True(a >= 1200 AndAlso b >= 1200, $"{a}x{b} " & String.Join("|", Ui.Messages))
         Dim fm = M.stempdir_common & "fm.lsp", since = Date.Now.AddSeconds(-1)
@@ -31,6 +20,9 @@ Public Class DrawingTests
                    aut.Text1(0).Text = CStr(a)
                    aut.Text1(1).Text = CStr(b)
                    aut.Command1.PerformClick()
+                   ' picked from the list again: no anchor base is set for it in a new session
+                   aut.Combo1.SelectedIndex = -1
+                   aut.Combo1.SelectedIndex = 0
                    aut.Text1(22).Text = "1"
                    ' a pedestal 900 x 600 on the sole's axis, 1500 high ("Подколонник" - "Добавить")
                    aut.Text1(5).Text = "900"

@@ -3,8 +3,7 @@ Imports System.Reflection
 Public Class FormsTests
     <Fact>
     Public Sub EveryForm_OpensAndHidesAsItsDefaultInstanceWithoutFault()
-        Ui.Main()
-        Ui.Pump(4500)
+        Ui.Ready()
         Dim before = Ui.Messages.Count, faults As New List(Of String)
         Dim names = GetType(Global.Fund.Fund).Assembly.GetTypes().Where(Function(t) t.IsSubclassOf(GetType(Form)) AndAlso t IsNot GetType(Global.Fund.Fund)).Select(Function(t) t.Name).ToList()
         Dim onThread As Threading.ThreadExceptionEventHandler = Sub(s, e) faults.Add(e.Exception.ToString())

@@ -2,15 +2,6 @@ Imports System.Reflection
 
 ''' <summary>Jobs the main form's menus and buttons start, driven as a person would.</summary>
 Public Class HandlerTests
-    Private Shared Function Ready() As Global.Fund.Fund
-        Dim main = Ui.Main()
-        For i = 1 To 60
-            If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
-            Ui.Pump(100)
-        Next
-        Return main
-    End Function
-
     ''' <summary>A click on a label (labels have no PerformClick).</summary>
     Private Shared Sub Click(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
@@ -18,7 +9,7 @@ Public Class HandlerTests
 
     <Fact>
     Public Sub Stoyka_CalculatesAndShowsItsReportInForm33()
-        Dim main = Ready()
+        Dim main = Ui.StartAnew()
         Ui.Run(Sub() main.m_stoyka.PerformClick())
         Dim st = Ui.Run(Function() Global.Fund.My.MyProject.Forms.stoyka)
         Assert.True(Ui.Run(Function() st.Visible AndAlso Not main.Enabled))
@@ -48,7 +39,7 @@ Public Class HandlerTests
 
     <Fact>
     Public Sub SeismicAndSoilCategoryChoicesAreSavedWithTheProject()
-        Dim main = Ready()
+        Dim main = Ui.StartAnew()
         Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "zen_" & Guid.NewGuid().ToString("N"))).FullName
         Dim file = Path.Combine(dir, "seys.fun")
         Dim fi = GetType(Global.Fund.Fund).GetField("SaveFilePath", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -81,11 +72,9 @@ Public Class HandlerTests
 
     <Fact>
     Public Sub CombinatorLoadsReplaceTheMarksLoadsThroughTableK()
-        Dim main = Ready()
+        Dim main = Ui.StartAnew()
+        Ui.EnterMark(main, "Ф1", "1")
         Ui.Run(Sub()
-                   Global.Fund.Module1.kk = 1
-                   Global.Fund.Module1.sname(1) = "Ф1"
-                   Global.Fund.Module1.f(1, 5) = 1
                    Clipboard.SetText("&Ф1 ZENMETRO 10 1 2 0.5 0.6" & vbCrLf & "12,5 3 4 1 1" & vbCrLf)
                    Click(main.Label24)
                End Sub)
@@ -105,6 +94,5 @@ Public Class HandlerTests
         Assert.Equal({10.0F, 1.0F, 2.0F, 0.5F, 0.6F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(1, k)))
         Assert.Equal({12.5F, 3.0F, 4.0F, 1.0F, 1.0F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(2, k)))
         Assert.Equal("Ф1", Global.Fund.Module1.sname(2))
-        Ui.Run(Sub() Global.Fund.Module1.kk = 0)
     End Sub
 End Class

@@ -6,29 +6,7 @@ Imports M = Fund.Module1
 ''' the report, and the File menu (new, save, open).
 ''' </summary>
 Public Class MainFormTests
-    Private ReadOnly main As Global.Fund.Fund = Ui.Main()
-
-    Public Sub New()
-        For i = 1 To 80
-            If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
-            Ui.Pump(100)
-        Next
-        ' the countdown's own messages (modules not attached) come right after the menus open
-        Ui.Pump(400)
-        StartAnew()
-    End Sub
-
-    ' "Применить" opens the fields; R is given (Frame2, Text1(10)); "Применить" again stores the mark.
-    Private Sub EnterMark(name As String, p As String)
-        Ui.Run(Sub()
-                   main.Text1(0).Text = name
-                   main.InputCommand0.PerformClick()
-                   If main.Command16.Text = "R по скважине" Then main.Command16.PerformClick()
-                   Dim v = {name, "1.2", "1.2", "1.5/1.8/0", "2/0", p, "4", "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
-                   For i = 1 To 17 : main.Text1(i).Text = v(i) : Next
-                   main.InputCommand0.PerformClick()
-               End Sub)
-    End Sub
+    Private ReadOnly main As Global.Fund.Fund = Ui.StartAnew()
 
     ' A file dialog titled `title` is answered with `file` (Mono's dialog: its name box and OK).
     Private Shared Sub Answer(title As String, file As String, click As Action)
@@ -46,29 +24,13 @@ Public Class MainFormTests
         End Using
     End Sub
 
-    ' "Новый" asks "Cохранить данные ?" while marks are open: the user answers "Нет".
-    Private Sub StartAnew()
-        Dim answer As EventHandler =
-            Sub()
-                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Text = "Новый проект")
-                If box IsNot Nothing Then box.DialogResult = DialogResult.No
-            End Sub
-        ' (the test's message closer may close the question first, i.e. "Отмена": then ask again)
-        Ui.Run(Sub() AddHandler Application.Idle, answer)
-        For i = 1 To 10
-            Ui.Run(Sub() main.Nfi1Item0.PerformClick())
-            If M.kk = 0 Then Exit For
-        Next
-        Ui.Run(Sub() RemoveHandler Application.Idle, answer)
-    End Sub
-
     Private Shared Function Num(report As String, label As String) As Double
         Return Val(Regex.Match(report, Regex.Escape(label) & " = (-?[0-9.,]+)").Groups(1).Value.Replace(",", "."))
     End Function
 
     <Fact>
     Public Sub CurrentMark_GetsFootingThatPassesTheChecksItsReportStates()
-        EnterMark("Ф1", "60")
+        Ui.EnterMark(main, "Ф1", "60")
         Ui.Run(Sub() main.RecalcButton.PerformClick())
         Assert.Equal(1, CInt(M.kk))
         Dim a = M.f(1, 14), b = M.f(1, 13)
@@ -91,21 +53,21 @@ Public Class MainFormTests
                                Return main.DrawPanel.Visible AndAlso Enumerable.Range(0, bmp.Width * bmp.Height).Any(Function(k) bmp.GetPixel(k Mod bmp.Width, k \ bmp.Width) <> bmp.GetPixel(0, 0))
                            End Function))
         ' "Все" sizes every mark the same way.
-        EnterMark("Ф2", "90")
+        Ui.EnterMark(main, "Ф2", "90")
         Ui.Run(Sub() main.cmdrasch(1).PerformClick())
         Assert.True(M.f(2, 14) * M.f(2, 13) > a * b, $"{M.f(2, 14)}x{M.f(2, 13)}")
     End Sub
 
     <Fact>
     Public Sub SavedProject_OpensAgainWithTheSameMarksAndData()
-        EnterMark("Ф1", "60")
-        EnterMark("Ф2", "80")
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.EnterMark(main, "Ф2", "80")
         Ui.Run(Sub() main.cmdrasch(1).PerformClick())
         Dim saved = Enumerable.Range(1, 2).Select(Function(i) Enumerable.Range(1, 30).Select(Function(k) M.f(i, k)).ToArray()).ToArray()
         Dim file = Path.Combine(Path.GetTempPath(), "fund" & Guid.NewGuid().ToString("N") & ".fun")
         Answer("Cохранение файла", file, Sub() Ui.Run(Sub() main.ExportMenuItem.PerformClick()))
         Assert.True(IO.File.Exists(file))
-        StartAnew()
+        Ui.StartAnew()
         Assert.Equal(0, CInt(M.kk))
         Answer("Открытие файла", file, Sub() Ui.Run(Sub() main.Nfi1Item2.PerformClick()))
         Assert.Equal(2, CInt(M.kk))
@@ -120,7 +82,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub MarkWithoutName_IsRefusedWithItsMessage()
-        EnterMark("Ф1", "60")
+        Ui.EnterMark(main, "Ф1", "60")
         Dim seen = Ui.Messages.Count
         Ui.Run(Sub()
                    main.Text1(0).Text = "Ф1"

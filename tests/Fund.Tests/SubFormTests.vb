@@ -12,21 +12,11 @@ Public Class SubFormTests
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "fundsub-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly main As Global.Fund.Fund
     Private ReadOnly kkBefore As Short
-    Private Shared started As Boolean
     Private ReadOnly messagesBefore As Integer = Ui.Messages.Count
 
     Public Sub New()
         Directory.CreateDirectory(dir)
-        main = Ui.Main()
-        ' The countdown opens the menus, then tells that the other modules are missing.
-        If Not started Then
-            For i = 1 To 60
-                If Ui.Run(Function() main.mnufile.Enabled) Then Exit For
-                Ui.Pump(100)
-            Next
-            Ui.Pump(1000)
-            started = True
-        End If
+        main = Ui.Ready()
         kkBefore = kk
     End Sub
 

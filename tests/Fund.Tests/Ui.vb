@@ -10,8 +10,9 @@ Imports System.Reflection
 Friend Module Ui
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly thread As New Threading.Thread(AddressOf RunForms) With {.IsBackground = True}
-    Private ReadOnly ready As New Threading.ManualResetEventSlim()
+    Private ReadOnly loopReady As New Threading.ManualResetEventSlim()
     Private context As Threading.SynchronizationContext
+    Private countedDown As Boolean
 
     Private Sub RunForms()
         Dim closer As New Timer With {.Interval = 50}
@@ -19,8 +20,20 @@ Friend Module Ui
         closer.Start()
         context = New WindowsFormsSynchronizationContext()
         Threading.SynchronizationContext.SetSynchronizationContext(context)
-        ready.Set()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf Park
+        loopReady.Set()
         Application.Run()
+    End Sub
+
+    ' The runner aborts this thread when the tests are done; an abort inside an X or GDI+ call can
+    ' stall the test host, so the thread is parked in a managed wait first.
+    Private Sub Park(sender As Object, e As EventArgs)
+        Dim parked As New Threading.ManualResetEventSlim()
+        context.Post(Sub(state)
+                         parked.Set()
+                         Threading.Thread.Sleep(Threading.Timeout.Infinite)
+                     End Sub, Nothing)
+        parked.Wait(5000)
     End Sub
 
     Private Sub CloseMessages()
@@ -32,7 +45,7 @@ Friend Module Ui
 
     ''' <summary>Runs a step of a test on the forms' thread and returns its result.</summary>
     Public Function Run(Of T)(stepFunction As Func(Of T)) As T
-        If Not thread.IsAlive Then thread.SetApartmentState(Threading.ApartmentState.STA) : thread.Start() : ready.Wait()
+        If Not thread.IsAlive Then thread.SetApartmentState(Threading.ApartmentState.STA) : thread.Start() : loopReady.Wait()
         Dim result As T, failure As Exception = Nothing
         context.Send(Sub()
                          Try
@@ -66,4 +79,54 @@ Friend Module Ui
                        Return f
                    End Function)
     End Function
+
+    ''' <summary>The main form once its countdown has opened the menus and told which modules are missing.</summary>
+    Public Function Ready() As Global.Fund.Fund
+        Dim f = Main()
+        For i = 1 To 80
+            If Run(Function() f.mnufile.Enabled) Then Exit For
+            Pump(100)
+        Next
+        If Not countedDown Then Pump(1000) : countedDown = True
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' The main form with a new project, as a test that enters marks needs it: an edit left open is
+    ''' left with "Отмена", then "Новый" asks "Cохранить данные ?" and the user answers "Нет".
+    ''' </summary>
+    Public Function StartAnew() As Global.Fund.Fund
+        Dim f = Ready()
+        Dim answer As EventHandler =
+            Sub()
+                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Text = "Новый проект")
+                If box IsNot Nothing Then box.DialogResult = DialogResult.No
+            End Sub
+        Run(Sub()
+                If f.Text1(1).Visible Then f.InputCommand1.PerformClick()
+                AddHandler Application.Idle, answer
+            End Sub)
+        ' (the message closer may close the question first, i.e. "Отмена": then ask again)
+        For i = 1 To 10
+            Run(Sub() f.Nfi1Item0.PerformClick())
+            If Global.Fund.Module1.kk = 0 Then Exit For
+        Next
+        Run(Sub() RemoveHandler Application.Idle, answer)
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' A mark typed in the main form: "Применить" opens the fields; R is given (Frame2, Text1(10));
+    ''' "Применить" again stores the mark.
+    ''' </summary>
+    Public Sub EnterMark(f As Global.Fund.Fund, name As String, p As String)
+        Run(Sub()
+                f.Text1(0).Text = name
+                f.InputCommand0.PerformClick()
+                If f.Command16.Text = "R по скважине" Then f.Command16.PerformClick()
+                Dim v = {name, "1.2", "1.2", "1.5/1.8/0", "2/0", p, "4", "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
+                For i = 1 To 17 : f.Text1(i).Text = v(i) : Next
+                f.InputCommand0.PerformClick()
+            End Sub)
+    End Sub
 End Module
