@@ -11,12 +11,18 @@ Partial Friend Class Fund
 		Dim i, j As Short
 		Dim zag() As String = {"N", "Марка", "Bmin,м", "Amin,м", "H,м", "d,м", "P,т", "Ma,тм", "Mb,тм", "Ta,т", "Tb,т", "R,т/м2", "Gmax,т/м2", "Gmin,т/м2", "A,м", "B,м"}
 		Dim ik() As Short = {0, 0, 1, 2, 3, 16, 5, 6, 7, 8, 9, 10, 11, 12, 14, 13}
+		' нормативные значения нагрузок (Button6): P, M, T делятся на коэффициенты kpr (P/M/T/Полез.)
+		Dim kn() As Single = {1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1}
+		If b_norm_vid Then
+			Dim kp() As String = Split(Split(KprMenuItem.Text, " ")(0), "/")
+			kn(6) = Val(kp(0)) : kn(7) = Val(kp(1)) : kn(8) = kn(7) : kn(9) = Val(kp(2)) : kn(10) = kn(9)
+		End If
 		FlexGrid.Cols = 16
 		If kk + 1 < 2 Then FlexGrid.Rows = 2 Else FlexGrid.Rows = kk + 1
 		FlexGrid.Row = 0
 		For j = 0 To 15
 			FlexGrid.Col = j
-			FlexGrid.Text = zag(j)
+			FlexGrid.Text = zag(j) & If(kn(j Mod 11) <> 1, " норм.", "")
 		Next j
 		If kk = 0 Then
 			FlexGrid.Row = 1
@@ -40,6 +46,8 @@ Partial Friend Class Fund
 					Case 12 To 15
 						' -30000 и меньше - размеры не подобраны (нужен пересчет)
 						If f(i, 13) <= -30000 Then FlexGrid.Text = "-" Else FlexGrid.Text = Format(f(i, ik(j)), "0.0##")
+					Case 6 To 10
+						FlexGrid.Text = Format(f(i, ik(j)) / kn(j), "0.0##")
 					Case Else
 						FlexGrid.Text = Format(f(i, ik(j)), "0.0##")
 				End Select

@@ -237,6 +237,27 @@ Partial Friend Class Fund
 		nnhh()
 	End Sub
 
+	' "Отобразить нормативные значения нагрузок": таблица марок переключается между расчетными
+	' и нормативными нагрузками.
+	Private Sub Button6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button6.Click
+		b_norm_vid = Not b_norm_vid
+		pocaz()
+	End Sub
+
+	' "Векторное сложение нагрузок для текущей марки": во всех комбинациях марки Ma, Mb и Ta, Tb
+	' заменяются их равнодействующими M = √(Ma² + Mb²), T = √(Ta² + Tb²) по направлению A.
+	Private Sub m_vect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_vect.Click
+		Dim k As Short
+		If _selectedIndex = 0 Then MsgBox("Не выбрана марка !", MsgBoxStyle.Information, "Нагрузки") : Exit Sub
+		For k = 1 To kk
+			If sname(k) = sname(_selectedIndex) Then
+				f(k, 6) = Math.Sqrt(f(k, 6) ^ 2 + f(k, 7) ^ 2) : f(k, 7) = 0
+				f(k, 8) = Math.Sqrt(f(k, 8) ^ 2 + f(k, 9) ^ 2) : f(k, 9) = 0
+			End If
+		Next
+		pocaz()
+	End Sub
+
 	Private Sub shivs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles shivs.Click
 		Dim s As String
 		s = InputBox("Задайте шаг изменения высоты ступени при подборе, мм", "Шаг ступени", Str(Val(shivs.Text)))

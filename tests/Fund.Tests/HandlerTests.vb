@@ -95,4 +95,60 @@ Public Class HandlerTests
         Assert.Equal({12.5F, 3.0F, 4.0F, 1.0F, 1.0F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(2, k)))
         Assert.Equal("Ф1", Global.Fund.Module1.sname(2))
     End Sub
+
+    <Fact>
+    Public Sub LoadsImportedFromATextFileThroughLabel22_BecomeTheMarksCombinations()
+        Dim main = Ui.StartAnew()
+        Dim file = Path.Combine(Path.GetTempPath(), "loads" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(file, "60,4,3,1,1" & vbCrLf & "80.5,-2,1,0.5,0.5" & vbCrLf)
+        Ui.EnterMark(main, "Ф1", "10")
+        ' "Умножать значение вертикальной силы на -1 ?" - "Нет"
+        Ui.Answers("Нагрузки") = DialogResult.No
+        ' "Комби": each record is a new load combination of the mark being edited
+        Ui.WithFile("Открытие файла", file, Sub()
+                                                main.Check5.Checked = True
+                                                main.Text1(0).Text = "Ф1"
+                                                main.InputCommand0.PerformClick()
+                                                Click(main.Label22)
+                                            End Sub)
+        Ui.Answers.Remove("Нагрузки")
+        Ui.Run(Sub() main.Check5.Checked = False)
+        IO.File.Delete(file)
+        Dim rows = Enumerable.Range(1, Global.Fund.Module1.kk).Where(Function(i) Global.Fund.Module1.sname(i) = "Ф1").Select(Function(i) Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(i, k)).ToArray()).ToList()
+        Assert.Equal(3, rows.Count)
+        Assert.Contains({60.0F, 4.0F, 3.0F, 1.0F, 1.0F}, rows)
+        Assert.Contains({80.5F, -2.0F, 1.0F, 0.5F, 0.5F}, rows)
+        Assert.False(Ui.Run(Function() main.Text1(1).Visible))
+    End Sub
+
+    <Fact>
+    Public Sub Button6_ShowsTheNormativeLoadsInTheMarksTableAndBack()
+        Dim main = Ui.StartAnew()
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim cell = Function() As String
+                       main.FlexGrid.Row = 1 : main.FlexGrid.Col = 6
+                       Return main.FlexGrid.Text.Replace(",", ".")
+                   End Function
+        ' the design value divided by the factor P of "1.15/1.15/1.15/1.15 - Коэффициенты привидения ..."
+        Assert.Equal(60 / 1.15, Val(Ui.Run(Function()
+                                               main.Button6.PerformClick()
+                                               Return cell()
+                                           End Function)), 3)
+        Assert.Equal(60.0, Val(Ui.Run(Function()
+                                          main.Button6.PerformClick()
+                                          Return cell()
+                                      End Function)))
+    End Sub
+
+    <Fact>
+    Public Sub VectorSum_ReplacesTheMarksMomentsAndShearsByTheirResultants()
+        Dim main = Ui.StartAnew()
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.Run(Sub()
+                   main.FlexGrid.Row = 1
+                   main.m_vect.PerformClick()
+               End Sub)
+        ' Ma 4, Mb 3, Ta 1, Tb 1
+        Assert.Equal({60.0F, 5.0F, 0.0F, CSng(Math.Sqrt(2)), 0.0F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(1, k)))
+    End Sub
 End Class

@@ -8,22 +8,6 @@ Imports M = Fund.Module1
 Public Class MainFormTests
     Private ReadOnly main As Global.Fund.Fund = Ui.StartAnew()
 
-    ' A file dialog titled `title` is answered with `file` (Mono's dialog: its name box and OK).
-    Private Shared Sub Answer(title As String, file As String, click As Action)
-        Using timer As New Timer With {.Interval = 50}
-            AddHandler timer.Tick,
-                Sub()
-                    Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.Text = title)
-                    If d Is Nothing Then Exit Sub
-                    timer.Stop()
-                    d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                    CType(d.AcceptButton, Button).PerformClick()
-                End Sub
-            timer.Start()
-            click()
-        End Using
-    End Sub
-
     Private Shared Function Num(report As String, label As String) As Double
         Return Val(Regex.Match(report, Regex.Escape(label) & " = (-?[0-9.,]+)").Groups(1).Value.Replace(",", "."))
     End Function
@@ -65,11 +49,11 @@ Public Class MainFormTests
         Ui.Run(Sub() main.cmdrasch(1).PerformClick())
         Dim saved = Enumerable.Range(1, 2).Select(Function(i) Enumerable.Range(1, 30).Select(Function(k) M.f(i, k)).ToArray()).ToArray()
         Dim file = Path.Combine(Path.GetTempPath(), "fund" & Guid.NewGuid().ToString("N") & ".fun")
-        Answer("Cохранение файла", file, Sub() Ui.Run(Sub() main.ExportMenuItem.PerformClick()))
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
         Assert.True(IO.File.Exists(file))
         Ui.StartAnew()
         Assert.Equal(0, CInt(M.kk))
-        Answer("Открытие файла", file, Sub() Ui.Run(Sub() main.Nfi1Item2.PerformClick()))
+        Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
         Assert.Equal(2, CInt(M.kk))
         Assert.Equal({"Ф1", "Ф2"}, Ui.Run(Function() Enumerable.Range(1, 2).Select(Function(i)
                                                                                         main.FlexGrid.Row = i : main.FlexGrid.Col = 1

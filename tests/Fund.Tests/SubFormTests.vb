@@ -72,25 +72,6 @@ Public Class SubFormTests
         s.BoreholeGrid.Row = 1
     End Sub
 
-    ''' <summary>Runs a step that opens Fund's open-file dialog and types the path into it.</summary>
-    Private Sub WithOpenFile(file As String, stepAction As Action)
-        Ui.Run(Sub()
-                   Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                   Using timer As New Timer With {.Interval = 50}
-                       AddHandler timer.Tick,
-                           Sub()
-                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not seen.Contains(x) AndAlso x.Text = "Открытие файла").ToList()
-                                   seen.Add(w)
-                                   w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                   CType(w.AcceptButton, Button).PerformClick()
-                               Next
-                           End Sub
-                       timer.Start()
-                       stepAction()
-                   End Using
-               End Sub)
-    End Sub
-
     <Fact>
     Public Sub BoreholeSet_SavedToFgeAndReadBack()
         Dim s = OpenBoreholes()
@@ -107,7 +88,7 @@ Public Class SubFormTests
                End Sub)
         Assert.Contains("Файл " & fge & " успешно создан.", Said())
 
-        WithOpenFile(fge, Sub() s.Command4.PerformClick())
+        Ui.WithFile("Открытие файла", fge, Sub() s.Command4.PerformClick())
 
         Assert.Contains("Файл успешно загружен.", Said())
         Ui.Run(Sub()
@@ -137,7 +118,7 @@ Public Class SubFormTests
             "zenmetro_geo_prosad_end"})
         Dim s = OpenBoreholes()
 
-        WithOpenFile(txt, Sub() Click(s.Label17))
+        Ui.WithFile("Открытие файла", txt, Sub() Click(s.Label17))
 
         Ui.Run(Sub()
                    Assert.Equal({"Г1", "160.5", "159.15", "150"}, Enumerable.Range(0, 4).Select(Function(c) Cell(s.BoreholeGrid, 1, c)))

@@ -3,12 +3,14 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Plays the user for the tests: every message box the program opens is noted and closed, and
+''' Plays the user for the tests: every message box the program opens is noted and closed (or
+''' answered, where a test has set the answer to its title), and
 ''' the message loop is pumped while the program's timers run. The forms live on one thread, so
 ''' every test runs its steps through Ui.Run on that thread.
 ''' </summary>
 Friend Module Ui
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Dictionary(Of String, DialogResult)
     Private ReadOnly thread As New Threading.Thread(AddressOf RunForms) With {.IsBackground = True}
     Private ReadOnly loopReady As New Threading.ManualResetEventSlim()
     Private context As Threading.SynchronizationContext
@@ -39,7 +41,7 @@ Friend Module Ui
     Private Sub CloseMessages()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
             Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-            f.Close()
+            If Answers.ContainsKey(f.Text) Then f.DialogResult = Answers(f.Text) Else f.Close()
         Next
     End Sub
 
@@ -91,27 +93,14 @@ Friend Module Ui
         Return f
     End Function
 
-    ''' <summary>
-    ''' The main form with a new project, as a test that enters marks needs it: an edit left open is
-    ''' left with "Отмена", then "Новый" asks "Cохранить данные ?" and the user answers "Нет".
-    ''' </summary>
+    ''' <summary>The main form with a new project: an edit left open is left with "Отмена", then "Новый"; to "Cохранить данные ?" the user answers "Нет".</summary>
     Public Function StartAnew() As Global.Fund.Fund
         Dim f = Ready()
-        Dim answer As EventHandler =
-            Sub()
-                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Text = "Новый проект")
-                If box IsNot Nothing Then box.DialogResult = DialogResult.No
-            End Sub
+        Answers("Новый проект") = DialogResult.No
         Run(Sub()
                 If f.Text1(1).Visible Then f.InputCommand1.PerformClick()
-                AddHandler Application.Idle, answer
+                f.Nfi1Item0.PerformClick()
             End Sub)
-        ' (the message closer may close the question first, i.e. "Отмена": then ask again)
-        For i = 1 To 10
-            Run(Sub() f.Nfi1Item0.PerformClick())
-            If Global.Fund.Module1.kk = 0 Then Exit For
-        Next
-        Run(Sub() RemoveHandler Application.Idle, answer)
         Return f
     End Function
 
@@ -127,6 +116,25 @@ Friend Module Ui
                 Dim v = {name, "1.2", "1.2", "1.5/1.8/0", "2/0", p, "4", "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
                 For i = 1 To 17 : f.Text1(i).Text = v(i) : Next
                 f.InputCommand0.PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Runs a step on the forms' thread; each file dialog titled `title` it opens gets `file` typed into its name box and OK.</summary>
+    Public Sub WithFile(title As String, file As String, stepAction As Action)
+        Run(Sub()
+                Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                Using timer As New Timer With {.Interval = 50}
+                    AddHandler timer.Tick,
+                        Sub()
+                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not seen.Contains(x) AndAlso x.Text = title).ToList()
+                                seen.Add(w)
+                                w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                CType(w.AcceptButton, Button).PerformClick()
+                            Next
+                        End Sub
+                    timer.Start()
+                    stepAction()
+                End Using
             End Sub)
     End Sub
 End Module
