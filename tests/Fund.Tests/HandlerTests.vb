@@ -125,19 +125,14 @@ Public Class HandlerTests
     Public Sub Button6_ShowsTheNormativeLoadsInTheMarksTableAndBack()
         Dim main = Ui.StartAnew()
         Ui.EnterMark(main, "Ф1", "60")
-        Dim cell = Function() As String
-                       main.FlexGrid.Row = 1 : main.FlexGrid.Col = 6
-                       Return main.FlexGrid.Text.Replace(",", ".")
-                   End Function
+        Dim toggle = Function() Val(Ui.Run(Function()
+                                                main.Button6.PerformClick()
+                                                main.FlexGrid.Row = 1 : main.FlexGrid.Col = 6
+                                                Return main.FlexGrid.Text.Replace(",", ".")
+                                            End Function))
         ' the design value divided by the factor P of "1.15/1.15/1.15/1.15 - Коэффициенты привидения ..."
-        Assert.Equal(60 / 1.15, Val(Ui.Run(Function()
-                                               main.Button6.PerformClick()
-                                               Return cell()
-                                           End Function)), 3)
-        Assert.Equal(60.0, Val(Ui.Run(Function()
-                                          main.Button6.PerformClick()
-                                          Return cell()
-                                      End Function)))
+        Assert.Equal(60 / 1.15, toggle(), 3)
+        Assert.Equal(60.0, toggle())
     End Sub
 
     <Fact>
