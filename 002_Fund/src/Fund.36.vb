@@ -22,7 +22,7 @@ Partial Friend Class Fund
 		FlexGrid.Row = 0
 		For j = 0 To 15
 			FlexGrid.Col = j
-			FlexGrid.Text = zag(j) & If(kn(j Mod 11) <> 1, " норм.", "")
+			FlexGrid.Text = zag(j) & If(b_norm_vid And j >= 6 And j <= 10, " норм.", "")
 		Next j
 		If kk = 0 Then
 			FlexGrid.Row = 1

@@ -99,7 +99,7 @@ Public Class HandlerTests
     <Fact>
     Public Sub LoadsImportedFromATextFileThroughLabel22_BecomeTheMarksCombinations()
         Dim main = Ui.StartAnew()
-        Dim file = Path.Combine(Path.GetTempPath(), "loads" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim file = Path.Combine(Ui.Folder, "loads.txt")
         IO.File.WriteAllText(file, "60,4,3,1,1" & vbCrLf & "80.5,-2,1,0.5,0.5" & vbCrLf)
         Ui.EnterMark(main, "Ф1", "10")
         ' "Умножать значение вертикальной силы на -1 ?" - "Нет"
@@ -113,7 +113,6 @@ Public Class HandlerTests
                                             End Sub)
         Ui.Answers.Remove("Нагрузки")
         Ui.Run(Sub() main.Check5.Checked = False)
-        IO.File.Delete(file)
         Dim rows = Enumerable.Range(1, Global.Fund.Module1.kk).Where(Function(i) Global.Fund.Module1.sname(i) = "Ф1").Select(Function(i) Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(i, k)).ToArray()).ToList()
         Assert.Equal(3, rows.Count)
         Assert.Contains({60.0F, 4.0F, 3.0F, 1.0F, 1.0F}, rows)

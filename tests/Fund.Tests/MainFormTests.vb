@@ -48,7 +48,7 @@ Public Class MainFormTests
         Ui.EnterMark(main, "Ф2", "80")
         Ui.Run(Sub() main.cmdrasch(1).PerformClick())
         Dim saved = Enumerable.Range(1, 2).Select(Function(i) Enumerable.Range(1, 30).Select(Function(k) M.f(i, k)).ToArray()).ToArray()
-        Dim file = Path.Combine(Path.GetTempPath(), "fund" & Guid.NewGuid().ToString("N") & ".fun")
+        Dim file = Path.Combine(Ui.Folder, "project.fun")
         Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
         Assert.True(IO.File.Exists(file))
         Ui.StartAnew()

@@ -9,7 +9,7 @@ Imports Fund.Module1
 Public Class SubFormTests
     Implements IDisposable
 
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "fundsub-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dir As String = Path.Combine(Ui.Folder, Guid.NewGuid().ToString("N"))
     Private ReadOnly main As Global.Fund.Fund
     Private ReadOnly kkBefore As Short
     Private ReadOnly messagesBefore As Integer = Ui.Messages.Count
@@ -27,7 +27,6 @@ Public Class SubFormTests
                    Next
                    kk = kkBefore
                End Sub)
-        Directory.Delete(dir, True)
     End Sub
 
     ''' <summary>What the program said during this test.</summary>

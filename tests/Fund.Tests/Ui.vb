@@ -15,6 +15,12 @@ Friend Module Ui
     Private ReadOnly loopReady As New Threading.ManualResetEventSlim()
     Private context As Threading.SynchronizationContext
     Private countedDown As Boolean
+    ''' <summary>
+    ''' The folder of this run for the files typed into file dialogs. It holds no pictures and stays
+    ''' to the end: Mono's dialog makes thumbnails of the pictures in the folder it opens, and its
+    ''' OK can then hang.
+    ''' </summary>
+    Public ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "fundtests-" & Guid.NewGuid().ToString("N"))).FullName
 
     Private Sub RunForms()
         Dim closer As New Timer With {.Interval = 50}
@@ -36,6 +42,7 @@ Friend Module Ui
                          Threading.Thread.Sleep(Threading.Timeout.Infinite)
                      End Sub, Nothing)
         parked.Wait(5000)
+        Directory.Delete(Folder, True)
     End Sub
 
     Private Sub CloseMessages()
@@ -122,12 +129,10 @@ Friend Module Ui
     ''' <summary>Runs a step on the forms' thread; each file dialog titled `title` it opens gets `file` typed into its name box and OK.</summary>
     Public Sub WithFile(title As String, file As String, stepAction As Action)
         Run(Sub()
-                Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
                 Using timer As New Timer With {.Interval = 50}
                     AddHandler timer.Tick,
                         Sub()
-                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not seen.Contains(x) AndAlso x.Text = title).ToList()
-                                seen.Add(w)
+                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Text = title).ToList()
                                 w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                 CType(w.AcceptButton, Button).PerformClick()
                             Next
