@@ -82,14 +82,10 @@ Partial Friend Class Fund
 				For k = 0 To UBound(kol)
 					f(i, kol(k)) = f(_selectedIndex, kol(k))
 				Next k
-				f(i, 13) = -30000
-				f(i, 14) = -30000
-				igemp(i, 1) = -1
+				ResetResults(i)
 			End If
 		Next i
-		f(_selectedIndex, 13) = -30000
-		f(_selectedIndex, 14) = -30000
-		igemp(_selectedIndex, 1) = -1
+		ResetResults(_selectedIndex)
 	End Sub
 
 	' Геология марки (скважина, подушки, здание, засыпка) - одна для всех комбинаций марки.
@@ -150,13 +146,18 @@ Partial Friend Class Fund
 		Command11.Text = Format(f(ichch, 37) + 1, "0")
 	End Sub
 
+	' Результаты строки i сбрасываются: марку нужно пересчитать.
+	Private Sub ResetResults(ByVal i As Short)
+		f(i, 13) = -30000
+		f(i, 14) = -30000
+		igemp(i, 1) = -1
+	End Sub
+
 	' Смена настройки, влияющей на все марки: результаты всех марок сбрасываются.
 	Private Sub nnhh()
 		Dim i As Short
 		For i = 1 To kk
-			f(i, 13) = -30000
-			f(i, 14) = -30000
-			igemp(i, 1) = -1
+			ResetResults(i)
 		Next i
 		pocaz()
 	End Sub
@@ -192,9 +193,7 @@ Partial Friend Class Fund
 		If _selectedIndex > 0 And Text1(1).Visible = False Then
 			f(_selectedIndex, 17) = _checkIndex
 			If _recalcFromCode = 0 Then
-				f(_selectedIndex, 13) = -30000
-				f(_selectedIndex, 14) = -30000
-				igemp(_selectedIndex, 1) = -1
+				ResetResults(_selectedIndex)
 				pocaz()
 			End If
 		End If
@@ -220,9 +219,7 @@ Partial Friend Class Fund
 		If _selectedIndex > 0 And Text1(1).Visible = False Then
 			f(_selectedIndex, 18) = kmnu
 			If icmd6 = 0 Then
-				f(_selectedIndex, 13) = -30000
-				f(_selectedIndex, 14) = -30000
-				igemp(_selectedIndex, 1) = -1
+				ResetResults(_selectedIndex)
 				pocaz()
 			End If
 		End If
@@ -304,9 +301,7 @@ Partial Friend Class Fund
 							If sname(i) = sname(_selectedIndex) Then
 								f(i, 89) = f(_selectedIndex, 89)
 								If f(i, 89) = 1 Then f(i, 2) = f(i, 1)
-								f(i, 13) = -30000
-								f(i, 14) = -30000
-								igemp(i, 1) = -1
+								ResetResults(i)
 							End If
 						Next i
 						pocaz()
@@ -403,9 +398,7 @@ Partial Friend Class Fund
 				If i1 = 2 Then _scaleFactorB = Val(s1) : _hollowRatioA = Val(s2)
 				If i1 = 4 Then _scaleFactorC = Val(s1) : _hollowRatioB = Val(s2)
 			Else
-				f(_selectedIndex, 13) = -30000
-				f(_selectedIndex, 14) = -30000
-				igemp(_selectedIndex, 1) = -1
+				ResetResults(_selectedIndex)
 			End If
 		End If
 		rr_Click(RecalcMenuItem, New System.EventArgs())

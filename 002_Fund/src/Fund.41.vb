@@ -64,7 +64,7 @@ Partial Friend Class Fund
 	' [4]/[5] заменить нагрузки, [6] ничего. Нагрузки узла - по 5 чисел P Ma Mb Ta Tb на комбинацию.
 	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 		Dim i, k, j, n, isel As Short
-		Dim s, sc, sm As String
+		Dim sc, sm As String
 		Dim v() As Single
 		Timer1.Enabled = False
 		i = ProgressIndicator.Value
@@ -111,9 +111,7 @@ Partial Friend Class Fund
 						isel = _selectedIndex
 					End If
 					For k = 0 To 4 : f(isel, 5 + k) = v(j * 5 + k) : Next k
-					f(isel, 13) = -30000
-					f(isel, 14) = -30000
-					igemp(isel, 1) = -1
+					ResetResults(isel)
 				Next j
 				table_k.NodeGrid.Item(8, i).Value = "выполнено"
 			End If
@@ -297,9 +295,7 @@ Partial Friend Class Fund
 			For i = 1 To kk
 				If sname(i) = sname(_selectedIndex) Then
 					If Command4.Text = "Сейсмика (нет)" Then f(i, 35) = 0 Else f(i, 35) = 1
-					f(i, 13) = -30000
-					f(i, 14) = -30000
-					igemp(i, 1) = -1
+					ResetResults(i)
 				End If
 			Next i
 			pocaz()
@@ -567,9 +563,7 @@ Partial Friend Class Fund
 		For i = 1 To kk
 			If f(i, 122) <> 1 And f(i, 37) <> 11 And f(_selectedIndex, 37) <> 11 Then
 				f(i, 37) = f(_selectedIndex, 37)
-				f(i, 13) = -30000
-				f(i, 14) = -30000
-				igemp(i, 1) = -1
+				ResetResults(i)
 			End If
 		Next i
 		pocaz()
@@ -585,9 +579,7 @@ Partial Friend Class Fund
 				f(i, 2) = (f(i, 19) + f(i, 21)) / 1000
 				f(i, 1) = (f(i, 20) + f(i, 22)) / 1000
 				If f(i, 30) = 2 Then f(i, 30) = 0
-				f(i, 13) = -30000
-				f(i, 14) = -30000
-				igemp(i, 1) = -1
+				ResetResults(i)
 			End If
 		Next i
 		pocaz()
@@ -599,9 +591,7 @@ Partial Friend Class Fund
 		For i = 1 To kk
 			If f(i, 122) <> 1 And f(i, 30) = 2 Then
 				f(i, 30) = 0
-				f(i, 13) = -30000
-				f(i, 14) = -30000
-				igemp(i, 1) = -1
+				ResetResults(i)
 			End If
 		Next i
 		pocaz()

@@ -65,20 +65,7 @@ Public Class table
         Dim k As Short
         Dim buf As String
         For k = 1 To kk
-            buf = sname(k)
-            ' This rebuilds each item's text exactly as the brief grid shows it; any change to
-            ' that display format must be repeated here, or no row will match.
-            If f(k, 74) = 1 Then buf = Chr(177) & buf
-            If fact_m.Check2.CheckState = CheckState.Checked Then
-                buf = buf & " / " & sfm(k, 1)
-                If Strings.Right(buf, 1) = "!" Then buf = Strings.Left(buf, Len(buf) - 1)
-            End If
-
-            If f(k, 90) = 1 Then buf = buf & "-[1]"
-            If f(k, 90) = 2 Then buf = buf & "-[2]"
-            If f(k, 90) = 3 Then buf = buf & "-[3]"
-
-
+            buf = BriefText(k)
             If buf = SecondGrid.Item(0, SecondGrid.CurrentCell.RowIndex).Value.ToString Then
                 kr_com = k
                 Exit For
