@@ -597,4 +597,17 @@ Partial Friend Class Fund
 		pocaz()
 	End Sub
 
+	' Минимальная высота нижней ступени марки f(,57), мм (новая марка - 300) - из меню "Минимальная высота нижней ступени".
+	Private Sub m_stupen_h1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_stupen_h1.Click
+		Dim i As Short
+		sys9 = sys8
+		For i = 1 To kk
+			If f(i, 122) <> 1 Then
+				f(i, 57) = Val(LabelMenu.Text)
+				ResetResults(i)
+			End If
+		Next i
+		pocaz()
+	End Sub
+
 End Class

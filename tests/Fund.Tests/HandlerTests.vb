@@ -145,4 +145,20 @@ Public Class HandlerTests
         ' Ma 4, Mb 3, Ta 1, Tb 1
         Assert.Equal({60.0F, 5.0F, 0.0F, CSng(Math.Sqrt(2)), 0.0F}, Enumerable.Range(5, 5).Select(Function(k) Global.Fund.Module1.f(1, k)))
     End Sub
+
+    <Fact>
+    Public Sub MinimalBottomStep_IsSetForTheUnlockedMarksOnly()
+        Dim main = Ui.StartAnew()
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.EnterMark(main, "Ф2", "60")
+        Global.Fund.Module1.f(2, 122) = 1
+        Ui.Run(Sub()
+                   main.LabelMenu.Text = "450 - Минимальная высота нижней ступени, мм"
+                   main.m_stupen_h1.PerformClick()
+               End Sub)
+        Dim heights = {Global.Fund.Module1.f(1, 57), Global.Fund.Module1.f(2, 57)}
+        Global.Fund.Module1.f(2, 122) = 0
+        ' a new mark's own height is 300
+        Assert.Equal({450.0F, 300.0F}, heights)
+    End Sub
 End Class
