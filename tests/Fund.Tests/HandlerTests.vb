@@ -156,9 +156,7 @@ Public Class HandlerTests
                    main.LabelMenu.Text = "450 - Минимальная высота нижней ступени, мм"
                    main.m_stupen_h1.PerformClick()
                End Sub)
-        Dim heights = {Global.Fund.Module1.f(1, 57), Global.Fund.Module1.f(2, 57)}
-        Global.Fund.Module1.f(2, 122) = 0
         ' a new mark's own height is 300
-        Assert.Equal({450.0F, 300.0F}, heights)
+        Assert.Equal({450.0F, 300.0F}, {Global.Fund.Module1.f(1, 57), Global.Fund.Module1.f(2, 57)})
     End Sub
 End Class
