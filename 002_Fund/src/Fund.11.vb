@@ -98,12 +98,13 @@ Partial Friend Class Fund
 	End Sub
 	Private Sub gvgvu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ConfirmButton.Click
 		' Copies rows 1 to 7 of column 1 into sbuf(1..7), so sbuf needs an upper bound of at least
-		' 7.
+		' 7, and into the current mark's sgem, which Fund.4 reads for a given plate (f(,30) = 2).
 		GridFive.Col = 1
 		Dim i As Short
 		For i = 1 To 7
 			GridFive.Row = i
 			sbuf(i) = GridFive.Text
+			If _selectedIndex > 0 Then sgem(_selectedIndex, i) = sbuf(i)
 		Next 
 	End Sub
 	''' <summary>

@@ -245,20 +245,21 @@ nxt:
 		table.Show()
 	End Sub
 
-	' "Внести данные последнего расчета": геометрия плиты из последнего расчета в GridFive,
+	' "Внести данные последнего расчета": геометрия плиты из последнего расчета в GridFive, мм
+	' (строки 1, 2, 5 - высоты ступеней, как их суммирует Fund.4: h1, h2, вылеты A1, B1, h3, A2, B2),
 	' плита становится заданной (f(,30)=2).
 	Private Sub lkjdie_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButtons.Click
 		If ActionButtons.GetIndex(eventSender) <> 0 Then Exit Sub
 		If _selectedIndex <= 0 Then Exit Sub
 		If f(_selectedIndex, 13) <= -30000 Then MsgBox("Выполните расчет марки !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
-		Dim v() As Single = {f(_selectedIndex, 14), f(_selectedIndex, 13), _layerHeight1, _layerHeight2, _layerHeight3, OffsetA1, OffsetB1}
+		Dim v() As Single = {_layerHeight1, _layerHeight2, OffsetA1, OffsetB1, _layerHeight3, OffsetA2, OffsetB2}
 		Dim i As Short
 		GridFive.Col = 1
 		For i = 1 To 7
 			GridFive.Row = i
-			If i <= 2 Then GridFive.Text = Format(v(i - 1), "0.0##") Else GridFive.Text = Format(v(i - 1) * 1000, "0")
-			sbuf(i) = GridFive.Text
+			GridFive.Text = Format(v(i - 1) * 1000, "0")
 		Next i
+		gvgvu_Click(ConfirmButton, New System.EventArgs())
 		f(_selectedIndex, 30) = 2
 	End Sub
 

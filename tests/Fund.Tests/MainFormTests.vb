@@ -65,6 +65,26 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub GivenPlateConfirmedInItsEditor_StaysWithTheMarkThroughSaveAndOpen()
+        Dim plate = {"450", "300", "500", "400", "300", "200", "200"}
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.Run(Sub()
+                   main.cmdrasch(5).PerformClick()
+                   main.GridFive.Col = 1
+                   For i = 1 To 7
+                       main.GridFive.Row = i : main.GridFive.Text = plate(i - 1)
+                   Next
+                   main.ConfirmButton.PerformClick()
+                   main.cmdrasch(5).PerformClick()
+               End Sub)
+        Dim file = Path.Combine(Ui.Folder, "plate.fun")
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        Ui.StartAnew()
+        Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
+        Assert.Equal(plate, Enumerable.Range(1, 7).Select(Function(k) M.sgem(1, k)).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub MarkWithoutName_IsRefusedWithItsMessage()
         Ui.EnterMark(main, "Ф1", "60")
         Dim seen = Ui.Messages.Count
