@@ -149,6 +149,12 @@ nxt:
 		SavedRow = _selectedIndex
 		BaseWidth = f(_selectedIndex, 14)
 		FoundationWidth = f(_selectedIndex, 13)
+		' ступени заданной плиты (f(,30)=2) - строки GridFive марки (sgem, мм), как их пишет lkjdie_Click
+		Dim g(7) As Single, k As Short
+		If f(_selectedIndex, 30) = 2 Then
+			For k = 1 To 7 : g(k) = Val(sgem(_selectedIndex, k)) / 1000 : Next k
+		End If
+		_layerHeight1 = g(1) : _layerHeight2 = g(2) : OffsetA1 = g(3) : OffsetB1 = g(4) : _layerHeight3 = g(5) : OffsetA2 = g(6) : OffsetB2 = g(7)
 		Graff.Clear(DrawPanel.BackColor)
 		' pod_plan/DrawPodFill начинают с podpod1 (возврат сохраненных podpod размеров подколонника)
 		If iris < 4 Then PedestalIndex = SavedRow : podpod()

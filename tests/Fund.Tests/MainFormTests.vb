@@ -85,6 +85,36 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub GivenPlate_IsDrawnWithItsStepsInTheSection()
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim stepLines = Function() Ui.Run(Function()
+                                               main.cmdrasch(2).PerformClick()
+                                               Dim bmp = CType(main.DrawPanel.Image, Drawing.Bitmap)
+                                               Return Enumerable.Range(0, bmp.Width * bmp.Height).Count(Function(k) bmp.GetPixel(k Mod bmp.Width, k \ bmp.Width).ToArgb() = Drawing.Color.FromArgb(255, 128, 0).ToArgb())
+                                           End Function)
+        ' "Текущий", then the box "Геометрия фундамента (заданная плита)" as a click leaves it: no plate typed yet
+        Ui.Run(Sub()
+                   main.RecalcButton.PerformClick()
+                   main.Check1(2).CheckState = CheckState.Checked
+               End Sub)
+        Assert.Equal(2, CInt(M.f(1, 30)))
+        ' the first drawing shows the "Схема" frame; the second is the one to compare
+        stepLines()
+        Dim empty = stepLines()
+        Ui.Run(Sub()
+                   main.cmdrasch(5).PerformClick()
+                   main.GridFive.Col = 1
+                   For i = 1 To 7
+                       main.GridFive.Row = i : main.GridFive.Text = {"450", "300", "300", "300", "300", "200", "200"}(i - 1)
+                   Next
+                   main.ConfirmButton.PerformClick()
+                   main.cmdrasch(5).PerformClick()
+               End Sub)
+        Dim given = stepLines()
+        Assert.True(given > empty, empty & " " & given)
+    End Sub
+
+    <Fact>
     Public Sub MarkWithoutName_IsRefusedWithItsMessage()
         Ui.EnterMark(main, "Ф1", "60")
         Dim seen = Ui.Messages.Count
