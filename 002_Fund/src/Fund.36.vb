@@ -66,6 +66,10 @@ Partial Friend Class Fund
 			Label9.Text = "Подколонник :" & vbCrLf & Str(f(_selectedIndex, 19)) & " x" & Str(f(_selectedIndex, 20))
 			Label10.Text = "Смещение :" & vbCrLf & Str(f(_selectedIndex, 21)) & " x" & Str(f(_selectedIndex, 22))
 			Label13.Text = "Пластина :" & vbCrLf & Str(f(_selectedIndex, 23)) & " x" & Str(f(_selectedIndex, 24))
+			' флажки геометрии (Check1(0..4)) - по f(,30) марки; kch: Check1_CheckStateChanged их не переписывает
+			kch = 1
+			For j = 0 To 4 : Check1(j).Checked = (f(_selectedIndex, 30) = j) : Next j
+			kch = 0
 			' картинка текущей марки (план, разрезы) - только если она уже рассчитана
 			If iris > 0 And iris < 4 And ifix = 0 And Text1(1).Visible = False And f(_selectedIndex, 13) > 0 Then vnp33_Click()
 		End If

@@ -115,6 +115,21 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub ClickOnAMarksRow_SelectsItWithItsOwnGeometryBox()
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.Run(Sub() main.Check1(2).CheckState = CheckState.Checked)
+        Ui.EnterMark(main, "Ф2", "60")
+        Dim boxes = Function() Ui.Run(Function() Enumerable.Range(0, 5).Where(Function(k) main.Check1(k).Checked).ToArray())
+        Assert.Equal({0}, boxes())
+        Ui.Run(Sub()
+                   main.FlexGrid.Row = 1
+                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.FlexGrid, {EventArgs.Empty})
+               End Sub)
+        Assert.Equal("Ф1", Ui.Run(Function() main.Text1(0).Text))
+        Assert.Equal({2}, boxes())
+    End Sub
+
+    <Fact>
     Public Sub MarkWithoutName_IsRefusedWithItsMessage()
         Ui.EnterMark(main, "Ф1", "60")
         Dim seen = Ui.Messages.Count
