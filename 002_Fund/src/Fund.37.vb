@@ -6,7 +6,7 @@ Partial Friend Class Fund
 	Inherits System.Windows.Forms.Form
 
 	' Кнопка "Текущий": подбор размеров подошвы текущей марки (комбинации).
-	' Стороны перебираются кратно 0.3 м от Amin (f(,2)) и Bmin (f(,1)) по режиму _checkIndex
+	' Стороны перебираются с шагом из меню (EdwfrwMenuItem, мм) от Amin (f(,2)) и Bmin (f(,1)) по режиму _checkIndex
 	' (f(,17)) и отношению сторон kmnu (f(,18)); для каждой пары проверяются давления под
 	' подошвой по СП 22.13330: Pср <= R, Pmax <= 1.2R, Pугл <= 1.5R, отрыв не более f(,15)%.
 	' Результат: f(,14) сторона А, f(,13) сторона В, f(,11) Gmax, f(,12) Gmin; при неудаче -30000.
@@ -15,7 +15,7 @@ Partial Friend Class Fund
 		Dim A, B, A0, B0, Amax, otn, R, N, Ma, Mb, pm, pa, pb, pmax, pmin, ea, eb As Single
 		Dim na, nb, ia, ib As Short
 		Dim bOk As Boolean
-		Dim Abest, Bbest, pmaxb, pminb, pmb, pkrb As Single
+		Dim Abest, Bbest, pmaxb, pminb, pmb, pkrb, st As Single
 		s = _selectedIndex
 		If s <= 0 Or s > kk Then Exit Sub
 		If Text1(1).Visible Then MsgBox("Закончите корректировку данных !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
@@ -42,7 +42,8 @@ Partial Friend Class Fund
 		If Amax <= 0 Then Amax = 9.9
 		otn = kmnu_otn(CShort(f(s, 18)))
 		_checkIndex = f(s, 17)
-		na = Int((Amax - A0) / 0.3 + 0.0001) : nb = Int((Amax - B0) / 0.3 + 0.0001)
+		st = Val(EdwfrwMenuItem.Text) / 1000
+		na = Int((Amax - A0) / st + 0.0001) : nb = Int((Amax - B0) / st + 0.0001)
 		If na < 0 Then na = 0
 		If nb < 0 Then nb = 0
 		If _checkIndex = 1 Then na = 0 : nb = 0
@@ -51,7 +52,7 @@ Partial Friend Class Fund
 		Abest = 0 : Bbest = 0
 		For ia = 0 To na
 			For ib = 0 To nb
-				A = A0 + ia * 0.3 : B = B0 + ib * 0.3
+				A = A0 + ia * st : B = B0 + ib * st
 				If f(s, 89) = 1 And ia <> ib Then GoTo nxt
 				If otn > 0 And (A / B > otn + 0.0001 Or B / A > otn + 0.0001) Then GoTo nxt
 				' из найденных - наименьшая площадь
@@ -179,14 +180,18 @@ nxt:
 		' картинка - в рамке "Схема" (P1), которую ToggleTablePanel при закрытии таблицы скважин скрыл
 		If iris > 0 Then DrawPanel.Visible = True
 		If ReportStage = 3 Then
-			' отчет по ступеням и подколоннику всех марок
-			Dim i, isel As Short
+			' отчет по ступеням и подколоннику (raschog_Click при iris = 4) всех марок
+			Dim i, isel, irs As Short
 			isel = _selectedIndex
+			irs = iris
 			_reportText = ""
 			For i = 1 To kk
 				If i = 1 Or sname(i) <> sname(i - 1) Then
 					_rowIndex = i
 					otch1()
+					iris = 4 : PedestalIndex = i
+					raschog_Click()
+					iris = irs
 				End If
 			Next i
 			_selectedIndex = isel

@@ -1145,6 +1145,11 @@ lab7:
                 f_i117 = 0
                 f_i118 = 0
 
+                ' бетон первой марки - текущий в меню "Бетон" (класс, Rb, Rbt, Rb,ser, Rbt,ser, Eb)
+                For g As Short = 1 To 16
+                    If GradeMenuItems(g).Checked Then nrb_129 = g
+                Next g
+                nrb_130 = Val(RbLabelItem.Text) : nrb_131 = Val(RbtLabelItem.Text) : nrb_132 = Val(DcsdMenuItem.Text) : nrb_133 = Val(DcreMenuItem.Text) : nrb_134 = Val(ModulusMenuItems(1).Text)
                 f_i129 = nrb_129
                 f_i130 = nrb_130
                 f_i131 = nrb_131

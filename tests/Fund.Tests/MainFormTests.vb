@@ -38,15 +38,37 @@ Public Class MainFormTests
                            End Function))
         ' "Все" sizes every mark the same way.
         Ui.EnterMark(main, "Ф2", "90")
-        Ui.Run(Sub() main.cmdrasch(1).PerformClick())
-        Assert.True(M.f(2, 14) * M.f(2, 13) > a * b, $"{M.f(2, 14)}x{M.f(2, 13)}")
+        Ui.Run(Sub() main.Button3.PerformClick())
+        Dim area2 = M.f(2, 14) * M.f(2, 13)
+        Assert.True(area2 > a * b AndAlso M.f(2, 13) > 0, $"{M.f(2, 14)}x{M.f(2, 13)}")
+        ' a finer sizing step from the menu ("Шаг изменения размера подошвы") finds a smaller sole
+        Ui.Run(Sub()
+                   main.EdwfrwMenuItem.Text = "100 - Шаг изменения размера подошвы (при подборе), мм"
+                   main.RecalcButton.PerformClick()
+               End Sub)
+        Assert.True(M.f(2, 14) * M.f(2, 13) < area2, $"{M.f(2, 14)}x{M.f(2, 13)}")
+    End Sub
+
+    <Fact>
+    Public Sub StepAndPedestalReport_HoldsThePedestalDesignedWithTheMenusConcrete()
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim report = Ui.Run(Function()
+                                main.RecalcButton.PerformClick()
+                                main.VnpMenuItem3.PerformClick()
+                                Dim r = Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                                Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                Return r
+                            End Function)
+        Assert.Contains("{ Расчет подколонника на поперечную силу и момент", report)
+        Dim value = Function(label As String) Val(Regex.Match(report, Regex.Escape(label) & "= ([0-9.,]+)").Groups(1).Value.Replace(",", "."))
+        Assert.InRange(value("Ам = Мр/(Rb*h0*h0*Bог)"), 0.001, value("Аr = Er*(1-0.5*Er)"))
     End Sub
 
     <Fact>
     Public Sub SavedProject_OpensAgainWithTheSameMarksAndData()
         Ui.EnterMark(main, "Ф1", "60")
         Ui.EnterMark(main, "Ф2", "80")
-        Ui.Run(Sub() main.cmdrasch(1).PerformClick())
+        Ui.Run(Sub() main.Button3.PerformClick())
         Dim saved = Enumerable.Range(1, 2).Select(Function(i) Enumerable.Range(1, 30).Select(Function(k) M.f(i, k)).ToArray()).ToArray()
         Dim file = Path.Combine(Ui.Folder, "project.fun")
         Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
@@ -59,8 +81,11 @@ Public Class MainFormTests
                                                                                         main.FlexGrid.Row = i : main.FlexGrid.Col = 1
                                                                                         Return main.FlexGrid.Text
                                                                                     End Function).ToArray()))
+        ' the file holds each value as text of seven significant digits
         For i = 1 To 2
-            Assert.Equal(saved(i - 1), Enumerable.Range(1, 30).Select(Function(k) M.f(i, k)).ToArray())
+            For k = 1 To 30
+                Assert.Equal(saved(i - 1)(k - 1), M.f(i, k), 4)
+            Next
         Next
     End Sub
 
