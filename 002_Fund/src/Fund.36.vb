@@ -499,6 +499,8 @@ Partial Friend Class Fund
 				PedestalIndex = _selectedIndex
 				DrawPanel.Visible = True
 				raschog_Click()
+				' все расчеты марки выполнены (Button4 "Фиксация марки" требует f(,119) = 3)
+				f(_selectedIndex, 119) = 3
 		End Select
 	End Sub
 End Class

@@ -155,6 +155,30 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub MarkIsLockedOnlyOnceItsPedestalIsDesigned()
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim seen = Ui.Messages.Count
+        Ui.Run(Sub()
+                   main.RecalcButton.PerformClick()
+                   main.deded.Checked = True
+                   main.Button4.PerformClick()
+               End Sub)
+        Assert.Contains("Для фиксации марки необходимо выполнить все расчеты, включая расчет армирования (команда ПОДКОЛОННИК) !", Ui.Messages.Skip(seen))
+        Dim b = M.f(1, 13), bmin = M.f(1, 1)
+        Dim locked = Ui.Run(Function()
+                                main.cmdrasch(6).PerformClick()
+                                main.Button4.PerformClick()
+                                Dim r = {M.f(1, 122), M.f(1, 1)}
+                                ' unlocking gives the mark back its Bmin and the button its check mode
+                                main.Button4.PerformClick()
+                                main.deded.Checked = False
+                                Return r
+                            End Function)
+        Assert.Equal({1.0F, b}, locked)
+        Assert.Equal({0.0F, bmin}, {M.f(1, 122), M.f(1, 1)})
+    End Sub
+
+    <Fact>
     Public Sub MarkWithoutName_IsRefusedWithItsMessage()
         Ui.EnterMark(main, "Ф1", "60")
         Dim seen = Ui.Messages.Count
