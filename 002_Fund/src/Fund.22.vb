@@ -38,6 +38,12 @@ Partial Friend Class Fund
 
         Dim ind As Short = PedestalIndex
         szsl = ZsavoMenuItem.Text
+        ' Bars per face at a spacing of at most f(60) across the width f(20) (side A) and f(73)
+        ' across f(19) (side B), between corner bars a1 from the edges; nsh11/nsh12 is the spacing.
+        ikoa = -Int(-(Module1.f(ind, 20) - 2 * Val(szsl)) / Module1.f(ind, 60)) + 1
+        ikob = -Int(-(Module1.f(ind, 19) - 2 * Val(szsl)) / Module1.f(ind, 73)) + 1
+        nsh11 = (Module1.f(ind, 20) - 2 * Val(szsl)) / (ikoa - 1)
+        nsh12 = (Module1.f(ind, 19) - 2 * Val(szsl)) / (ikob - 1)
         overDiam = 0
         sCommand = "svaya"
         nkion = 0
