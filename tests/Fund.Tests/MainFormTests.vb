@@ -46,7 +46,9 @@ Public Class MainFormTests
                    main.EdwfrwMenuItem.Text = "100 - Шаг изменения размера подошвы (при подборе), мм"
                    main.RecalcButton.PerformClick()
                End Sub)
-        Assert.True(M.f(2, 14) * M.f(2, 13) < area2, $"{M.f(2, 14)}x{M.f(2, 13)}")
+        Dim finer = M.f(2, 14) * M.f(2, 13)
+        Ui.Run(Sub() main.EdwfrwMenuItem.Text = "300 - Шаг изменения размера подошвы (при подборе), мм")
+        Assert.True(finer < area2, $"{finer} {area2}")
     End Sub
 
     <Fact>
