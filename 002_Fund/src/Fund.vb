@@ -229,7 +229,7 @@ Partial Friend Class Fund
     Private i_start As Short
     Private i_startx As Short
     Private qpmaxcos As Single
-    Private qfn22 As Single
+    Private qfn22 As Single = 1
     Private sfn2 As String
     Private nkir5 As Single
     Private f_i64 As Single

@@ -64,8 +64,8 @@ Public Class MainFormTests
         Assert.Contains("{ Расчет подколонника на поперечную силу и момент", report)
         Dim value = Function(label As String) Val(Regex.Match(report, Regex.Escape(label) & "= ([0-9.,]+)").Groups(1).Value.Replace(",", "."))
         Assert.InRange(value("Ам = Мр/(Rb*h0*h0*Bог)"), 0.001, value("Аr = Er*(1-0.5*Er)"))
-        ' the bar diameters of sides A and B, found for the bars that fit on each face
-        Assert.Matches("^ *\d+п?/ *\d+п?$", Ui.Run(Function() main.Text3(13).Text))
+        ' the bar diameters of sides A and B, found for the bars that fit on each face; the concrete alone carries the shear (no "п")
+        Assert.Matches("^ *\d+/ *\d+$", Ui.Run(Function() main.Text3(13).Text))
     End Sub
 
     <Fact>
