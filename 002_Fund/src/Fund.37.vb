@@ -57,7 +57,7 @@ Partial Friend Class Fund
 				If otn > 0 And (A / B > otn + 0.0001 Or B / A > otn + 0.0001) Then GoTo nxt
 				' из найденных - наименьшая площадь
 				If Abest > 0 And A * B >= Abest * Bbest - 0.0001 Then GoTo nxt
-				qa_dop = B : qb_dop = A : qa_tr = B : qb_tr = A
+				qa_dop = A : qb_dop = B : qa_tr = B : qb_tr = A
 				fndop = 0 : fmadop = 0 : fmbdop = 0
 				If f(s, 49) = 1 Then polez_na()
 				R = Rgrunta(s, B)
@@ -67,7 +67,7 @@ Partial Friend Class Fund
 				If N <= 0 Then GoTo nxt
 				ea = Ma / N : eb = Mb / N
 				pm = N / (A * B)
-				pa = pm * 6 * eb / A : pb = pm * 6 * ea / B
+				pa = pm * 6 * ea / A : pb = pm * 6 * eb / B
 				pmax = pm + pa + pb : pmin = pm - pa - pb
 				bOk = (pm <= R + 0.0001) And (pm + Math.Max(pa, pb) <= 1.2 * R + 0.0001) And (pmax <= 1.5 * R + 0.0001)
 				' отрыв: доля подошвы без контакта не более f(,15)%
@@ -95,15 +95,19 @@ nxt:
 		Else
 			f(s, 14) = Abest : f(s, 13) = Bbest : f(s, 11) = pmaxb : f(s, 12) = pminb
 			If f(s, 36) = 0 Then f(s, 10) = Rgrunta(s, Bbest)
-			qa_tr = Bbest : qb_tr = Abest : qa_dop = Bbest : qb_dop = Abest
+			qa_tr = Bbest : qb_tr = Abest : qa_dop = Abest : qb_dop = Bbest
 			fqa = Bbest : fqb = Abest : fqn = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * Abest * Bbest
-			fqam = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
-			fqbm = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
+			' по стороне fqa (B) - Mb и Tb, по стороне fqb (A) - Ma и Ta, как в seism
+			fqam = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
+			fqbm = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
+			fqamq = Math.Abs(_horizontalForce2) : fqbmq = Math.Abs(_horizontalForce1) : fqhh = qh1_tr
+			qga1r = fqn / Abest / Bbest + 6 * fqam / Abest / Bbest / Bbest
+			qgb1r = fqn / Abest / Bbest + 6 * fqbm / Abest / Abest / Bbest
 			If MenuItem09.Checked Then
 				R = Rgrunta(s, Bbest)
 				sr11 = sr11 & "{ Подбор размеров подошвы марки " & sname(s) & " по давлениям под подошвой (СП 22.13330) }" & vbNewLine & vbNewLine
 				sr11 = sr11 & "Размеры подошвы A = " & Format(Abest, "0.0##") & "м, B = " & Format(Bbest, "0.0##") & "м" & vbNewLine
-				sr11 = sr11 & "Полная вертикальная сила N = " & Format(fqn, "0.0##") & "т; моменты в уровне подошвы Ma = " & Format(fqam, "0.0##") & "тм, Mb = " & Format(fqbm, "0.0##") & "тм" & vbNewLine
+				sr11 = sr11 & "Полная вертикальная сила N = " & Format(fqn, "0.0##") & "т; моменты в уровне подошвы Ma = " & Format(fqbm, "0.0##") & "тм, Mb = " & Format(fqam, "0.0##") & "тм" & vbNewLine
 				sr11 = sr11 & "Расчетное сопротивление грунта основания R = " & Format(R, "0.0##") & "т/м2" & vbNewLine
 				sr11 = sr11 & "Среднее давление Pср = " & Format(pmb, "0.0##") & "т/м2 <= R" & vbNewLine
 				sr11 = sr11 & "Краевое давление Pкр = " & Format(pkrb, "0.0##") & "т/м2 <= 1.2R = " & Format(1.2 * R, "0.0##") & "т/м2" & vbNewLine

@@ -36,11 +36,11 @@ Public Class MainFormTests
                                Dim bmp = CType(main.DrawPanel.Image, Drawing.Bitmap)
                                Return main.DrawPanel.Visible AndAlso Enumerable.Range(0, bmp.Width * bmp.Height).Any(Function(k) bmp.GetPixel(k Mod bmp.Width, k \ bmp.Width) <> bmp.GetPixel(0, 0))
                            End Function))
-        ' "Все" sizes every mark the same way.
-        Ui.EnterMark(main, "Ф2", "90")
+        ' "Все" sizes every mark the same way; a large Ma lengthens side A, the side in its plane.
+        Ui.EnterMark(main, "Ф2", "90", "20")
         Ui.Run(Sub() main.Button3.PerformClick())
         Dim area2 = M.f(2, 14) * M.f(2, 13)
-        Assert.True(area2 > a * b AndAlso M.f(2, 13) > 0, $"{M.f(2, 14)}x{M.f(2, 13)}")
+        Assert.True(area2 > a * b AndAlso M.f(2, 14) > M.f(2, 13) AndAlso M.f(2, 13) > 0, $"{M.f(2, 14)}x{M.f(2, 13)}")
         ' a finer sizing step from the menu ("Шаг изменения размера подошвы") finds a smaller sole
         Ui.Run(Sub()
                    main.EdwfrwMenuItem.Text = "100 - Шаг изменения размера подошвы (при подборе), мм"

@@ -115,12 +115,12 @@ Friend Module Ui
     ''' A mark typed in the main form: "Применить" opens the fields; R is given (Frame2, Text1(10));
     ''' "Применить" again stores the mark.
     ''' </summary>
-    Public Sub EnterMark(f As Global.Fund.Fund, name As String, p As String)
+    Public Sub EnterMark(f As Global.Fund.Fund, name As String, p As String, Optional ma As String = "4")
         Run(Sub()
                 f.Text1(0).Text = name
                 f.InputCommand0.PerformClick()
                 If f.Command16.Text = "R по скважине" Then f.Command16.PerformClick()
-                Dim v = {name, "1.2", "1.2", "1.5/1.8/0", "2/0", p, "4", "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
+                Dim v = {name, "1.2", "1.2", "1.5/1.8/0", "2/0", p, ma, "3", "1", "1", "30", "0", "0", "0", "0", "0", "0", "0"}
                 For i = 1 To 17 : f.Text1(i).Text = v(i) : Next
                 f.InputCommand0.PerformClick()
             End Sub)
