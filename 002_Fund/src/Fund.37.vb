@@ -22,6 +22,7 @@ Partial Friend Class Fund
 		sys9 = sys8
 		krgru = s : kr1 = s : krkf = s
 		sgrup = "" : sr11 = ""
+		sloi_pod_podoshvoy(s)
 		' разложение нагрузок текущей комбинации
 		CalculateRazValues()
 		_verticalForce = qpdsvn
@@ -100,7 +101,7 @@ nxt:
 			' по стороне fqa (B) - Mb и Tb, по стороне fqb (A) - Ma и Ta, как в seism
 			fqam = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
 			fqbm = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
-			fqamq = Math.Abs(_horizontalForce2) : fqbmq = Math.Abs(_horizontalForce1) : fqhh = qh1_tr
+			fqamq = Math.Abs(_horizontalForce2) : fqbmq = Math.Abs(_horizontalForce1) : fqhh = qh1_tr : qh1rg = qh1_tr
 			qga1r = fqn / Abest / Bbest + 6 * fqam / Abest / Bbest / Bbest
 			qgb1r = fqn / Abest / Bbest + 6 * fqbm / Abest / Abest / Bbest
 			If MenuItem09.Checked Then
@@ -124,14 +125,46 @@ nxt:
 		If kprint = 0 Then pocaz()
 	End Sub
 
+	' Слои под подошвой (таблица GridPictureB, "заполняется автоматически"): слои скважины марки skv(s)
+	' (lskv: строка набора грунтов skvaj.DetailGrid1 и мощность, мм, от устья) ниже подошвы с подбетонкой.
+	' Колонки: 0 грунт, 1 мощность под подошвой, м, 2-4 YII фII cII, 5-8 тип YI фI cI, 9-14 Rc,n ... IL.
+	Private Sub sloi_pod_podoshvoy(ByVal s As Short)
+		Dim n, j, k, i As Short
+		Dim z, h As Single
+		Dim kol() As Short = {1, 0, 4, 5, 6, 9, 10, 11, 12, 14, 15, 16, 17, 18, 19}
+		GridPictureB.Rows = 2
+		For n = 1 To skvaj.BoreholeGrid.Rows - 2
+			skvaj.BoreholeGrid.Row = n : skvaj.BoreholeGrid.Col = 0
+			If skvaj.BoreholeGrid.Text = skv(s) And skv(s) <> "" Then Exit For
+		Next n
+		If n > skvaj.BoreholeGrid.Rows - 2 Then Exit Sub
+		' глубина подошвы от устья: устье - (отметка нуля + верх фундамента - H - подбетонка)
+		skvaj.BoreholeGrid.Col = 1
+		z = Val(skvaj.BoreholeGrid.Text) - Val(skvaj.Text1.Text) - f(s, 38) + f(s, 3) + f(s, 82)
+		k = n : n = 0
+		For j = 1 To lskv(k, 1)
+			h = lskv(k, 31 + j) / 1000
+			If h > z Then
+				n = n + 1 : GridPictureB.Rows = n + 2 : GridPictureB.Row = n
+				skvaj.DetailGrid1.Row = lskv(k, 1 + j)
+				For i = 0 To 14
+					skvaj.DetailGrid1.Col = kol(i) : GridPictureB.Col = i : GridPictureB.Text = skvaj.DetailGrid1.Text
+				Next i
+				GridPictureB.Col = 1 : GridPictureB.Text = Format(h - Math.Max(z, 0), "0.0##")
+			End If
+			z = z - h
+		Next j
+	End Sub
+
 	' R грунта: задано (f(,10)) или по скважине - формула 5.7 СП 22.13330 по слою под подошвой
-	' (таблица GridPictureB: кол.7 - угол трения, кол.8 - сцепление т/м2).
+	' (таблица GridPictureB: кол.2 - YII, т/м3, кол.3 - угол трения фII, кол.4 - сцепление cII, т/м2).
 	Private Function Rgrunta(ByVal s As Short, ByVal b As Single) As Single
-		Dim fi, c, g, mg, mq, mc, d, kz As Single
+		Dim fi, c, g, gb, mg, mq, mc, d, kz As Single
 		If f(s, 36) = 1 Or GridPictureB.Rows < 3 Then Rgrunta = f(s, 10) : Exit Function
 		GridPictureB.Row = 1
-		GridPictureB.Col = 7 : fi = Val(GridPictureB.Text) * Math.PI / 180
-		GridPictureB.Col = 8 : c = Val(GridPictureB.Text)
+		GridPictureB.Col = 2 : gb = Val(GridPictureB.Text)
+		GridPictureB.Col = 3 : fi = Val(GridPictureB.Text) * Math.PI / 180
+		GridPictureB.Col = 4 : c = Val(GridPictureB.Text)
 		g = f(s, 4) : d = f(s, 16)
 		If fi <= 0 Then
 			mg = 0 : mq = 1 : mc = 3.14
@@ -141,7 +174,7 @@ nxt:
 			mc = Math.PI / Math.Tan(fi) / (1 / Math.Tan(fi) + fi - Math.PI / 2)
 		End If
 		If b < 10 Then kz = 1 Else kz = 8 / b + 0.2
-		Rgrunta = (mg * kz * b * g + mq * d * g + mc * c) / 1.1
+		Rgrunta = (mg * kz * b * gb + mq * d * g + mc * c) / 1.1
 		If Rgrunta <= 0 Then Rgrunta = f(s, 10)
 	End Function
 

@@ -194,4 +194,27 @@ Public Class SubFormTests
         Assert.Contains("Таблица скопирована.", Said())
         Assert.Equal({2.0F, 1.0F, 2.5F, 0.3F, 0.45F}, {nskv(2, 1), nskv(2, 2), nskv(2, 3), nskv(2, 32), nskv(2, 33)})
     End Sub
+
+    <Fact>
+    Public Sub MarkOnABorehole_IsSizedWithTheROfTheSoilUnderItsBase()
+        Ui.StartAnew()
+        Dim s = OpenBoreholes()
+        Ui.Run(Sub()
+                   OneBorehole(s)
+                   s.Text1.Text = "152.35"
+                   s.Close()
+                   main.Text1(0).Text = "Ф1"
+                   main.InputCommand0.PerformClick()
+                   main.Combo1(0).SelectedIndex = 0
+                   Dim v = {"Ф1", "1.2", "1.2", "1.5/1.8/0", "2/0", "60", "4", "3", "1", "1", "", "0", "0", "0", "0", "0", "0", "0"}
+                   For i = 1 To 17 : main.Text1(i).Text = v(i) : Next
+                   main.InputCommand0.PerformClick()
+                   main.RecalcButton.PerformClick()
+               End Sub)
+        Assert.Equal("С1", skv(1))
+        ' the 5 m layer from the mouth at the zero mark 152.35 goes on 3.5 m under the base (H 1.5 m)
+        Assert.Equal("3.5", Ui.Run(Function() Cell(main.GridPictureB, 1, 1)))
+        Dim r = f(1, 10), pm = 60 / (f(1, 14) * f(1, 13))
+        Assert.True(r > 0 AndAlso pm < r, $"R={r} P={pm}")
+    End Sub
 End Class
