@@ -115,8 +115,8 @@ nxt:
 				sr11 = sr11 & "Угловое давление Pугл = " & Format(pmaxb, "0.0##") & "т/м2 <= 1.5R = " & Format(1.5 * R, "0.0##") & "т/м2" & vbNewLine
 				sr11 = sr11 & "Минимальное давление Pmin = " & Format(pminb, "0.0##") & "т/м2" & vbNewLine & vbNewLine
 			End If
-			' проверка несущей способности основания (сейсмика - особое сочетание)
-			If f(s, 35) = 1 Then seism()
+			' проверка несущей способности основания (сейсмика - особое сочетание, или для всех марок по меню)
+			If f(s, 35) = 1 Or m_nesush.Checked Then seism()
 			igemp(s, 1) = 0
 			On Error Resume Next
 			CalculateFoundationCost()

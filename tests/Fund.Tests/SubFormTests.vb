@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports Fund.Module1
 
 ''' <summary>
@@ -62,7 +63,7 @@ Public Class SubFormTests
     ''' <summary>One borehole С1 (mouth 152.35, УГВ 151) of one 5 m layer of soil set row 1 (type 2).</summary>
     Private Shared Sub OneBorehole(s As Global.Fund.skvaj)
         s.DetailGrid1.Rows = 3
-        SetRow(s.DetailGrid1, 1, "1", "Суглинок", "25", "1200/3600", "1.9", "20", "2", "0.35", "Нет", "2")
+        SetRow(s.DetailGrid1, 1, "1", "Суглинок", "25", "1200/3600", "1.9", "20", "2", "0.35", "Нет", "2", "1.85", "18", "1.5")
         s.DetailGrid1.Col = 13 : s.DetailGrid1.CellBackColor = Drawing.Color.FromArgb(200, 150, 100)
         s.BoreholeGrid.Rows = 3
         SetRow(s.BoreholeGrid, 1, "С1", "152.35", "151", "140")
@@ -216,5 +217,15 @@ Public Class SubFormTests
         Assert.Equal("3.5", Ui.Run(Function() Cell(main.GridPictureB, 1, 1)))
         Dim r = f(1, 10), pm = 60 / (f(1, 14) * f(1, 13))
         Assert.True(r > 0 AndAlso pm < r, $"R={r} P={pm}")
+        ' "Всегда выполнять проверку по несущей способности": section 5.7 for this mark too, Mb + Tb*H over side B
+        Dim report = Ui.Run(Function()
+                                main.m_nesush.PerformClick()
+                                main.CalculateMenuItem.PerformClick()
+                                main.m_nesush.PerformClick()
+                                Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                Return Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                            End Function)
+        Assert.Matches($"Mb и Тb\s+[^\n]+\s+[^\n]+ M = 4.5тм(\s+[^\n]+){{4}}\s+[^\n]+ b = {f(1, 13)}м", report)
+        Assert.Equal(2, Regex.Matches(report, "Проверка выполняется").Count)
     End Sub
 End Class
