@@ -116,7 +116,10 @@ nxt:
 				sr11 = sr11 & "Минимальное давление Pmin = " & Format(pminb, "0.0##") & "т/м2" & vbNewLine & vbNewLine
 			End If
 			' проверка несущей способности основания (сейсмика - особое сочетание, или для всех марок по меню)
+			nkir55 = 0
 			If f(s, 35) = 1 Or m_nesush.Checked Then seism()
+			' "Проверка основания" таблицы использования: наибольшее из Pср/R, Pкр/1.2R, Pугл/1.5R и проверок seism
+			nkir = Math.Max(Math.Max(pmb / f(s, 10), pkrb / 1.2 / f(s, 10)), Math.Max(pmaxb / 1.5 / f(s, 10), nkir55))
 			igemp(s, 1) = 0
 			On Error Resume Next
 			CalculateFoundationCost()

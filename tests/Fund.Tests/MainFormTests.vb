@@ -30,6 +30,16 @@ Public Class MainFormTests
         Dim r0 = Num(report, "R")
         Assert.True(r0 > 0 AndAlso Num(report, "Pср") <= r0 AndAlso Num(report, "Pкр") <= 1.2 * r0 AndAlso Num(report, "Pугл") <= 1.5 * r0 AndAlso Num(report, "Pmin") >= 0, report)
         Assert.Equal(M.f(1, 11), Num(report, "Pугл"), 2)
+        ' "Коэффициенты использования": "Проверка основания" holds the highest of the pressure ratios
+        Dim use = Ui.Run(Function()
+                             main.ResultsListMenuItem.PerformClick()
+                             Global.Fund.My.MyProject.Forms.Form33.Hide()
+                             main.FlexGrid2.Row = 14 : main.FlexGrid2.Col = 1
+                             Dim t = main.FlexGrid2.Text
+                             main.FlexGrid2.Visible = False
+                             Return Val(t)
+                         End Function)
+        Assert.Equal(Math.Max(Math.Max(Num(report, "Pср"), Num(report, "Pкр") / 1.2), Num(report, "Pугл") / 1.5) / r0, use, 2)
         ' "План" draws the mark into the "Схема" frame's picture (P1) and shows it.
         Assert.True(Ui.Run(Function()
                                main.cmdrasch(0).PerformClick()
