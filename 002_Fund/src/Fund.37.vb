@@ -96,6 +96,7 @@ nxt:
 		Else
 			f(s, 14) = Abest : f(s, 13) = Bbest : f(s, 11) = pmaxb : f(s, 12) = pminb
 			If f(s, 36) = 0 Then f(s, 10) = Rgrunta(s, Bbest)
+			R = f(s, 10)
 			qa_tr = Bbest : qb_tr = Abest : qa_dop = Abest : qb_dop = Bbest
 			fqa = Bbest : fqb = Abest : fqn = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * Abest * Bbest
 			' по стороне fqa (B) - Mb и Tb, по стороне fqb (A) - Ma и Ta, как в seism
@@ -105,7 +106,6 @@ nxt:
 			qga1r = fqn / Abest / Bbest + 6 * fqam / Abest / Bbest / Bbest
 			qgb1r = fqn / Abest / Bbest + 6 * fqbm / Abest / Abest / Bbest
 			If MenuItem09.Checked Then
-				R = Rgrunta(s, Bbest)
 				sr11 = sr11 & "{ Подбор размеров подошвы марки " & sname(s) & " по давлениям под подошвой (СП 22.13330) }" & vbNewLine & vbNewLine
 				sr11 = sr11 & "Размеры подошвы A = " & Format(Abest, "0.0##") & "м, B = " & Format(Bbest, "0.0##") & "м" & vbNewLine
 				sr11 = sr11 & "Полная вертикальная сила N = " & Format(fqn, "0.0##") & "т; моменты в уровне подошвы Ma = " & Format(fqbm, "0.0##") & "тм, Mb = " & Format(fqam, "0.0##") & "тм" & vbNewLine
@@ -119,7 +119,7 @@ nxt:
 			nkir55 = 0
 			If f(s, 35) = 1 Or m_nesush.Checked Then seism()
 			' "Проверка основания" таблицы использования: наибольшее из Pср/R, Pкр/1.2R, Pугл/1.5R и проверок seism
-			nkir = Math.Max(Math.Max(pmb / f(s, 10), pkrb / 1.2 / f(s, 10)), Math.Max(pmaxb / 1.5 / f(s, 10), nkir55))
+			nkir = Math.Max(Math.Max(pmb / R, pkrb / 1.2 / R), Math.Max(pmaxb / 1.5 / R, nkir55))
 			igemp(s, 1) = 0
 			On Error Resume Next
 			CalculateFoundationCost()
