@@ -18,6 +18,8 @@ Partial Friend Class fact_m
 	Public WithEvents _Check1_1 As System.Windows.Forms.CheckBox
 	Public WithEvents _Check1_2 As System.Windows.Forms.CheckBox
 	Public WithEvents _Check1_3 As System.Windows.Forms.CheckBox
+	Public WithEvents _Check1_4 As System.Windows.Forms.CheckBox
+	Public WithEvents _Check1_5 As System.Windows.Forms.CheckBox
 	Public WithEvents Check2 As System.Windows.Forms.CheckBox
 	Public WithEvents Text1 As System.Windows.Forms.TextBox
 	Public WithEvents Text2 As System.Windows.Forms.TextBox
@@ -35,6 +37,8 @@ Partial Friend Class fact_m
 		Me._Check1_1 = New System.Windows.Forms.CheckBox()
 		Me._Check1_2 = New System.Windows.Forms.CheckBox()
 		Me._Check1_3 = New System.Windows.Forms.CheckBox()
+		Me._Check1_4 = New System.Windows.Forms.CheckBox()
+		Me._Check1_5 = New System.Windows.Forms.CheckBox()
 		Me.Check2 = New System.Windows.Forms.CheckBox()
 		Me.Text1 = New System.Windows.Forms.TextBox()
 		Me.Text2 = New System.Windows.Forms.TextBox()
@@ -70,6 +74,16 @@ Partial Friend Class fact_m
 		Me._Check1_3.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_3.Text = "_Check1_3"
 		Me.Check1.SetIndex(Me._Check1_3, CType(3, Short))
+		Me._Check1_4.Location = New System.Drawing.Point(8, 215)
+		Me._Check1_4.Name = "_Check1_4"
+		Me._Check1_4.Size = New System.Drawing.Size(190, 24)
+		Me._Check1_4.Text = "_Check1_4"
+		Me.Check1.SetIndex(Me._Check1_4, CType(4, Short))
+		Me._Check1_5.Location = New System.Drawing.Point(208, 215)
+		Me._Check1_5.Name = "_Check1_5"
+		Me._Check1_5.Size = New System.Drawing.Size(190, 24)
+		Me._Check1_5.Text = "_Check1_5"
+		Me.Check1.SetIndex(Me._Check1_5, CType(5, Short))
 		Me.Check2.Location = New System.Drawing.Point(8, 61)
 		Me.Check2.Name = "Check2"
 		Me.Check2.Size = New System.Drawing.Size(190, 24)
@@ -89,11 +103,13 @@ Partial Friend Class fact_m
 		Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.m_podg, Me.m_podl, Me.m_pdb, Me.m_unik})
 		Me.MainMenu1.Name = "MainMenu1"
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-		Me.ClientSize = New System.Drawing.Size(816, 120)
+		Me.ClientSize = New System.Drawing.Size(816, 245)
 		Me.Controls.Add(Me._Check1_0)
 		Me.Controls.Add(Me._Check1_1)
 		Me.Controls.Add(Me._Check1_2)
 		Me.Controls.Add(Me._Check1_3)
+		Me.Controls.Add(Me._Check1_4)
+		Me.Controls.Add(Me._Check1_5)
 		Me.Controls.Add(Me.Check2)
 		Me.Controls.Add(Me.Text1)
 		Me.Controls.Add(Me.Text2)
