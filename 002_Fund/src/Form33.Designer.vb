@@ -18,7 +18,7 @@ Partial Class Form33
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 	Public ToolTip1 As System.Windows.Forms.ToolTip
-	Public WithEvents R1 As System.Windows.Forms.RichTextBox
+	Public WithEvents R1 As RtfReportBox
 	Public WithEvents Frame1 As System.Windows.Forms.GroupBox
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.
@@ -45,7 +45,7 @@ Partial Class Form33
         Me.components = New System.ComponentModel.Container()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Frame1 = New System.Windows.Forms.GroupBox()
-        Me.R1 = New System.Windows.Forms.RichTextBox()
+        Me.R1 = New RtfReportBox()
         Me.MainMenu1 = New System.Windows.Forms.MenuStrip()
         Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenReportItem = New System.Windows.Forms.ToolStripMenuItem()

@@ -14,8 +14,8 @@ Friend Class Form33
             Exit Sub
         End If
         If VB.Right(Me.Text, 5) = "rtf )" Then
-            ' Keeps the title from its ninth character up to, but not including, the closing ")".
-            R1.SaveFile(Mid(Me.Text, 9, Len(Me.Text) - 9))
+            ' Keeps the title from its ninth character up to, but not including, the " )" at its end.
+            R1.SaveFile(Mid(Me.Text, 9, Len(Me.Text) - 10))
         End If
         l = MsgBox("Отчет сохранен !", MsgBoxStyle.Information, "Сохранение отчета")
         Exit Sub
@@ -43,9 +43,9 @@ Friend Class Form33
 	Public Sub OpenReportItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OpenReportItem.Click
 		' Recomputed before the check because the main form's title can change between clicks.
 		If VB.Right(Fund.Text, 5) = "fun )" Then
-			' Keeps Fund.Text from its 18th character, dropping its first 17 and its trailing "fun
-			' )", then adds "rtf )". For a 40-character title that is characters 18 to 35.
-			Me.Text = "Отчет" & Mid(Fund.Text, 18, Len(Fund.Text) - 22) & "rtf )"
+			' Keeps Fund.Text ("ZENMETRO - фундамент ( <path> )") from its 21st character, the " ( "
+			' before the path, dropping its trailing "fun )", then adds "rtf )": "Отчет ( <path>.rtf )".
+			Me.Text = "Отчет" & Mid(Fund.Text, 21, Len(Fund.Text) - 25) & "rtf )"
 		Else
 			Me.Text = "Отчет"
 		End If
@@ -89,9 +89,9 @@ Friend Class Form33
 4:
         MsgBox("Не могу открыть отчет! Возможно файл занят другим приложением.", MsgBoxStyle.Critical, "Отчет")
     End Sub
-    Private Sub Form33_Activated(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+    Private Sub Form33_Activated(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, MyBase.VisibleChanged
         If VB.Right(Fund.Text, 5) = "fun )" Then
-            Me.Text = "Отчет" & Mid(Fund.Text, 18, Len(Fund.Text) - 22) & "rtf )"
+            Me.Text = "Отчет" & Mid(Fund.Text, 21, Len(Fund.Text) - 25) & "rtf )"
         Else
             Me.Text = "Отчет"
         End If
@@ -139,7 +139,7 @@ Friend Class Form33
     End Sub
     Private Sub Form33_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         If VB.Right(Fund.Text, 5) = "fun )" Then
-            Me.Text = "Отчет" & Mid(Fund.Text, 18, Len(Fund.Text) - 22) & "rtf )"
+            Me.Text = "Отчет" & Mid(Fund.Text, 21, Len(Fund.Text) - 25) & "rtf )"
         Else
             Me.Text = "Отчет"
         End If
@@ -262,4 +262,25 @@ Friend Class Form33
         End If
     End Sub
 
+End Class
+
+' Поле отчета Form33. Mono записывает RTF с буквами кириллицы неверно (\'41F вместо \u1055?) и сам
+' его не прочтет; вне Windows отчет записывается как RTF из текста поля (\uN для букв вне ASCII).
+Friend Class RtfReportBox
+	Inherits System.Windows.Forms.RichTextBox
+	Public Shadows Sub SaveFile(ByVal path As String)
+		If Environment.OSVersion.Platform = PlatformID.Win32NT Then MyBase.SaveFile(path) : Exit Sub
+		Dim c As Char
+		Dim s As New System.Text.StringBuilder("{\rtf1\ansi\deff0{\fonttbl{\f0\fmodern " & Font.Name & ";}}\pard\f0\fs" & CInt(Font.SizeInPoints * 2) & " ")
+		For Each c In Text
+			Select Case c
+				Case "\"c, "{"c, "}"c : s.Append("\" & c)
+				Case vbLf : s.Append("\par" & vbCrLf)
+				Case vbCr
+				Case Else : If AscW(c) > 127 Then s.Append("\u" & AscW(c) & "?") Else s.Append(c)
+			End Select
+		Next
+		s.Append("}")
+		System.IO.File.WriteAllText(path, s.ToString())
+	End Sub
 End Class

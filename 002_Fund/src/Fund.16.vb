@@ -158,6 +158,32 @@ Partial Friend Class Fund
         Form33.PileMinCalcItem.Visible = False
         Form33.PunchingCalcItem.Visible = False
         Form33.m_iuerr.Visible = False
+        ' отчет всех марок по очереди: расчет марки с отчетом (как "Выполнить расчет текущей марки
+        ' с отчетом") и рисунки под их заголовками; шаг 2 - результаты разложения ("Выводить
+        ' результаты разложения")
+        Dim isel As Short = _selectedIndex
+        Dim bo As Boolean = MenuItem09.Checked
+        Dim bvr As Boolean = ActionMenuItem.Checked
+        If _printStep = 2 And Not bvr Then vr_Click(ActionMenuItem, New System.EventArgs())
+        MenuItem09.Checked = True
+        _displaySubMode = 1
+        Form33.R1.Text = ""
+        For i = 1 To kk
+            _selectedIndex = i
+            If _printStep = 2 Then
+                rr_Click(RecalcMenuItem, New System.EventArgs())
+                Form33.R1.AppendText(InputTextBox3(1).Text & vbNewLine)
+            Else
+                Co6_Click(RecalcButton, New System.EventArgs())
+                Form33.R1.AppendText(sgrup & sr11)
+                CopyReportImages()
+                CopySectionFigures()
+            End If
+        Next i
+        If _printStep = 2 And Not bvr Then vr_Click(ActionMenuItem, New System.EventArgs())
+        MenuItem09.Checked = bo
+        _selectedIndex = isel
+        Form33.R1.SaveFile(stempdir_ & "fund_sys$$$.rtf")
         kprint = 0
         ' Reset so the next print starts at step 1.
         _printStep = 0

@@ -222,11 +222,15 @@ nxt:
 		If ReportStage = 3 Then
 			' отчет по ступеням и подколоннику (raschog_Click при iris = 4) всех марок
 			Dim i, isel, irs As Short
+			Dim bo As Boolean = MenuItem09.Checked
 			isel = _selectedIndex
 			irs = iris
 			_reportText = ""
+			' строки армирования (As, стержни) пишутся при отчете (MenuItem09)
+			MenuItem09.Checked = True
 			For i = 1 To kk
 				If i = 1 Or sname(i) <> sname(i - 1) Then
+					_reportText = _reportText & "{ Марка " & sname(i) & " }" & vbCrLf
 					_rowIndex = i
 					otch1()
 					iris = 4 : PedestalIndex = i
@@ -235,6 +239,7 @@ nxt:
 				End If
 			Next i
 			_selectedIndex = isel
+			MenuItem09.Checked = bo
 			ReportStage = 0
 			Form33.Show()
 			Form33.R1.Text = _reportText
@@ -246,7 +251,17 @@ nxt:
 		If kk <= 0 Then MsgBox("Нет марок фундаментов !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
 		sys9 = sys8
 		P2_Click(P2Picture, New System.EventArgs())
+		' таблица скрыта повторным нажатием - отчет не открывается
+		If Not FlexGrid2.Visible Then Exit Sub
+		Dim i As Short
+		Dim s As String = "Коэффициенты использования марки " & sname(_selectedIndex) & vbNewLine & vbNewLine
+		For i = 1 To FlexGrid2.Rows - 1
+			FlexGrid2.Row = i
+			FlexGrid2.Col = 0 : If FlexGrid2.Text <> "" Then s = s & FlexGrid2.Text & " - "
+			FlexGrid2.Col = 1 : If FlexGrid2.Text <> "" Then s = s & FlexGrid2.Text & vbNewLine
+		Next i
 		Form33.Show()
+		Form33.R1.Text = s
 	End Sub
 
 	' "Новый": очистка проекта.
