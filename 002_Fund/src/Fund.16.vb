@@ -188,6 +188,15 @@ Partial Friend Class Fund
         ' Reset so the next print starts at step 1.
         _printStep = 0
     End Sub
+    ' "Полный отчет в WORD": окно титульных данных отчета, которые сохраняет файл проекта.
+    Public Sub m_wrd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MarksTableMenuItem.Click
+        If Text1(1).Visible Then
+            MsgBox("Закончите корректировку данных !", MsgBoxStyle.Information, "Сообщение")
+            Exit Sub
+        End If
+        word_form.Show()
+        word_form.Activate()
+    End Sub
     Private Sub vnp1_Click()
 
         sys9 = sys8

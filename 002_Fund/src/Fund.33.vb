@@ -226,6 +226,8 @@ Partial Friend Class Fund
             ' File 221 stays open across vnp_Click and is closed only after it returns.
             FileOpen(221, stempdir_ & "res$$$.rrr", OpenMode.Output)
             vnp_Click(PrintMenuItem, New System.EventArgs())
+            ' WORD (другая программа) здесь не подключен: отчет записывается в RTF проекта, как его сохраняет окно "Отчет"
+            Form33.SaveReportItem_Click(Form33.SaveReportItem, New System.EventArgs())
             Form33.Close()
             ' wr_p is reset only if the handler did not already set another state.
             If wr_p = 26 Then

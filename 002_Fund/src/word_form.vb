@@ -27,6 +27,7 @@ Partial Friend Class word_form
 	Public WithEvents Label8 As System.Windows.Forms.Label
 	Public WithEvents Label9 As System.Windows.Forms.Label
 	Public WithEvents ListBox1 As System.Windows.Forms.ListBox
+	Public WithEvents Button1 As System.Windows.Forms.Button
 	Public ImageList1 As System.Windows.Forms.ImageList
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container()
@@ -49,6 +50,7 @@ Partial Friend Class word_form
 		Me.Label8 = New System.Windows.Forms.Label()
 		Me.Label9 = New System.Windows.Forms.Label()
 		Me.ListBox1 = New System.Windows.Forms.ListBox()
+		Me.Button1 = New System.Windows.Forms.Button()
 		Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
 		Me.SuspendLayout()
 		Me.TextBox1.Location = New System.Drawing.Point(8, 8)
@@ -110,6 +112,10 @@ Partial Friend Class word_form
 		Me.ListBox1.Location = New System.Drawing.Point(8, 148)
 		Me.ListBox1.Name = "ListBox1"
 		Me.ListBox1.Size = New System.Drawing.Size(796, 80)
+		Me.Button1.Location = New System.Drawing.Point(608, 120)
+		Me.Button1.Name = "Button1"
+		Me.Button1.Size = New System.Drawing.Size(190, 24)
+		Me.Button1.Text = "Сформировать отчет"
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.ClientSize = New System.Drawing.Size(816, 234)
 		Me.Controls.Add(Me.TextBox1)
@@ -131,6 +137,7 @@ Partial Friend Class word_form
 		Me.Controls.Add(Me.Label8)
 		Me.Controls.Add(Me.Label9)
 		Me.Controls.Add(Me.ListBox1)
+		Me.Controls.Add(Me.Button1)
 		Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
 		Me.MaximizeBox = False
@@ -141,6 +148,12 @@ Partial Friend Class word_form
 		Me.PerformLayout()
 	End Sub
 #End Region
+
+	' "Сформировать отчет": Fund выводит отчет всех марок для WORD (wr_p = 26, Timer19).
+	Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+		wr_p = 26
+		Fund.Timer19.Enabled = True
+	End Sub
 
 	Private Sub word_form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		' Закрытие только скрывает окно (кроме выхода из программы) и возвращает окно, из которого оно открыто.

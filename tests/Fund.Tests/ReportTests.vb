@@ -1,8 +1,8 @@
 Imports M = Fund.Module1
 
 ''' <summary>
-''' The reports of the Файл menu ("Вывод на печать"), shown in the report window
-''' Form33, and its "Сохранить" beside the saved project.
+''' The reports of the Файл menu ("Вывод на печать", "Полный отчет в WORD"), shown in the report
+''' window Form33, and its "Сохранить" beside the saved project.
 ''' </summary>
 Public Class ReportTests
     Private ReadOnly main As Global.Fund.Fund = Ui.StartAnew()
@@ -82,5 +82,17 @@ Public Class ReportTests
                                                                     again.LoadFile(rtf)
                                                                     Return again.Text
                                                                 End Function))
+        ' "Полный отчет в WORD": its form's "Сформировать отчет" writes the report as the same RTF
+        IO.File.Delete(rtf)
+        Ui.Run(Sub()
+                   main.MarksTableMenuItem.PerformClick()
+                   Global.Fund.My.MyProject.Forms.word_form.Button1.PerformClick()
+               End Sub)
+        For i = 1 To 50
+            If IO.File.Exists(rtf) Then Exit For
+            Ui.Pump(100)
+        Next
+        Ui.Run(Sub() Global.Fund.My.MyProject.Forms.word_form.Close())
+        Assert.True(IO.File.Exists(rtf))
     End Sub
 End Class
