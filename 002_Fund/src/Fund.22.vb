@@ -37,6 +37,10 @@ Partial Friend Class Fund
         Dim plainConcrete, fixedDiamFail, showReport As Boolean
 
         Dim ind As Short = PedestalIndex
+        ' N своей марки: разложение нагрузок (CalculateRazValues) марки ind, а не последней подобранной
+        Dim selKeep As Short = _selectedIndex
+        _selectedIndex = ind : CalculateRazValues() : _selectedIndex = selKeep
+        _verticalForce = qpdsvn
         szsl = ZsavoMenuItem.Text
         ' Bars per face at a spacing of at most f(60) across the width f(20) (side A) and f(73)
         ' across f(19) (side B), between corner bars a1 from the edges; nsh11/nsh12 is the spacing.

@@ -229,6 +229,15 @@ Partial Friend Class Fund
 		End If
 	End Sub
 
+	' Меню "Подошва" m1..m4: то же отношение сторон, что кнопка Comm6 (kmnu = номер пункта).
+	Private Sub m1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu1.Click, Menu2.Click, Menu3.Click, Menu4.Click
+		If _selectedIndex > 0 And Text1(1).Visible = False Then
+			If f(_selectedIndex, 122) = 1 Then zamoroz() : Exit Sub
+		End If
+		kmnu = Array.IndexOf(New Object() {Menu1, Menu2, Menu3, Menu4}, eventSender)
+		Call Comm6_Click(Comm6, New System.EventArgs())
+	End Sub
+
 	' Отношение сторон kmnu -> допустимое отношение (0 - произвольно)
 	Private Function kmnu_otn(ByVal km As Short) As Single
 		Select Case km

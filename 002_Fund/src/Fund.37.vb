@@ -6,7 +6,8 @@ Partial Friend Class Fund
 	Inherits System.Windows.Forms.Form
 
 	' Кнопка "Текущий": подбор размеров подошвы текущей марки (комбинации).
-	' Стороны перебираются с шагом из меню (EdwfrwMenuItem, мм) от Amin (f(,2)) и Bmin (f(,1)) по режиму _checkIndex
+	' Стороны перебираются с шагом из меню (EdwfrwMenuItem, мм) от Amin (f(,2)) и Bmin (f(,1)), не менее MIN
+	' и не более MAX размера стороны (меню "Подошва"), по режиму _checkIndex
 	' (f(,17)) и отношению сторон kmnu (f(,18)); для каждой пары проверяются давления под
 	' подошвой по СП 22.13330: Pср <= R, Pmax <= 1.2R, Pугл <= 1.5R, отрыв не более f(,15)%.
 	' Результат: f(,14) сторона А, f(,13) сторона В, f(,11) Gmax, f(,12) Gmin; при неудаче -30000.
@@ -38,6 +39,8 @@ Partial Friend Class Fund
 		A0 = f(s, 2) : B0 = f(s, 1)
 		If A0 < 0.3 Then A0 = 0.3
 		If B0 < 0.3 Then B0 = 0.3
+		If A0 < _minSideSize Then A0 = _minSideSize
+		If B0 < _minSideSize Then B0 = _minSideSize
 		If f(s, 89) = 1 Then B0 = A0
 		Amax = _maxSideSize
 		If Amax <= 0 Then Amax = 9.9

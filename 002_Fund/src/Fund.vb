@@ -583,7 +583,7 @@ Partial Friend Class Fund
     Private kr1 As Short
     Private _checkIndex As Short
     Private _scrollIndex As Short
-    Private kmnu As Short
+    Private kmnu As Short = 3
     Private _printStep As Short
     Private krkf1 As Short
     Private kr_temp As Short
