@@ -105,15 +105,15 @@ Partial Friend Class Fund
 		Else
 			' When checked, the signed Pn is used rather than its magnitude.
 			If _edgeOffsetAValue >= 0 Then
-				_moment2Saved = _moment2Saved - (Pn) * _edgeOffsetAValue
+				_moment2Saved = _moment2Saved + (Pn) * _edgeOffsetAValue
 				_eccentricityA = _edgeOffsetAValue
-				qmas = -Pn * _edgeOffsetAValue
+				qmas = Pn * _edgeOffsetAValue
 				_halfWidthA = A / 2 - _edgeOffsetAValue
 			Else
 				If A > Math.Abs(_edgeOffsetAValue) Then
-					_moment2Saved = _moment2Saved - (Pn) * Math.Abs((A + _edgeOffsetAValue) / 2)
+					_moment2Saved = _moment2Saved + (Pn) * Math.Abs((A + _edgeOffsetAValue) / 2)
 					_eccentricityA = Math.Abs((A + _edgeOffsetAValue) / 2)
-					qmas = -Pn * _eccentricityA
+					qmas = Pn * _eccentricityA
 					_halfWidthA = Math.Abs(_edgeOffsetAValue) / 2
 				End If
 			End If

@@ -1,0 +1,72 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' A mark's loads as a person adds them: the moment from P at the pedestal's offset ("Добавить
+''' момент Mb (Ma) от Р") and the surface load qп of the Редактировать menu.
+''' </summary>
+Public Class LoadTests
+    Private ReadOnly main As Global.Fund.Fund = Ui.StartAnew()
+
+    Private Shared Function Num(text As String, label As String) As Double
+        Return Val(Regex.Match(text, Regex.Escape(label) & " ?= (-?[0-9.,]+)").Groups(1).Value.Replace(",", "."))
+    End Function
+
+    ' Runs a step on the forms' thread; each input box titled as a key of `typed` gets that text and OK.
+    Private Shared Sub Typing(typed As Dictionary(Of String, String), stepAction As Action)
+        Ui.Run(Sub()
+                   Using timer As New Timer With {.Interval = 50}
+                       AddHandler timer.Tick,
+                           Sub()
+                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso typed.ContainsKey(x.Text)).ToList()
+                                   w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text)
+                                   CType(w.AcceptButton, Button).PerformClick()
+                               Next
+                           End Sub
+                       timer.Start()
+                       stepAction()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MomentFromP_IsAddedOnBothAxes()
+        ' Ф1: P 60, Ma 4, Mb 3; "Учитывать разнонаправленность" is on from the start
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.Run(Sub() main.ActionMenuItem.PerformClick())
+        Typing(New Dictionary(Of String, String) From {{"Добавить к Мa от Р", "0.2"}, {"Добавить к Мb от Р", "0.1"}},
+               Sub() main.ApplyMomentMenuItem.PerformClick())
+        Dim shown = Ui.Run(Function()
+                               Dim t = main.InputTextBox3(1).Text
+                               main.ActionMenuItem.PerformClick()
+                               Return t
+                           End Function)
+        Assert.Equal(16, Num(shown, "Ma"), 3)
+        Assert.Equal(9, Num(shown, "Mb"), 3)
+    End Sub
+
+    <Fact>
+    Public Sub SurfaceLoadQp_FromTheMenu_ReachesTheSizingsN()
+        Ui.EnterMark(main, "Ф1", "60")
+        ' the part of the sizing's N that grows with the sole: (N - P) / (A·B)
+        Dim perArea = Function()
+                          Dim r = Ui.Run(Function()
+                                             main.CalculateMenuItem.PerformClick()
+                                             Dim t = Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                                             Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                             Return t
+                                         End Function)
+                          Return (Num(r, "Полная вертикальная сила N") - 60) / Num(r, "Размеры подошвы A") / Num(r, "м, B")
+                      End Function
+        Dim before = perArea()
+        Dim captions = Ui.Run(Function() {main.LoadMenuItem.Text, main.SeventhMenuItem.Text})
+        Typing(New Dictionary(Of String, String) From {{"Полезная нагрузка", "1,5"}}, Sub() main.SeventhMenuItem.PerformClick())
+        Dim shown = Ui.Run(Function() main.SeventhMenuItem.Text)
+        Dim after = perArea()
+        Ui.Run(Sub()
+                   main.LoadMenuItem.Text = captions(0)
+                   main.SeventhMenuItem.Text = captions(1)
+               End Sub)
+        Assert.Equal(1.5, after - before, 3)
+        Assert.Contains("1.5", shown)
+    End Sub
+End Class
