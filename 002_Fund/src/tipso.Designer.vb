@@ -78,6 +78,7 @@ Partial Class tipso
         Me.cb2.BackColor = System.Drawing.Color.SandyBrown
         Me.cb2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cb2.FormattingEnabled = True
+        Me.cb2.Items.AddRange(New Object() {"Фундаменты машин с вращающимися частями"})
         Me.cb2.Location = New System.Drawing.Point(9, 315)
         Me.cb2.Name = "cb2"
         Me.cb2.Size = New System.Drawing.Size(524, 22)
@@ -147,6 +148,7 @@ Partial Class tipso
         Me.cb1.BackColor = System.Drawing.Color.SandyBrown
         Me.cb1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cb1.FormattingEnabled = True
+        Me.cb1.Items.AddRange(New Object() {"Опора промежуточная прямая (Yn=1)", "Опора анкерная прямая без разности тяжений (Yn=1.2)", "Опора угловая (промежуточная и анкерная),опора портала ОРУ (Yn=1.3)", "Опора анкерная прямая и концевая с разностью тяжений (Yn=1.3)", "Опора специальная (Yn=1.7)"})
         Me.cb1.Location = New System.Drawing.Point(9, 217)
         Me.cb1.Name = "cb1"
         Me.cb1.Size = New System.Drawing.Size(524, 22)
