@@ -661,7 +661,6 @@ Partial Class Fund
         Me.Label24.Text = "K"
         Me.Label24.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.ToolTip1.SetToolTip(Me.Label24, "Импорт нагрузок из комбинатора")
-        Me.Label24.Visible = False
         '
         'Label22
         '
@@ -676,7 +675,6 @@ Partial Class Fund
         Me.Label22.TabIndex = 198
         Me.Label22.Text = "..."
         Me.ToolTip1.SetToolTip(Me.Label22, "Загрузить нагрузки из текстового файла")
-        Me.Label22.Visible = False
         '
         '_Label34_0
         '
