@@ -51,5 +51,7 @@ Partial Friend Class Fund
 		_scrollIndex = 1
 		IsInitializing = True
 		Fund_Resize(Me, New System.EventArgs())
+		' Размер задается один раз при запуске; дальше окно меняет размер свободно.
+		RemoveHandler Me.Resize, AddressOf Fund_Resize
 	End Sub
 End Class
