@@ -38,6 +38,7 @@ Partial Friend Class Fund
 		drawFont1 = New System.Drawing.Font("Arial", 7.0F, System.Drawing.FontStyle.Regular)
 		drawFont = New System.Drawing.Font("Times New Roman", 7.0F, System.Drawing.FontStyle.Regular)
 		_flipVertical = 0
+		lrazk = 1
 		s_R1_FileName = ""
 		_fillBrush = New System.Drawing.SolidBrush(System.Drawing.Color.AliceBlue)
 		clr2 = New System.Drawing.SolidBrush(System.Drawing.Color.AliceBlue)
