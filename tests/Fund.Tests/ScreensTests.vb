@@ -3,7 +3,6 @@ Public Class ScreensTests
     <Fact>
     Public Sub Axis_DrawsTheForcesAndGivesTheirResultant()
         Dim main = Ui.StartAnew()
-        Ui.Messages.Clear()
         Ui.Run(Sub()
                    main.cmdrasch(4).PerformClick()
                    Dim v = {"50", "100", "0", "50", "-100", "200", "100", "0", "-100"}
