@@ -330,6 +330,7 @@ Partial Friend Class skvaj
 		Me.Command6.Text = "Command6"
 		Me.List1.Location = New System.Drawing.Point(8, 428)
 		Me.List1.Name = "List1"
+		Me.List1.Items.AddRange(New Object() {"Крупнообломочные с песчаным заполнителем и пески, кроме мелких и пылеватых", "Пески мелкие", "Пески пылеватые: маловлажные и влажные", "Пески пылеватые: насыщенные водой", "Пылевато-глинистые, а также крупнообломочные с пылевато-глинистым заполнителем с показателем текучести грунта или заполнителя IL ≤ 0,25", "То же, при 0,25 < IL ≤ 0,5", "То же, при IL > 0,5"})
 		Me.List1.Size = New System.Drawing.Size(190, 80)
 		Me.HeaderPicture.Location = New System.Drawing.Point(208, 428)
 		Me.HeaderPicture.Name = "HeaderPicture"

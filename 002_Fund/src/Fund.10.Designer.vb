@@ -509,7 +509,6 @@ Partial Class Fund
         Me._Text6_3.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me._Text6_3.Size = New System.Drawing.Size(34, 23)
         Me._Text6_3.TabIndex = 164
-        Me._Text6_3.Visible = False
         '
         'Label20
         '
@@ -564,7 +563,6 @@ Partial Class Fund
         Me.Label17.Size = New System.Drawing.Size(73, 28)
         Me.Label17.TabIndex = 163
         Me.Label17.Text = "Ширина подвала, м :"
-        Me.Label17.Visible = False
         '
         'Frame10
         '

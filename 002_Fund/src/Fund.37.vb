@@ -64,7 +64,7 @@ Partial Friend Class Fund
 				qa_dop = A : qb_dop = B : qa_tr = B : qb_tr = A
 				fndop = 0 : fmadop = 0 : fmbdop = 0
 				If f(s, 49) = 1 Then polez_na()
-				R = Rgrunta(s, B)
+				R = Rgrunta(s, Math.Min(A, B))
 				N = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * A * B
 				Ma = Math.Abs(_moment1 + fmadop) + Math.Abs(_horizontalForce1) * qh_tr
 				Mb = Math.Abs(_moment2 + fmbdop) + Math.Abs(_horizontalForce2) * qh_tr
@@ -98,7 +98,7 @@ nxt:
 			If MenuItem09.Checked Then sr11 = sr11 & "Для марки " & sname(s) & " размеры подошвы не подобраны (сторона до " & Format(Amax, "0.0##") & "м)." & vbNewLine
 		Else
 			f(s, 14) = Abest : f(s, 13) = Bbest : f(s, 11) = pmaxb : f(s, 12) = pminb
-			If f(s, 36) = 0 Then f(s, 10) = Rgrunta(s, Bbest)
+			If f(s, 36) = 0 Then f(s, 10) = Rgrunta(s, Math.Min(Abest, Bbest))
 			R = f(s, 10)
 			qa_tr = Bbest : qb_tr = Abest : qa_dop = Abest : qb_dop = Bbest
 			fqa = Bbest : fqb = Abest : fqn = (_verticalForce + fndop) + (qy_tr * qh1_tr + Val(LoadMenuItem.Text)) * Abest * Bbest
@@ -112,7 +112,7 @@ nxt:
 				sr11 = sr11 & "{ Подбор размеров подошвы марки " & sname(s) & " по давлениям под подошвой (СП 22.13330) }" & vbNewLine & vbNewLine
 				sr11 = sr11 & "Размеры подошвы A = " & Format(Abest, "0.0##") & "м, B = " & Format(Bbest, "0.0##") & "м" & vbNewLine
 				sr11 = sr11 & "Полная вертикальная сила N = " & Format(fqn, "0.0##") & "т; моменты в уровне подошвы Ma = " & Format(fqbm, "0.0##") & "тм, Mb = " & Format(fqam, "0.0##") & "тм" & vbNewLine
-				sr11 = sr11 & "Расчетное сопротивление грунта основания R = " & Format(R, "0.0##") & "т/м2" & vbNewLine
+				sr11 = sr11 & "Расчетное сопротивление грунта основания R = " & Format(R, "0.0##") & "т/м2" & sRgrunta & vbNewLine
 				sr11 = sr11 & "Среднее давление Pср = " & Format(pmb, "0.0##") & "т/м2 <= R" & vbNewLine
 				sr11 = sr11 & "Краевое давление Pкр = " & Format(pkrb, "0.0##") & "т/м2 <= 1.2R = " & Format(1.2 * R, "0.0##") & "т/м2" & vbNewLine
 				sr11 = sr11 & "Угловое давление Pугл = " & Format(pmaxb, "0.0##") & "т/м2 <= 1.5R = " & Format(1.5 * R, "0.0##") & "т/м2" & vbNewLine
@@ -163,15 +163,47 @@ nxt:
 	End Sub
 
 	' R грунта: задано (f(,10)) или по скважине - формула 5.7 СП 22.13330 по слою под подошвой
-	' (таблица GridPictureB: кол.2 - YII, т/м3, кол.3 - угол трения фII, кол.4 - сцепление cII, т/м2).
+	' (таблица GridPictureB: кол.2 - YII, т/м3, кол.3 - угол трения фII, кол.4 - сцепление cII, т/м2,
+	' кол.5 - тип грунта 1-7 по таблице 5.4). b - меньшая сторона подошвы; YII' - засыпка (f(,39));
+	' k = 1 (Option2, испытания) или 1.1 (Option3, по таблицам); Yc2 = 1 для гибкой схемы (f(,48)),
+	' иначе по L/H (f(,41)/f(,42)); подвал (f(,47)): d1 = hs + hcf*Ycf/YII' (5.8), db = d - hs - hcf
+	' не более 2 м, 0 при ширине подвала (f(,43)) более 20 м. Коэффициенты - в sRgrunta для отчета.
+	Private sRgrunta As String
 	Private Function Rgrunta(ByVal s As Short, ByVal b As Single) As Single
-		Dim fi, c, g, gb, mg, mq, mc, d, kz As Single
+		Dim fi, c, g, gb, mg, mq, mc, d, kz, d1, db, k, gc1, gc2 As Single
+		Dim tip As Short
+		' таблица 5.4: Yc1; Yc2 при L/H >= 4; Yc2 при L/H <= 1.5
+		Dim t54(,) As Single = {{1.4, 1.2, 1.4}, {1.3, 1.1, 1.3}, {1.25, 1, 1.2}, {1.1, 1, 1.2}, {1.25, 1, 1.1}, {1.2, 1, 1.1}, {1.1, 1, 1}}
+		sRgrunta = ""
 		If f(s, 36) = 1 Or GridPictureB.Rows < 3 Then Rgrunta = f(s, 10) : Exit Function
 		GridPictureB.Row = 1
 		GridPictureB.Col = 2 : gb = Val(GridPictureB.Text)
 		GridPictureB.Col = 3 : fi = Val(GridPictureB.Text) * Math.PI / 180
 		GridPictureB.Col = 4 : c = Val(GridPictureB.Text)
-		g = f(s, 4) : d = f(s, 16)
+		GridPictureB.Col = 5 : tip = Val(GridPictureB.Text)
+		g = f(s, 39) : d = f(s, 16)
+		If f(s, 47) = 1 Then
+			d1 = f(s, 44) + f(s, 45) * f(s, 46) / g
+			db = d - f(s, 44) - f(s, 45)
+			If db > 2 Then db = 2
+			If f(s, 43) > 20 Then db = 0
+		Else
+			d1 = d : db = 0
+		End If
+		If Option2.Checked Then k = 1 Else k = 1.1
+		gc1 = 1 : gc2 = 1
+		If tip >= 1 And tip <= 7 Then
+			gc1 = t54(tip - 1, 0)
+			If f(s, 48) = 1 Then
+				gc2 = 1
+			ElseIf f(s, 42) <= 0 Or f(s, 41) >= 4 * f(s, 42) Then
+				gc2 = t54(tip - 1, 1)
+			ElseIf f(s, 41) <= 1.5 * f(s, 42) Then
+				gc2 = t54(tip - 1, 2)
+			Else
+				gc2 = t54(tip - 1, 2) + (t54(tip - 1, 1) - t54(tip - 1, 2)) * (f(s, 41) / f(s, 42) - 1.5) / 2.5
+			End If
+		End If
 		If fi <= 0 Then
 			mg = 0 : mq = 1 : mc = 3.14
 		Else
@@ -180,7 +212,8 @@ nxt:
 			mc = Math.PI / Math.Tan(fi) / (1 / Math.Tan(fi) + fi - Math.PI / 2)
 		End If
 		If b < 10 Then kz = 1 Else kz = 8 / b + 0.2
-		Rgrunta = (mg * kz * b * gb + mq * d * g + mc * c) / 1.1
+		Rgrunta = gc1 * gc2 / k * (mg * kz * b * gb + mq * d1 * g + (mq - 1) * db * g + mc * c)
+		sRgrunta = " (ф.5.7: Yc1 = " & Format(gc1, "0.0##") & ", Yc2 = " & Format(gc2, "0.0##") & ", k = " & Format(k, "0.0#") & ", b = " & Format(b, "0.0##") & "м, d1 = " & Format(d1, "0.0##") & "м, db = " & Format(db, "0.0##") & "м)"
 		If Rgrunta <= 0 Then Rgrunta = f(s, 10)
 	End Function
 
