@@ -18,8 +18,10 @@ Public Class SoleSizingTests
                       End Function)
     End Function
 
-    ''' <summary>One borehole С1 (mouth at the zero mark 152.35) of one 5 m layer of soil set row 1: loam φII 20°, cII 2 t/m², γII 1.9, soil type `type`.</summary>
-    Private Shared Sub OneBorehole(s As Global.Fund.skvaj, type As String)
+    ''' <summary>"Скважины" opened with one borehole С1 (mouth at the zero mark 152.35) of one 5 m layer of soil set row 1: loam φII 20°, cII 2 t/m², γII 1.9, soil type `type`.</summary>
+    Private Function OneBorehole(type As String) As Global.Fund.skvaj
+        main.Command15.PerformClick()
+        Dim s = Global.Fund.My.MyProject.Forms.skvaj
         Dim setRow = Sub(g As AxMSFlexGridLib.AxMSFlexGrid, texts As String())
                          g.Row = 1
                          For c = 0 To texts.Length - 1 : g.Col = c : g.Text = texts(c) : Next
@@ -33,7 +35,8 @@ Public Class SoleSizingTests
         M.nskv(1, 1) = 0
         s.BoreholeGrid.Row = 1
         s.Text1.Text = "152.35"
-    End Sub
+        Return s
+    End Function
 
     <Fact>
     Public Sub NewMark_IsSizedWithinTheMenusSideRatio()
@@ -82,12 +85,8 @@ Public Class SoleSizingTests
 
     <Fact>
     Public Sub SoilType_IsPickedInTheBoreholeWindowAndPassesItsCheck()
-        Dim s = Ui.Run(Function()
-                           main.Command15.PerformClick()
-                           Return Global.Fund.My.MyProject.Forms.skvaj
-                       End Function)
         Dim checkText = Ui.Run(Function()
-                                   OneBorehole(s, "")
+                                   Dim s = OneBorehole("")
                                    s.BoreholeGrid.Col = 2 : s.BoreholeGrid.Text = "139" : s.BoreholeGrid.Col = 3 : s.BoreholeGrid.Text = "138"
                                    s.DetailGrid1.Row = 1 : s.DetailGrid1.Col = 1
                                    s.List1.SelectedIndex = 1
@@ -98,19 +97,14 @@ Public Class SoleSizingTests
                                    s.Close()
                                    Return r
                                End Function)
-        Assert.Equal(7, Ui.Run(Function() s.List1.Items.Count))
+        Assert.Equal(7, Ui.Run(Function() Global.Fund.My.MyProject.Forms.skvaj.List1.Items.Count))
         Assert.Equal("Ошибок не обнаружено.|2", checkText)
     End Sub
 
     <Fact>
     Public Sub BoreholeMarkWithABasement_HasTheROfFormula57()
-        Dim s = Ui.Run(Function()
-                           main.Command15.PerformClick()
-                           Return Global.Fund.My.MyProject.Forms.skvaj
-                       End Function)
         Ui.Run(Sub()
-                   OneBorehole(s, "2")
-                   s.Close()
+                   OneBorehole("2").Close()
                    main.Text1(0).Text = "Ф1"
                    main.InputCommand0.PerformClick()
                    main.Combo1(0).SelectedIndex = 0
