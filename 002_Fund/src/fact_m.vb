@@ -206,10 +206,10 @@ Partial Friend Class fact_m
 		Grid1.Rows.Add("Итого", "", Format(sb, "0.0##"), Format(sp, "0.0##"))
 	End Sub
 
-	' Один фундамент: те же размеры подошвы, высота, подколонник(и), подбетонка, бетон, ступени и армирование.
+	' Один фундамент: те же размеры подошвы, высота, плита, подколонник(и) и их смещение, подбетонка, бетон, ступени и армирование.
 	Private Function ravny(ByVal i As Short, ByVal j As Short) As Boolean
 		Dim k As Short
-		For Each k In New Short() {3, 13, 14, 19, 20, 75, 82, 84, 89, 95, 129}
+		For Each k In New Short() {3, 13, 14, 19, 20, 21, 22, 57, 75, 82, 84, 89, 95, 129}
 			If f(i, k) <> f(j, k) Then Return False
 		Next k
 		For k = 0 To UBound(igemp, 2)
