@@ -126,7 +126,10 @@ edi:
         If buf = "" Then Exit Sub
         If ElevationGrid.Col = 4 Then
             ' Elevation is kept to three decimals with a dot separator whatever the locale,
-            ' because Val only reads a dot. Other columns are whole millimetres.
+            ' because Val only reads a dot (so a typed comma becomes a dot first). Other columns
+            ' are whole millimetres.
+            co = InStr(1, buf, ",", CompareMethod.Text)
+            If co > 0 Then buf = Strings.Left(buf, co - 1) + "." + Strings.Right(buf, Len(buf) - co)
             sr = VB6.Format(Val(buf), "0.000")
             co = InStr(1, sr, ",", CompareMethod.Text)
             If co > 0 Then
@@ -770,7 +773,7 @@ edi:
             Exit Sub
         End If
 
-        If WellGrid.Row <= 1 Then
+        If WellGrid.Row < 1 Then
             MsgBox("Выберите строку в таблице со скважиной, координаты которой вы хотите указать на плане.", MsgBoxStyle.Critical, "Координаты скважин")
             Exit Sub
         End If
@@ -787,7 +790,7 @@ edi:
         PlanForm.Enabled = True
         PlanForm.Activate()
         PlanForm.Timer3.Enabled = True
-        i_row_skv = WellGrid.TopRow
+        i_row_skv = WellGrid.Row
 
         Me.Close()
 

@@ -2,9 +2,9 @@ Partial Public Class plan_skv
 
     ''' <summary>
     ''' Turns the points iparr (the first kbugp, or only iparr(0) when bugpy is set) about the
-    ''' base point (lxc, lyc) by the angle na_L in degrees, counter-clockwise.
+    ''' base point (lxc, lyc) by the angle na_L in degrees, clockwise (as the base points' table asks it).
     ''' </summary>
-    Sub ugol_povorot()
+    Shared Sub ugol_povorot()
         Dim i, n As Short
         Dim dx, dy, ug As Double
         ug = na_L * Math.PI / 180
@@ -14,8 +14,8 @@ Partial Public Class plan_skv
         For i = 0 To n
             dx = iparr(i).X - lxc
             dy = iparr(i).Y - lyc
-            iparr(i).X = CInt(lxc + dx * Math.Cos(ug) - dy * Math.Sin(ug))
-            iparr(i).Y = CInt(lyc + dx * Math.Sin(ug) + dy * Math.Cos(ug))
+            iparr(i).X = CInt(lxc + dx * Math.Cos(ug) + dy * Math.Sin(ug))
+            iparr(i).Y = CInt(lyc - dx * Math.Sin(ug) + dy * Math.Cos(ug))
         Next i
     End Sub
 End Class
