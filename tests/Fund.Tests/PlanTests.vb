@@ -70,28 +70,88 @@ Public Class PlanTests
         Next
     End Sub
 
+    ''' <summary>Runs a step; each input box titled `title` it opens gets `text` typed and OK.</summary>
+    Private Shared Sub WithInput(title As String, text As String, stepAction As Action)
+        Ui.Run(Sub()
+                   Using timer As New Timer With {.Interval = 50}
+                       AddHandler timer.Tick,
+                           Sub()
+                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Text = title).ToList()
+                                   w.Controls.OfType(Of TextBox)().First().Text = text
+                                   CType(w.AcceptButton, Button).PerformClick()
+                               Next
+                           End Sub
+                       timer.Start()
+                       stepAction()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WellLevel_TypedWithAComma_KeepsItsDecimals()
+        Dim w = Ui.Run(Function() Global.Fund.My.MyProject.Forms.WellsForm)
+        WithInput("Отметки", "151,75", Sub()
+                                           w.ElevationGrid.Rows = 2
+                                           w.ElevationGrid.Row = 1 : w.ElevationGrid.Col = 4
+                                           GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w.ElevationGrid, {EventArgs.Empty})
+                                       End Sub)
+        Assert.Equal("151.750", Ui.Run(Function() Cell(w.ElevationGrid, 1, 4)))
+        Ui.Run(Sub() w.ElevationGrid.Rows = 1)
+    End Sub
+
+    ''' <summary>The boxes of the blue outlines of the soles in the plan's picture, left one first.</summary>
+    Private Function Soles() As Drawing.RectangleF()
+        Return Ui.Run(Function()
+                          Dim bmp = CType(plan.PictureBox1.Image, Drawing.Bitmap)
+                          Dim xs As New List(Of Integer), ys As New List(Of Integer)
+                          For x = 0 To bmp.Width - 1
+                              For y = 0 To bmp.Height - 1
+                                  If bmp.GetPixel(x, y).ToArgb() = Drawing.Color.Blue.ToArgb() Then xs.Add(x) : ys.Add(y)
+                              Next
+                          Next
+                          Dim mid = (xs.Min() + xs.Max()) / 2
+                          Return {0, 1}.Select(Function(side) Enumerable.Range(0, xs.Count).Where(Function(i) (xs(i) > mid) = (side = 1)).ToList()).
+                              Select(Function(ix) New Drawing.RectangleF(ix.Min(Function(i) xs(i)), ix.Min(Function(i) ys(i)), ix.Max(Function(i) xs(i)) - ix.Min(Function(i) xs(i)), ix.Max(Function(i) ys(i)) - ix.Min(Function(i) ys(i)))).ToArray()
+                      End Function)
+    End Function
+
     <Fact>
     Public Sub FoundationsApplied_AreDrawnAtTheirPositionsWithTheirSoles()
         Ui.Pump(300)
-        ' The blue outlines of the soles: Ф1 left, Ф2 6000 mm to its right.
-        Dim boxes = Ui.Run(Function()
-                               Dim bmp = CType(plan.PictureBox1.Image, Drawing.Bitmap)
-                               Dim xs As New List(Of Integer), ys As New List(Of Integer)
-                               For x = 0 To bmp.Width - 1
-                                   For y = 0 To bmp.Height - 1
-                                       If bmp.GetPixel(x, y).ToArgb() = Drawing.Color.Blue.ToArgb() Then xs.Add(x) : ys.Add(y)
-                                   Next
-                               Next
-                               Dim mid = (xs.Min() + xs.Max()) / 2
-                               Return {0, 1}.Select(Function(side) Enumerable.Range(0, xs.Count).Where(Function(i) (xs(i) > mid) = (side = 1)).ToList()).
-                                   Select(Function(ix) New Drawing.RectangleF(ix.Min(Function(i) xs(i)), ix.Min(Function(i) ys(i)), ix.Max(Function(i) xs(i)) - ix.Min(Function(i) xs(i)), ix.Max(Function(i) ys(i)) - ix.Min(Function(i) ys(i)))).ToArray()
-                           End Function)
+        ' Ф1 left, Ф2 6000 mm to its right.
+        Dim boxes = Soles()
         Dim mm = boxes(1).Width / 1000.0
         Assert.InRange(boxes(0).Width / mm, 1950, 2050)
         Assert.InRange(boxes(0).Height / mm, 950, 1050)
         Assert.InRange(boxes(1).Height / mm, 950, 1050)
         Assert.InRange((boxes(1).X + boxes(1).Width / 2 - boxes(0).X - boxes(0).Width / 2) / mm, 5950, 6050)
         Assert.Equal(boxes(0).Y + boxes(0).Height / 2, boxes(1).Y + boxes(1).Height / 2, 0)
+    End Sub
+
+    <Fact>
+    Public Sub WellSetOnThePlan_TakesTheClickedPointFromItsBasePoint()
+        Dim w = Ui.Run(Function() Global.Fund.My.MyProject.Forms.WellsForm)
+        Ui.Run(Sub()
+                   Dim b = Global.Fund.My.MyProject.Forms.skvaj.BoreholeGrid
+                   b.Rows = 4
+                   SetRow(b, 1, "Г1") : SetRow(b, 2, "Г2")
+                   plan.ToolStripButton3.PerformClick()
+                   Activate(w)
+                   SetRow(w.WellGrid, 1, "Г1", "1", "0", "3000")
+                   SetRow(w.WellGrid, 2, "Г2", "1", "1000", "3000")
+                   w.WellGrid.Row = 2
+                   w.Button3.PerformClick()
+               End Sub)
+        Ui.Pump(300)
+        Dim f2 = Soles()(1)
+        Ui.Run(Sub() GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(plan.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, CInt(f2.X + f2.Width / 2), CInt(f2.Y + f2.Height / 2), 0)}))
+        ' The centre of Ф2, (6000,0), from base point 1 at (0,0).
+        Ui.Run(Sub()
+                   Assert.Equal({"Г2", "1"}, {Cell(w.WellGrid, 2, 0), Cell(w.WellGrid, 2, 1)})
+                   Assert.InRange(CInt(Cell(w.WellGrid, 2, 2)), 5950, 6050)
+                   Assert.InRange(CInt(Cell(w.WellGrid, 2, 3)), -50, 50)
+                   Assert.Equal("0", Cell(w.WellGrid, 1, 2))
+               End Sub)
     End Sub
 
     <Fact>
