@@ -80,36 +80,36 @@ Partial Friend Class polez
 		Me.chb1.Location = New System.Drawing.Point(8, 33)
 		Me.chb1.Name = "chb1"
 		Me.chb1.Size = New System.Drawing.Size(190, 24)
-		Me.chb1.Text = "chb1"
+		Me.chb1.Text = "Грунт и вода: схема 1"
 		Me.chb2.Location = New System.Drawing.Point(208, 33)
 		Me.chb2.Name = "chb2"
 		Me.chb2.Size = New System.Drawing.Size(190, 24)
-		Me.chb2.Text = "chb2"
+		Me.chb2.Text = "Грунт и вода: схема 2"
 		Me.chb3.Location = New System.Drawing.Point(408, 33)
 		Me.chb3.Name = "chb3"
 		Me.chb3.Size = New System.Drawing.Size(190, 24)
-		Me.chb3.Text = "chb3"
+		Me.chb3.Text = "Грунт и вода: схема 3"
 		Me.chb4.Location = New System.Drawing.Point(608, 33)
 		Me.chb4.Name = "chb4"
 		Me.chb4.Size = New System.Drawing.Size(190, 24)
-		Me.chb4.Text = "chb4"
+		Me.chb4.Text = "Грунт и вода: схема 4"
 		Me.Check6.Location = New System.Drawing.Point(8, 61)
 		Me.Check6.Name = "Check6"
 		Me.Check6.Size = New System.Drawing.Size(190, 24)
-		Me.Check6.Text = "Check6"
+		Me.Check6.Text = "Таблицы расчета нагрузок"
 		Me.Check7.Location = New System.Drawing.Point(208, 61)
 		Me.Check7.Name = "Check7"
 		Me.Check7.Size = New System.Drawing.Size(190, 24)
-		Me.Check7.Text = "Check7"
+		Me.Check7.Text = "Учитывать в плитной части"
 		Me.Command2.Location = New System.Drawing.Point(408, 61)
 		Me.Command2.Name = "Command2"
 		Me.Command2.Size = New System.Drawing.Size(190, 24)
-		Me.Command2.Text = "Command2"
+		Me.Command2.Text = "Применить"
 		Me.MS1.Location = New System.Drawing.Point(8, 89)
 		Me.MS1.Name = "MS1"
 		Me.MS1.Size = New System.Drawing.Size(796, 150)
 		CType(Me.MS1, System.ComponentModel.ISupportInitialize).EndInit()
-		Me.MS1.Cols = 5
+		Me.MS1.FormatString = "№|x, мм|y, мм|a, мм|b, мм|Вид|q|Ед.|Нагрузка|Длит.|Ma, тм|Mb, тм|Ta, т|Tb, т|Отм. T, м"
 		Me.MS2.Location = New System.Drawing.Point(8, 245)
 		Me.MS2.Name = "MS2"
 		Me.MS2.Size = New System.Drawing.Size(796, 150)
@@ -119,17 +119,17 @@ Partial Friend Class polez
 		Me.MS3.Name = "MS3"
 		Me.MS3.Size = New System.Drawing.Size(796, 150)
 		CType(Me.MS3, System.ComponentModel.ISupportInitialize).EndInit()
-		Me.MS3.Cols = 5
+		Me.MS3.Cols = 15
 		Me.MS4.Location = New System.Drawing.Point(8, 557)
 		Me.MS4.Name = "MS4"
 		Me.MS4.Size = New System.Drawing.Size(796, 150)
 		CType(Me.MS4, System.ComponentModel.ISupportInitialize).EndInit()
-		Me.MS4.Cols = 5
+		Me.MS4.Cols = 10
 		Me.MS5.Location = New System.Drawing.Point(8, 713)
 		Me.MS5.Name = "MS5"
 		Me.MS5.Size = New System.Drawing.Size(796, 150)
 		CType(Me.MS5, System.ComponentModel.ISupportInitialize).EndInit()
-		Me.MS5.Cols = 5
+		Me.MS5.Cols = 10
 		Me.Image1.Location = New System.Drawing.Point(8, 869)
 		Me.Image1.Name = "Image1"
 		Me.Image1.Size = New System.Drawing.Size(190, 120)
@@ -203,9 +203,132 @@ Partial Friend Class polez
 		End If
 	End Sub
 
+	' Строка MS1 (нагрузка на уступ): 0 №, 1-4 x, y, a, b (мм; a или b "+"/"-" - до края подошвы), 5 вид ("0" - прямоугольная
+	' площадка), 6 q (т/м2, или т при единицах "т"), 7 единицы, 8 нагрузка (постоянная, полезная, грунт, qп...),
+	' 9 признаки длительности, 10-13 Ma, Mb, Ta, Tb, 14 отметка приложения T, м. MS3 (таблица марки для polez_na) -
+	' те же колонки на одну левее и 14 - строка MS1. MS2 (все марки, в файле проекта): колонки MS1 по kol2,
+	' 6 - марка, 7 - нагрузка, 8 - признаки длительности.
+	Private ReadOnly kol2() As Short = {0, 1, 2, 3, 4, 5, 14, 15, 7, 8, 9, 10, 11, 12, 13}
+
 	Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick, Timer2.Tick
 		' Fund ждет, пока s_pole не станет пустой: таблица нагрузок на уступы марки s_pole готова.
+		Dim i, c, n As Short
 		CType(sender, System.Windows.Forms.Timer).Enabled = False
+		MS3.Rows = 1
+		n = 0
+		For i = 1 To MS2.Rows - 1
+			MS2.Row = i : MS2.Col = 6
+			If MS2.Text = s_pole Then
+				n = n + 1
+				MS3.Rows = n + 2
+				MS3.Row = n
+				For c = 1 To 14
+					MS2.Col = kol2(c) : MS3.Col = c - 1
+					MS3.Text = MS2.Text
+				Next c
+				MS3.Col = 14 : MS3.Text = Format(n, "0")
+			End If
+		Next i
 		s_pole = ""
+	End Sub
+
+	' Нагрузки текущей марки (Fund.Text1(0)) из MS2 в MS1; последняя строка - пустая для новой нагрузки.
+	Private Sub polez_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+		Dim i, c, n As Short
+		If Not Me.Visible Then Exit Sub
+		MS1.Rows = 2
+		n = 0
+		For i = 1 To MS2.Rows - 1
+			MS2.Row = i : MS2.Col = 6
+			If MS2.Text = Fund.Text1(0).Text Then
+				n = n + 1
+				MS1.Rows = n + 2
+				MS1.Row = n
+				For c = 0 To 14
+					MS2.Col = kol2(c) : MS1.Col = c
+					MS1.Text = MS2.Text
+				Next c
+			End If
+		Next i
+	End Sub
+
+	' Ввод значения ячейки; значение в пустой строке начинает новую нагрузку (постоянная, т/м2, прямоугольная площадка).
+	Private Sub MS1_DblClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MS1.DblClick
+		Dim r, c As Short
+		Dim s As String
+		r = MS1.Row : c = MS1.Col
+		If r < 1 Or c < 1 Then Exit Sub
+		s = InputBox("Значение (" & Split(MS1.FormatString, "|")(c) & "):", "Нагрузка на уступ", MS1.Text)
+		If s = "" Then Exit Sub
+		If c <> 8 Then s = Replace(s, ",", ".")
+		If r = MS1.Rows - 1 Then
+			MS1.Rows = MS1.Rows + 1
+			MS1.Row = r
+			MS1.Col = 0 : MS1.Text = Format(r, "0")
+			MS1.Col = 5 : MS1.Text = "0"
+			MS1.Col = 7 : MS1.Text = "т/м2"
+			MS1.Col = 8 : MS1.Text = "постоянная"
+			MS1.Col = 9 : MS1.Text = "0000"
+		End If
+		MS1.Col = c
+		MS1.Text = s
+		b_polez_red = True
+	End Sub
+
+	Private Sub chb_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chb1.CheckedChanged, chb2.CheckedChanged, chb3.CheckedChanged, chb4.CheckedChanged
+		' Схема нагрузок от грунта и воды - одна из четырех (f(,96) = 1...4).
+		If Not CType(sender, System.Windows.Forms.CheckBox).Checked Then Exit Sub
+		If sender IsNot chb1 Then chb1.Checked = False
+		If sender IsNot chb2 Then chb2.Checked = False
+		If sender IsNot chb3 Then chb3.Checked = False
+		If sender IsNot chb4 Then chb4.Checked = False
+	End Sub
+
+	' "Применить": нагрузки MS1 становятся нагрузками марки в MS2; при вводе марки их принимает кнопка Применить
+	' главного окна (isoh_), иначе они сразу включаются в расчет марки i_kr (f(,49), f(,55), f(,96)).
+	Private Sub Command2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Command2.Click
+		Dim i, c, n As Short
+		Dim sc As String
+		Dim sm As String = Fund.Text1(0).Text
+		i = 1
+		Do While i <= MS2.Rows - 1
+			MS2.Row = i : MS2.Col = 6
+			If MS2.Text = sm Then
+				For n = i To MS2.Rows - 2
+					For c = 0 To 27
+						MS2.Row = n + 1 : MS2.Col = c : sc = MS2.Text
+						MS2.Row = n : MS2.Text = sc
+					Next c
+				Next n
+				MS2.Rows = MS2.Rows - 1
+			Else
+				i = i + 1
+			End If
+		Loop
+		n = 0
+		For i = 1 To MS1.Rows - 2
+			n = n + 1
+			MS2.Rows = MS2.Rows + 1
+			MS2.Row = MS2.Rows - 1
+			For c = 0 To 14
+				MS1.Row = i : MS1.Col = c
+				MS2.Col = kol2(c) : MS2.Text = MS1.Text
+			Next c
+			MS2.Col = 6 : MS2.Text = sm
+		Next i
+		b_sohr = True
+		b_polez_red = True
+		If Fund.Text1(1).Visible Then
+			isoh_ = 1
+		ElseIf i_kr > 0 Then
+			f(i_kr, 96) = 0
+			If chb1.Checked Then f(i_kr, 96) = 1
+			If chb2.Checked Then f(i_kr, 96) = 2
+			If chb3.Checked Then f(i_kr, 96) = 3
+			If chb4.Checked Then f(i_kr, 96) = 4
+			If n > 0 Or f(i_kr, 96) > 0 Then f(i_kr, 49) = 1 Else f(i_kr, 49) = 0
+			If Check7.CheckState = CheckState.Checked Then f(i_kr, 55) = 1 Else f(i_kr, 55) = 0
+		End If
+		Me.Close()
 	End Sub
 End Class

@@ -2,7 +2,8 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' A mark's loads as a person adds them: the moment from P at the pedestal's offset ("Добавить
-''' момент Mb (Ma) от Р") and the surface load qп of the Редактировать menu.
+''' момент Mb (Ma) от Р"), the surface load qп of the Редактировать menu and a load on the ledges
+''' ("Нагрузки на уступы фундамента").
 ''' </summary>
 Public Class LoadTests
     Private ReadOnly main As Global.Fund.Fund = Ui.StartAnew()
@@ -68,5 +69,42 @@ Public Class LoadTests
                End Sub)
         Assert.Equal(1.5, after - before, 3)
         Assert.Contains("1.5", shown)
+    End Sub
+
+    <Fact>
+    Public Sub LedgeLoadEnteredInPolez_IsAddedToTheMarksN()
+        Dim polez = Ui.Run(Function() Global.Fund.My.MyProject.Forms.polez)
+        Dim stored = Ui.Run(Function() polez.MS2.Rows)
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim sized = Function()
+                        Dim r = Ui.Run(Function()
+                                           main.CalculateMenuItem.PerformClick()
+                                           Dim t = Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                                           Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                           Return t
+                                       End Function)
+                        Return {Num(r, "Полная вертикальная сила N"), Num(r, "Размеры подошвы A") * Num(r, "м, B")}
+                    End Function
+        Dim before = sized()
+        ' a permanent load of 10 т/м2 on a 1 x 1 m patch round the pedestal: 10 t more on the sole
+        Ui.Run(Sub()
+                   main.Text1(0).Text = "Ф1"
+                   main.InputCommand0.PerformClick()
+                   main.Command14.PerformClick()
+               End Sub)
+        For Each cell In {({1, "-500"}), ({2, "-500"}), ({3, "1000"}), ({4, "1000"}), ({6, "10"})}
+            Typing(New Dictionary(Of String, String) From {{"Нагрузка на уступ", CStr(cell(1))}},
+                   Sub()
+                       polez.MS1.Row = 1 : polez.MS1.Col = CInt(cell(0))
+                       GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(polez.MS1, {EventArgs.Empty})
+                   End Sub)
+        Next
+        Ui.Run(Sub()
+                   polez.Command2.PerformClick()
+                   main.InputCommand0.PerformClick()
+               End Sub)
+        Dim after = sized()
+        Ui.Run(Sub() polez.MS2.Rows = stored)
+        Assert.Equal(60 + 10, after(0) - (before(0) - 60) / before(1) * after(1), 2)
     End Sub
 End Class
