@@ -29,6 +29,17 @@ Public Class LoadTests
                End Sub)
     End Sub
 
+    ' "Выполнить расчет текущей марки с отчетом": the sizing's N and the sole's area A·B from its report.
+    Private Function Sized() As Double()
+        Dim r = Ui.Run(Function()
+                           main.CalculateMenuItem.PerformClick()
+                           Dim t = Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                           Global.Fund.My.MyProject.Forms.Form33.Hide()
+                           Return t
+                       End Function)
+        Return {Num(r, "Полная вертикальная сила N"), Num(r, "Размеры подошвы A") * Num(r, "м, B")}
+    End Function
+
     <Fact>
     Public Sub MomentFromP_IsAddedOnBothAxes()
         ' Ф1: P 60, Ma 4, Mb 3; "Учитывать разнонаправленность" is on from the start
@@ -50,13 +61,8 @@ Public Class LoadTests
         Ui.EnterMark(main, "Ф1", "60")
         ' the part of the sizing's N that grows with the sole: (N - P) / (A·B)
         Dim perArea = Function()
-                          Dim r = Ui.Run(Function()
-                                             main.CalculateMenuItem.PerformClick()
-                                             Dim t = Global.Fund.My.MyProject.Forms.Form33.R1.Text
-                                             Global.Fund.My.MyProject.Forms.Form33.Hide()
-                                             Return t
-                                         End Function)
-                          Return (Num(r, "Полная вертикальная сила N") - 60) / Num(r, "Размеры подошвы A") / Num(r, "м, B")
+                          Dim n = Sized()
+                          Return (n(0) - 60) / n(1)
                       End Function
         Dim before = perArea()
         Dim captions = Ui.Run(Function() {main.LoadMenuItem.Text, main.SeventhMenuItem.Text})
@@ -76,16 +82,7 @@ Public Class LoadTests
         Dim polez = Ui.Run(Function() Global.Fund.My.MyProject.Forms.polez)
         Dim stored = Ui.Run(Function() polez.MS2.Rows)
         Ui.EnterMark(main, "Ф1", "60")
-        Dim sized = Function()
-                        Dim r = Ui.Run(Function()
-                                           main.CalculateMenuItem.PerformClick()
-                                           Dim t = Global.Fund.My.MyProject.Forms.Form33.R1.Text
-                                           Global.Fund.My.MyProject.Forms.Form33.Hide()
-                                           Return t
-                                       End Function)
-                        Return {Num(r, "Полная вертикальная сила N"), Num(r, "Размеры подошвы A") * Num(r, "м, B")}
-                    End Function
-        Dim before = sized()
+        Dim before = Sized()
         ' a permanent load of 10 т/м2 on a 1 x 1 m patch round the pedestal: 10 t more on the sole
         Ui.Run(Sub()
                    main.Text1(0).Text = "Ф1"
@@ -103,7 +100,7 @@ Public Class LoadTests
                    polez.Command2.PerformClick()
                    main.InputCommand0.PerformClick()
                End Sub)
-        Dim after = sized()
+        Dim after = Sized()
         Ui.Run(Sub() polez.MS2.Rows = stored)
         Assert.Equal(60 + 10, after(0) - (before(0) - 60) / before(1) * after(1), 2)
     End Sub
