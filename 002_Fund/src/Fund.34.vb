@@ -175,6 +175,37 @@ Partial Friend Class Fund
 		DcreMenuItem.Text = Replace(DcreMenuItem.Text, ",", ".")
 		
 	End Sub
+
+	' Класс бетона текущей марки (В2.5 ... В60): Rb и Rbt с yb1 = 0.9, Rb,ser, Rbt,ser и Eb, МПа
+	' (СП 63.13330.2018 табл. 6.7, 6.8, 6.11; классы ниже В10 и В12.5 - СНиП 2.03.01-84 табл. 12, 13, 18),
+	' в т/м2 (1 МПа = 1000/9.81 т/м2). Без марки класс задается в меню для первой марки.
+	Private Sub GradeMenuItems_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GradeMenuItems.Click
+		Dim Index As Short = GradeMenuItems.GetIndex(eventSender)
+		Dim rb() As Single = {0, 1.5, 2.1, 2.8, 4.5, 6, 7.5, 8.5, 11.5, 14.5, 17, 19.5, 22, 25, 27.5, 30, 33}
+		Dim rbt() As Single = {0, 0.2, 0.26, 0.37, 0.48, 0.56, 0.66, 0.75, 0.9, 1.05, 1.15, 1.3, 1.4, 1.5, 1.6, 1.7, 1.8}
+		Dim rbser() As Single = {0, 1.9, 2.7, 3.5, 5.5, 7.5, 9.5, 11, 15, 18.5, 22, 25.5, 29, 32, 36, 39.5, 43}
+		Dim rbtser() As Single = {0, 0.29, 0.39, 0.55, 0.7, 0.85, 1, 1.1, 1.35, 1.55, 1.75, 1.95, 2.1, 2.25, 2.45, 2.6, 2.75}
+		Dim eb() As Single = {0, 8000, 9500, 13000, 16000, 19000, 21000, 24000, 27500, 30000, 32500, 34500, 36000, 37000, 38000, 39000, 39500}
+		Dim t As Single = 1000 / 9.81
+		Dim i As Short
+		For i = 1 To 16
+			GradeMenuItems(i).Checked = (i = Index)
+		Next
+		RbLabelItem.Text = Replace(Format(rb(Index) * 0.9 * t, "0.00"), ",", ".") & " - Rb(т/м2)"
+		RbtLabelItem.Text = Replace(Format(rbt(Index) * 0.9 * t, "0.00"), ",", ".") & " - Rbt(т/м2)"
+		DcsdMenuItem.Text = Replace(Format(rbser(Index) * t, "0.00"), ",", ".") & " - Rb,ser(т/м2)"
+		DcreMenuItem.Text = Replace(Format(rbtser(Index) * t, "0.00"), ",", ".") & " - Rbt,ser(т/м2)"
+		ModulusMenuItems(1).Text = Format(eb(Index) * t, "0") & " - Eb(т/м2)"
+		If _selectedIndex <= 0 Or _selectedIndex > kk Then Exit Sub
+		f(_selectedIndex, 129) = Index
+		f(_selectedIndex, 130) = Val(RbLabelItem.Text)
+		f(_selectedIndex, 131) = Val(RbtLabelItem.Text)
+		f(_selectedIndex, 132) = Val(DcsdMenuItem.Text)
+		f(_selectedIndex, 133) = Val(DcreMenuItem.Text)
+		f(_selectedIndex, 134) = Val(ModulusMenuItems(1).Text)
+		chod()
+		pocaz()
+	End Sub
 	
 	Private Sub m_klass_betona_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_klass_betona.Click
 		Dim tket As Short

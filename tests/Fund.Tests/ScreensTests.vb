@@ -3,7 +3,7 @@ Public Class ScreensTests
     <Fact>
     Public Sub Axis_DrawsTheForcesAndGivesTheirResultant()
         Dim main = Ui.StartAnew()
-        Ui.Messages.Clear()
+        Dim seen = Ui.Messages.Count
         Ui.Run(Sub()
                    main.cmdrasch(4).PerformClick()
                    Dim v = {"50", "100", "0", "50", "-100", "200", "100", "0", "-100"}
@@ -14,10 +14,32 @@ Public Class ScreensTests
                    main.Command9.PerformClick()
                End Sub)
         Ui.Pump(200)
-        Assert.Contains(Ui.Messages, Function(m) m.Contains("X=0.000 мм  Y=0.000 мм") AndAlso m.Contains("N(т)=200.0"))
+        Assert.Contains(Ui.Messages.Skip(seen), Function(m) m.Contains("X=0.000 мм  Y=0.000 мм") AndAlso m.Contains("N(т)=200.0"))
         Ui.Run(Sub()
                    For r = 1 To 3 : main.BoreholeGrid.Row = 1 : main.Command8.PerformClick() : Next
                    main.cmdrasch(4).PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConcreteMenu_ClassReachesTheMarksPedestalReport()
+        Dim main = Ui.StartAnew()
+        Dim menu = Ui.Run(Function() {main.RbLabelItem.Text, main.RbtLabelItem.Text, main.DcsdMenuItem.Text, main.DcreMenuItem.Text, main.ModulusMenuItems(1).Text})
+        Ui.EnterMark(main, "Ф1", "200", "30")
+        Dim am = Function(grade As Short) Ui.Run(Function()
+                                                     main.GradeMenuItems(grade).PerformClick()
+                                                     main.RecalcButton.PerformClick()
+                                                     main.VnpMenuItem3.PerformClick()
+                                                     Dim r = Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                                                     Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                                     Return Val(Text.RegularExpressions.Regex.Match(r, "Ам = Мр/\(Rb\*h0\*h0\*Bог\)= ([0-9.,]+)").Groups(1).Value.Replace(",", "."))
+                                                 End Function)
+        Dim am15 = am(7), am25 = am(9)
+        Assert.True(Ui.Run(Function() main.GradeMenuItems(9).Checked AndAlso Not main.GradeMenuItems(7).Checked AndAlso Fund.Module1.f(1, 129) = 9))
+        Assert.InRange(am15 / am25, 14.5 / 8.5 * 0.97, 14.5 / 8.5 * 1.03)
+        Ui.Run(Sub()
+                   main.GradeMenuItems(7).PerformClick()
+                   main.RbLabelItem.Text = menu(0) : main.RbtLabelItem.Text = menu(1) : main.DcsdMenuItem.Text = menu(2) : main.DcreMenuItem.Text = menu(3) : main.ModulusMenuItems(1).Text = menu(4)
                End Sub)
     End Sub
 End Class
