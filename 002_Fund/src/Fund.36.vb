@@ -142,12 +142,12 @@ Partial Friend Class Fund
 	End Sub
 
 	' Загрузка в поля ввода строки ichch, найденной по имени марки: переключатели формы
-	' подошвы и R грунта приводятся к этой строке.
+	' подошвы и R грунта приводятся к этой строке. Тип сооружения (Command11) остается выбранным
+	' в окне tipso: запись марки берет его оттуда.
 	Private Sub chch()
 		If ichch <= 0 Then Exit Sub
 		If f(ichch, 89) = 1 Then Command3(2).Text = "Круг" Else Command3(2).Text = "Квадр."
 		If f(ichch, 35) = 0 Then Command4.Text = "Сейсмика (нет)" Else Command4.Text = "Сейсмика (да)"
-		Command11.Text = Format(f(ichch, 37) + 1, "0")
 	End Sub
 
 	' Результаты строки i сбрасываются: марку нужно пересчитать.

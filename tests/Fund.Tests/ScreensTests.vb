@@ -42,4 +42,38 @@ Public Class ScreensTests
                    main.RbLabelItem.Text = menu(0) : main.RbtLabelItem.Text = menu(1) : main.DcsdMenuItem.Text = menu(2) : main.DcreMenuItem.Text = menu(3) : main.ModulusMenuItems(1).Text = menu(4)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub StructureType_ChosenInTipso_IsStoredSavedAndShownAgain()
+        Dim main = Ui.StartAnew()
+        Dim before = Ui.Run(Function() main.Command11.Text)
+        Dim file = Path.Combine(Ui.Folder, "tipso.fun")
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.Run(Sub()
+                   main.Text1(0).Text = "Ф1"
+                   main.InputCommand0.PerformClick()
+                   main.Command11.PerformClick()
+               End Sub)
+        Ui.Pump(300)
+        Ui.Run(Sub()
+                   Dim t = Global.Fund.My.MyProject.Forms.tipso
+                   t.RadioButton2.Checked = True
+                   t.Command1.PerformClick()
+                   main.InputCommand0.PerformClick()
+               End Sub)
+        Assert.Equal(9, CInt(Fund.Module1.f(1, 37)))
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        Ui.StartAnew()
+        Ui.Run(Sub() main.Command11.Text = before)
+        Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
+        Dim shown = Ui.Run(Function()
+                               main.Text1(0).Text = "Ф1"
+                               main.InputCommand0.PerformClick()
+                               Dim c = main.Command11.Text
+                               main.InputCommand1.PerformClick()
+                               main.Command11.Text = before
+                               Return c
+                           End Function)
+        Assert.Equal("10", shown)
+    End Sub
 End Class
