@@ -417,7 +417,8 @@ Partial Friend Class skvaj
 		Me.ProgressIndicator.Size = New System.Drawing.Size(796, 20)
 		CType(Me.ProgressIndicator, System.ComponentModel.ISupportInitialize).EndInit()
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-		Me.ClientSize = New System.Drawing.Size(816, 1894)
+		Me.AutoScroll = True
+		Me.ClientSize = New System.Drawing.Size(834, 940)
 		Me.Controls.Add(Me.ContentFrame)
 		Me.Controls.Add(Me.Frame1)
 		Me.Controls.Add(Me.Frame10)
