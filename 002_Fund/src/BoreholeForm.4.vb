@@ -446,7 +446,6 @@ Loop
 891:
 On Error GoTo 0
 BoreholeGrid.Visible = True
-Command2_Click(Command2, New System.EventArgs())
 64:
 BoreholeGrid.Visible = True
 FileClose(1)
@@ -463,6 +462,8 @@ Next i
 BackupGrid.Cols = BackupGrid.Cols - 1
  
   ms6_ms1()
+' Проверка - по новому набору грунтов, уже перенесенному в DetailGrid1.
+Command2_Click(Command2, New System.EventArgs())
   BackupGrid.Visible = False
   ms_color()
   BackupGrid.Visible = True

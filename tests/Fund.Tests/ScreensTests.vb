@@ -76,4 +76,33 @@ Public Class ScreensTests
                            End Function)
         Assert.Equal("10", shown)
     End Sub
+
+    <Fact>
+    Public Sub GeologyImport_IntoAFilledWindow_GivesTheFilesLayersAndSoils()
+        Dim main = Ui.Ready()
+        Dim soil = Function(n As Integer, name As String) n & ",""" & name & """,30,1500,4500,1.8,30,0.1,0.3,""Нет"",3,1.75,28,0.1,255,200,0,0,0,0,0,0,0.5,0"
+        Dim geo = Function(file As String, soils As String(), layers As String)
+                      Dim txt = Path.Combine(Ui.Folder, file)
+                      IO.File.WriteAllLines(txt, {"заголовок", "zenmetro_geo_element_start"}.Concat(soils.Select(Function(name As String, i As Integer) CStr(soil(i + 1, name)))).Concat({"zenmetro_geo_element_end", "zenmetro_geo_skvaj_start", """Г1"",160.5,140.0,130.0," & layers, "zenmetro_geo_skvaj_end", "zenmetro_geo_prosad_start", """Г1"",1,2,1.0,9.806652,3,4,5", "zenmetro_geo_prosad_end"}))
+                      Return txt
+                  End Function
+        Dim s = Ui.Run(Function()
+                           main.Command15.PerformClick()
+                           Return Global.Fund.My.MyProject.Forms.skvaj
+                       End Function)
+        Dim import = Sub(txt As String) Ui.WithFile("Открытие файла", txt, Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.Label17, {EventArgs.Empty}))
+        import(geo("geo2.txt", {"Глина", "Суглинок"}, "2,1,1000,2,1000"))
+        import(geo("geo4.txt", {"Песок", "Супесь", "Гравий", "Торф"}, "4,1,1000,2,1000,3,1000,4,1000"))
+        Dim got = Ui.Run(Function()
+                             Dim r = {Fund.Module1.lskv(1, 1), Fund.Module1.lskv(1, 2), Fund.Module1.lskv(1, 3), Fund.Module1.lskv(1, 4), Fund.Module1.lskv(1, 5)}
+                             s.DetailGrid1.Row = 4 : s.DetailGrid1.Col = 1
+                             Dim name = s.DetailGrid1.Text
+                             s.Close()
+                             s.BoreholeGrid.Rows = 2 : s.DetailGrid1.Rows = 2 : s.BackupGrid.Rows = 2
+                             Fund.Module1.lskv(1, 1) = 0
+                             Return (r, name)
+                         End Function)
+        Assert.Equal("Торф", got.name)
+        Assert.Equal({4S, 1S, 2S, 3S, 4S}, got.r)
+    End Sub
 End Class
