@@ -353,7 +353,7 @@ nxt:
 		Dim sv, sp As String
 		sv = InputBox("Версия Revit (например 2019) :", "Установка плагина для Revit", "2019")
 		If sv = "" Then Exit Sub
-		sp = Environ("APPDATA") & "\Autodesk\Revit\Addins\" & sv & "\"
+		sp = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Autodesk\Revit\Addins\" & sv & "\"
 		On Error GoTo 1
 		If Dir(sp, FileAttribute.Directory) = "" Then MkDir(sp)
 		FileOpen(1, sp & "MelvoNor.addin", OpenMode.Output)
