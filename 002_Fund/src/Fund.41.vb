@@ -37,6 +37,8 @@ Partial Friend Class Fund
 		ElseIf _selectedIndex > 0 Then
 			vzv.Label3.Text = Format(f(_selectedIndex, 16), "0.0##")
 		End If
+		' УГВ над подошвой hw, м (skvaj.Text9: выше подошвы - плюс)
+		vzv.Label5.Text = skvaj.Text9.Text
 		Me.Enabled = False
 		vzv.Show()
 	End Sub
