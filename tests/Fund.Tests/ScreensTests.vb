@@ -3,6 +3,7 @@ Public Class ScreensTests
     <Fact>
     Public Sub Axis_DrawsTheForcesAndGivesTheirResultant()
         Dim main = Ui.StartAnew()
+        Dim seen = Ui.Messages.Count
         Ui.Run(Sub()
                    main.cmdrasch(4).PerformClick()
                    Dim v = {"50", "100", "0", "50", "-100", "200", "100", "0", "-100"}
@@ -13,10 +14,95 @@ Public Class ScreensTests
                    main.Command9.PerformClick()
                End Sub)
         Ui.Pump(200)
-        Assert.Contains(Ui.Messages, Function(m) m.Contains("X=0.000 мм  Y=0.000 мм") AndAlso m.Contains("N(т)=200.0"))
+        Assert.Contains(Ui.Messages.Skip(seen), Function(m) m.Contains("X=0.000 мм  Y=0.000 мм") AndAlso m.Contains("N(т)=200.0"))
         Ui.Run(Sub()
                    For r = 1 To 3 : main.BoreholeGrid.Row = 1 : main.Command8.PerformClick() : Next
                    main.cmdrasch(4).PerformClick()
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConcreteMenu_ClassReachesTheMarksPedestalReport()
+        Dim main = Ui.StartAnew()
+        Dim menu = Ui.Run(Function() {main.RbLabelItem.Text, main.RbtLabelItem.Text, main.DcsdMenuItem.Text, main.DcreMenuItem.Text, main.ModulusMenuItems(1).Text})
+        Ui.EnterMark(main, "Ф1", "200", "30")
+        Dim am = Function(grade As Short) Ui.Run(Function()
+                                                     main.GradeMenuItems(grade).PerformClick()
+                                                     main.RecalcButton.PerformClick()
+                                                     main.VnpMenuItem3.PerformClick()
+                                                     Dim r = Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                                                     Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                                     Return Val(Text.RegularExpressions.Regex.Match(r, "Ам = Мр/\(Rb\*h0\*h0\*Bог\)= ([0-9.,]+)").Groups(1).Value.Replace(",", "."))
+                                                 End Function)
+        Dim am15 = am(7), am25 = am(9)
+        Assert.True(Ui.Run(Function() main.GradeMenuItems(9).Checked AndAlso Not main.GradeMenuItems(7).Checked AndAlso Fund.Module1.f(1, 129) = 9))
+        Assert.InRange(am15 / am25, 14.5 / 8.5 * 0.97, 14.5 / 8.5 * 1.03)
+        Ui.Run(Sub()
+                   main.GradeMenuItems(7).PerformClick()
+                   main.RbLabelItem.Text = menu(0) : main.RbtLabelItem.Text = menu(1) : main.DcsdMenuItem.Text = menu(2) : main.DcreMenuItem.Text = menu(3) : main.ModulusMenuItems(1).Text = menu(4)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StructureType_ChosenInTipso_IsStoredSavedAndShownAgain()
+        Dim main = Ui.StartAnew()
+        Dim before = Ui.Run(Function() main.Command11.Text)
+        Dim file = Path.Combine(Ui.Folder, "tipso.fun")
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.Run(Sub()
+                   main.Text1(0).Text = "Ф1"
+                   main.InputCommand0.PerformClick()
+                   main.Command11.PerformClick()
+               End Sub)
+        Ui.Pump(300)
+        Ui.Run(Sub()
+                   Dim t = Global.Fund.My.MyProject.Forms.tipso
+                   t.RadioButton2.Checked = True
+                   t.Command1.PerformClick()
+                   main.InputCommand0.PerformClick()
+               End Sub)
+        Assert.Equal(9, CInt(Fund.Module1.f(1, 37)))
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        Ui.StartAnew()
+        Ui.Run(Sub() main.Command11.Text = before)
+        Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
+        Dim shown = Ui.Run(Function()
+                               main.Text1(0).Text = "Ф1"
+                               main.InputCommand0.PerformClick()
+                               Dim c = main.Command11.Text
+                               main.InputCommand1.PerformClick()
+                               main.Command11.Text = before
+                               Return c
+                           End Function)
+        Assert.Equal("10", shown)
+    End Sub
+
+    <Fact>
+    Public Sub GeologyImport_IntoAFilledWindow_GivesTheFilesLayersAndSoils()
+        Dim main = Ui.Ready()
+        Dim soil = Function(n As Integer, name As String) n & ",""" & name & """,30,1500,4500,1.8,30,0.1,0.3,""Нет"",3,1.75,28,0.1,255,200,0,0,0,0,0,0,0.5,0"
+        Dim geo = Function(file As String, soils As String(), layers As String)
+                      Dim txt = Path.Combine(Ui.Folder, file)
+                      IO.File.WriteAllLines(txt, {"заголовок", "zenmetro_geo_element_start"}.Concat(soils.Select(Function(name As String, i As Integer) CStr(soil(i + 1, name)))).Concat({"zenmetro_geo_element_end", "zenmetro_geo_skvaj_start", """Г1"",160.5,140.0,130.0," & layers, "zenmetro_geo_skvaj_end", "zenmetro_geo_prosad_start", """Г1"",1,2,1.0,9.806652,3,4,5", "zenmetro_geo_prosad_end"}))
+                      Return txt
+                  End Function
+        Dim s = Ui.Run(Function()
+                           main.Command15.PerformClick()
+                           Return Global.Fund.My.MyProject.Forms.skvaj
+                       End Function)
+        Dim import = Sub(txt As String) Ui.WithFile("Открытие файла", txt, Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.Label17, {EventArgs.Empty}))
+        import(geo("geo2.txt", {"Глина", "Суглинок"}, "2,1,1000,2,1000"))
+        import(geo("geo4.txt", {"Песок", "Супесь", "Гравий", "Торф"}, "4,1,1000,2,1000,3,1000,4,1000"))
+        Dim got = Ui.Run(Function()
+                             Dim r = {Fund.Module1.lskv(1, 1), Fund.Module1.lskv(1, 2), Fund.Module1.lskv(1, 3), Fund.Module1.lskv(1, 4), Fund.Module1.lskv(1, 5)}
+                             s.DetailGrid1.Row = 4 : s.DetailGrid1.Col = 1
+                             Dim name = s.DetailGrid1.Text
+                             s.Close()
+                             s.BoreholeGrid.Rows = 2 : s.DetailGrid1.Rows = 2 : s.BackupGrid.Rows = 2
+                             Fund.Module1.lskv(1, 1) = 0
+                             Return (r, name)
+                         End Function)
+        Assert.Equal("Торф", got.name)
+        Assert.Equal({4S, 1S, 2S, 3S, 4S}, got.r)
     End Sub
 End Class
