@@ -659,7 +659,7 @@ Partial Friend Class Fund
 		Next j
 		
 		Input(1, lrabzonex1) : Input(1, lrabzonex2) : Input(1, lrabzoney1) : Input(1, lrabzoney2) : Input(1, w) 
-		Input(1, s_rd) 
+		Input(1, s_rd) : sh_obj.ObjectsGrid.Rows = Val(s_rd) 
 		' Columns 0-6 are written as text and column 7 as an OLE colour. Columns 8-9 come later
 		' and reuse this count.
 		For j = 1 To sh_obj.ObjectsGrid.Rows - 1

@@ -15,6 +15,8 @@ Partial Class Fund
 
             vraz(i, 1) = 0
             vraz(i, 2) = 0
+            ' Пустые строки, как в VB6: Nothing пишется в файл проекта без запятой и сливает оба поля строки uos.
+            uos(1, i) = "" : uos(2, i) = ""
 
             For j = 1 To 6
 

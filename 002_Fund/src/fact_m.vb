@@ -20,6 +20,8 @@ Partial Friend Class fact_m
 	Public WithEvents _Check1_3 As System.Windows.Forms.CheckBox
 	Public WithEvents _Check1_4 As System.Windows.Forms.CheckBox
 	Public WithEvents _Check1_5 As System.Windows.Forms.CheckBox
+	Public WithEvents _Check1_6 As System.Windows.Forms.CheckBox
+	Public WithEvents _Check1_7 As System.Windows.Forms.CheckBox
 	Public WithEvents Check2 As System.Windows.Forms.CheckBox
 	Public WithEvents Text1 As System.Windows.Forms.TextBox
 	Public WithEvents Text2 As System.Windows.Forms.TextBox
@@ -39,6 +41,8 @@ Partial Friend Class fact_m
 		Me._Check1_3 = New System.Windows.Forms.CheckBox()
 		Me._Check1_4 = New System.Windows.Forms.CheckBox()
 		Me._Check1_5 = New System.Windows.Forms.CheckBox()
+		Me._Check1_6 = New System.Windows.Forms.CheckBox()
+		Me._Check1_7 = New System.Windows.Forms.CheckBox()
 		Me.Check2 = New System.Windows.Forms.CheckBox()
 		Me.Text1 = New System.Windows.Forms.TextBox()
 		Me.Text2 = New System.Windows.Forms.TextBox()
@@ -84,6 +88,16 @@ Partial Friend Class fact_m
 		Me._Check1_5.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_5.Text = "_Check1_5"
 		Me.Check1.SetIndex(Me._Check1_5, CType(5, Short))
+		Me._Check1_6.Location = New System.Drawing.Point(408, 215)
+		Me._Check1_6.Name = "_Check1_6"
+		Me._Check1_6.Size = New System.Drawing.Size(190, 24)
+		Me._Check1_6.Text = "_Check1_6"
+		Me.Check1.SetIndex(Me._Check1_6, CType(6, Short))
+		Me._Check1_7.Location = New System.Drawing.Point(608, 215)
+		Me._Check1_7.Name = "_Check1_7"
+		Me._Check1_7.Size = New System.Drawing.Size(190, 24)
+		Me._Check1_7.Text = "_Check1_7"
+		Me.Check1.SetIndex(Me._Check1_7, CType(7, Short))
 		Me.Check2.Location = New System.Drawing.Point(8, 61)
 		Me.Check2.Name = "Check2"
 		Me.Check2.Size = New System.Drawing.Size(190, 24)
@@ -110,6 +124,8 @@ Partial Friend Class fact_m
 		Me.Controls.Add(Me._Check1_3)
 		Me.Controls.Add(Me._Check1_4)
 		Me.Controls.Add(Me._Check1_5)
+		Me.Controls.Add(Me._Check1_6)
+		Me.Controls.Add(Me._Check1_7)
 		Me.Controls.Add(Me.Check2)
 		Me.Controls.Add(Me.Text1)
 		Me.Controls.Add(Me.Text2)

@@ -1,0 +1,75 @@
+Imports System.Reflection
+Imports M = Fund.Module1
+
+''' <summary>
+''' The project file as a person uses it: "Сохранить файл", "Новый", "Открыть файл", with the
+''' marks, the geology window's boreholes and the layout plan's tables.
+''' </summary>
+Public Class ProjectFileTests
+    Private ReadOnly main As Global.Fund.Fund = Ui.StartAnew()
+    Private ReadOnly forms As Global.Fund.My.MyProject.MyForms = Ui.Run(Function() Global.Fund.My.MyProject.Forms)
+
+    Private Shared Function Cells(g As AxMSFlexGridLib.AxMSFlexGrid) As String()
+        Return Enumerable.Range(0, g.Rows * g.Cols).Select(Function(k)
+                                                                g.Row = k \ g.Cols : g.Col = k Mod g.Cols
+                                                                Return g.Text
+                                                            End Function).ToArray()
+    End Function
+
+    Private Shared Sub SetRow(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, ParamArray texts As String())
+        g.Row = r
+        For c = 0 To texts.Length - 1
+            g.Col = c : g.Text = texts(c)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SavedProject_OpensWithNoMessageAndGivesBackMarksGeologyPlanAndFactMarkSettings()
+        Ui.EnterMark(main, "Ф1", "60")
+        Ui.EnterMark(main, "ФМ-3", "80")
+        Dim grids = Ui.Run(Function()
+                               main.Text1(0).Text = "ФМ-3"
+                               main.InputCommand0.PerformClick()
+                               main.Text1(3).Text = "1.2/1.5/0.3"
+                               main.InputCommand0.PerformClick()
+                               Dim s = forms.skvaj
+                               s.DetailGrid1.Rows = 2
+                               SetRow(s.DetailGrid1, 1, "1", "Суглинок", "25", "1200/3600", "1.9", "20", "2", "0.35", "Нет", "2", "1.85", "18", "1.5")
+                               SetRow(s.BoreholeGrid, 1, "С1", "152.35", "151", "140")
+                               M.lskv(1, 1) = 1 : M.lskv(1, 2) = 1 : M.lskv(1, 32) = 5000
+                               forms.sh_bt.MS1.Rows = 3
+                               SetRow(forms.sh_bt.MS1, 1, "1", "1000", "2000", "1")
+                               forms.sh_f.FoundationGrid.Rows = 3
+                               SetRow(forms.sh_f.FoundationGrid, 1, "Ф1", "1", "0", "0")
+                               SetRow(forms.sh_f.FoundationGrid, 2, "ФМ-3", "1", "6000", "0")
+                               SetRow(forms.WellsForm.WellGrid, 1, "С1", "1", "3000", "3000")
+                               forms.sh_obj.ObjectsGrid.Rows = 3
+                               SetRow(forms.sh_obj.ObjectsGrid, 1, "1", "стена")
+                               SetRow(forms.sh_obj.ObjectsGrid, 2, "2", "колонна")
+                               forms.fact_m.Text2.Text = "Фм"
+                               forms.fact_m.Check1(6).CheckState = CheckState.Checked
+                               Return {forms.skvaj.DetailGrid1, forms.skvaj.BoreholeGrid, forms.sh_bt.MS1, forms.sh_f.FoundationGrid, forms.WellsForm.WellGrid, forms.sh_obj.ObjectsGrid}
+                           End Function)
+        Dim marks = Enumerable.Range(1, 2).Select(Function(i) Enumerable.Range(1, 134).Select(Function(k) M.f(i, k)).ToArray()).ToArray()
+        Dim said = Ui.Messages.Count
+        Dim file = Path.Combine(Ui.Folder, "whole.fun")
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        Dim saved = Ui.Run(Function() grids.Select(Function(g) Cells(g)).ToArray())
+        Ui.StartAnew()
+        Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
+        Assert.Equal({"Cохранить данные ?"}, Ui.Messages.Skip(said))
+        Assert.Equal(2, CInt(M.kk))
+        For i = 1 To 2
+            For k = 1 To 134
+                Assert.Equal(marks(i - 1)(k - 1), M.f(i, k), 4)
+            Next
+        Next
+        Assert.Equal("1.2/1.5/0.3", Ui.Run(Function() main.Text1(3).Text))
+        Assert.Equal(saved, Ui.Run(Function() grids.Select(Function(g) Cells(g)).ToArray()))
+        Assert.Equal(5000, M.lskv(1, 32))
+        Assert.True(Ui.Run(Function() forms.fact_m.Text2.Text = "Фм" AndAlso forms.fact_m.Check1(6).Checked))
+        Ui.Run(Sub() forms.fact_m.Text2.Text = "")
+        Ui.Run(Sub() forms.fact_m.Check1(6).Checked = False)
+        Ui.StartAnew()
+    End Sub
+End Class
