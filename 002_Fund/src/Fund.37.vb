@@ -262,6 +262,14 @@ nxt:
 			sname(i) = ""
 			skv(i) = ""
 		Next i
+		' Геология (набор грунтов, скважины) и таблицы плана - пустые, как их оставляет открытие проекта без них.
+		For i = 1 To skvaj.BoreholeGrid.Rows - 1
+			For j = 1 To 61 : lskv(i, j) = 0 : Next j
+			For j = 1 To 151 : nskv(i, j) = 0 : Next j
+		Next i
+		For Each g As AxMSFlexGridLib.AxMSFlexGrid In {skvaj.DetailGrid1, skvaj.BoreholeGrid, skvaj.BoreholeSummaryGrid, sh_bt.MS1, AxesForm.MS1, WellsForm.WellGrid, sh_f.FoundationGrid, sh_obj.ObjectsGrid}
+			g.Rows = 1 : g.Rows = 2
+		Next g
 		kk = 0
 		_selectedIndex = 0
 		_scrollIndex = 1

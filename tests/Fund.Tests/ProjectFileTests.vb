@@ -24,7 +24,7 @@ Public Class ProjectFileTests
     End Sub
 
     <Fact>
-    Public Sub SavedProject_OpensWithNoMessageAndGivesBackMarksGeologyPlanAndFactMarkSettings()
+    Public Sub SavedProject_NewThenOpen_GivesBackMarksGeologyPlanAndFactMarkSettings()
         Ui.EnterMark(main, "Ф1", "60")
         Ui.EnterMark(main, "ФМ-3", "80")
         Dim grids = Ui.Run(Function()
@@ -56,6 +56,9 @@ Public Class ProjectFileTests
         Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
         Dim saved = Ui.Run(Function() grids.Select(Function(g) Cells(g)).ToArray())
         Ui.StartAnew()
+        ' "Новый" leaves no mark, no borehole and no plan table of the previous project
+        Assert.Equal(0, CInt(M.kk))
+        Assert.True(Ui.Run(Function() grids.All(Function(g) g.Rows = 2 AndAlso Cells(g).Skip(g.Cols).All(Function(t) t = ""))))
         Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
         Assert.Equal({"Cохранить данные ?"}, Ui.Messages.Skip(said))
         Assert.Equal(2, CInt(M.kk))
