@@ -16,6 +16,7 @@ Partial Friend Class Fund
 		Dim s_rd As String
 		Dim o_rd As Object
 		If Text1(1).Visible Then MsgBox("Закончите корректировку данных !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		Dim s_path As String = SaveFilePath, s_sf2 As String = sf2, s_title As String = Me.Text
 		If _selectedBackupFile <> "" Then
 			SaveFilePath = _selectedBackupFile
 			sf2 = Dir(_selectedBackupFile)
@@ -1517,6 +1518,8 @@ L3:
 		Exit Sub
 L5:
 		MsgBox("Ошибка чтения файла", MsgBoxStyle.Critical, "Открытие файла")
+		' Файл не принят: путь и заголовок остаются от прежнего проекта, следующее сохранение идет в него.
+		SaveFilePath = s_path : sf2 = s_sf2 : Me.Text = s_title
 		Resume L3
 	End Sub
 End Class

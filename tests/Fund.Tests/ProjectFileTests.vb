@@ -75,4 +75,20 @@ Public Class ProjectFileTests
         Ui.Run(Sub() forms.fact_m.Check1(6).Checked = False)
         Ui.StartAnew()
     End Sub
+
+    <Fact>
+    Public Sub RefusedOpen_KeepsThePreviousProjectsPathAndTitle()
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim file = Path.Combine(Ui.Folder, "kept.fun"), empty = Path.Combine(Ui.Folder, "empty.fun")
+        IO.File.WriteAllText(empty, "")
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        Dim title = Ui.Run(Function() main.Text)
+        Ui.WithFile("Открытие файла", empty, Sub() main.Nfi1Item2.PerformClick())
+        Assert.Equal("Ошибка чтения файла", Ui.Messages.Last())
+        Assert.Equal(title, Ui.Run(Function() main.Text))
+        ' the next "Сохранить файл" goes to the previous project, not over the refused file
+        Ui.Run(Sub() main.ExportMenuItem.PerformClick())
+        Assert.Equal(0L, New FileInfo(empty).Length)
+        Ui.StartAnew()
+    End Sub
 End Class
