@@ -21,7 +21,8 @@ Partial Friend Class Fund
 		FileClose(1)
 		If b = False Then b_color_inetrface = True : m_color_Click(m_color, New System.EventArgs())
 		FileOpen(11, stempdir_common & "fd_copy_rezerv.txt", OpenMode.Input)
-		Input(11, s) : BackupCountItem.Text = s
+		' Без файла (первый запуск) остается число по умолчанию из меню.
+		Input(11, s) : If s <> "" Then BackupCountItem.Text = s
 		FileClose(11)
 		irezerv = Val(BackupCountItem.Text)
 		On Error GoTo 0

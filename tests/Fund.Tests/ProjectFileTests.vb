@@ -91,4 +91,19 @@ Public Class ProjectFileTests
         Assert.Equal(0L, New FileInfo(empty).Length)
         Ui.StartAnew()
     End Sub
+
+    <Fact>
+    Public Sub BackupCount_Shows_AndRepeatedSavesMakeTheDailyThenARotatingBackup()
+        Assert.StartsWith("9 - количество резервных копирований", Ui.Run(Function() main.BackupCountItem.Text))
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim file = Path.Combine(Ui.Folder, "backup.fun")
+        Dim rotating = Function() Enumerable.Range(1, 9).Count(Function(n) IO.File.Exists(Path.ChangeExtension(file, ".fu" & n)))
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        Ui.Run(Sub() main.ExportMenuItem.PerformClick())
+        Assert.True(IO.File.Exists(Path.ChangeExtension(file, ".fu0")))
+        Assert.Equal(0, rotating())
+        Ui.Run(Sub() main.ExportMenuItem.PerformClick())
+        Assert.Equal(1, rotating())
+        Ui.StartAnew()
+    End Sub
 End Class
