@@ -16,6 +16,7 @@ Partial Friend Class Fund
 		Dim s_rd As String
 		Dim o_rd As Object
 		If Text1(1).Visible Then MsgBox("Закончите корректировку данных !", MsgBoxStyle.Information, "Сообщение") : Exit Sub
+		Dim s_path As String = SaveFilePath, s_sf2 As String = sf2, s_title As String = Me.Text
 		If _selectedBackupFile <> "" Then
 			SaveFilePath = _selectedBackupFile
 			sf2 = Dir(_selectedBackupFile)
@@ -659,7 +660,7 @@ Partial Friend Class Fund
 		Next j
 		
 		Input(1, lrabzonex1) : Input(1, lrabzonex2) : Input(1, lrabzoney1) : Input(1, lrabzoney2) : Input(1, w) 
-		Input(1, s_rd) 
+		Input(1, s_rd) : sh_obj.ObjectsGrid.Rows = Val(s_rd) 
 		' Columns 0-6 are written as text and column 7 as an OLE colour. Columns 8-9 come later
 		' and reuse this count.
 		For j = 1 To sh_obj.ObjectsGrid.Rows - 1
@@ -1517,6 +1518,8 @@ L3:
 		Exit Sub
 L5:
 		MsgBox("Ошибка чтения файла", MsgBoxStyle.Critical, "Открытие файла")
+		' Файл не принят: путь и заголовок остаются от прежнего проекта, следующее сохранение идет в него.
+		SaveFilePath = s_path : sf2 = s_sf2 : Me.Text = s_title
 		Resume L3
 	End Sub
 End Class
