@@ -340,4 +340,77 @@ Partial Class aut
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         ClearResults()
     End Sub
+    ' Болт тип 1.1 (коды 1..8), тип 2 (коды -1..-16) и марка стали (1..6 по списку, 7..9 - C245,
+    ' C255, C355) выбранного болта cb: в паре слотов его столбца vbm (до 24-го болта, дальше vbm1),
+    ' сталь на 12 столбцов дальше, как читают UpdateBoltLabel и rashod.
+    Private Sub BoltCode(ByVal k As Short, ByVal c As Short)
+        If cb < 25 Then
+            vbm(cf, cp, Fix(cb / 2 + 0.5) + k) = c
+        Else
+            vbm1(cf, cp, Fix((cb - 24) / 2 + 0.5) + k) = c
+        End If
+    End Sub
+    Private Sub BoltItem_Click(sender As Object, e As EventArgs) Handles MenuItemsPrimary.Click, MenuItemsSecondary.Click
+        Dim i As Short
+        For i = 1 To 16
+            If i <= 8 Then MenuItemsPrimary(i).Checked = False
+            MenuItemsSecondary(i).Checked = False
+        Next i
+        sender.Checked = True
+        If sender.OwnerItem Is BoltMenu Then BoltCode(0, MenuItemsPrimary.GetIndex(sender)) Else BoltCode(0, -MenuItemsSecondary.GetIndex(sender))
+        ris()
+    End Sub
+    Private Sub SteelItem_Click(sender As Object, e As EventArgs) Handles MenuItemsSpecial.Click, Option245MenuItem.Click, Option255MenuItem.Click, Option355MenuItem.Click
+        Dim i As Short
+        If cb = Nothing Then MsgBox("Нет выбранного болта !", MsgBoxStyle.Critical, "DWG Конструктор") : Exit Sub
+        For i = 1 To 6
+            MenuItemsSpecial(i).Checked = False
+        Next i
+        Option245MenuItem.Checked = False : Option255MenuItem.Checked = False : Option355MenuItem.Checked = False
+        sender.Checked = True
+        If sender Is Option245MenuItem Then
+            _steelGradeCode = 7
+        ElseIf sender Is Option255MenuItem Then
+            _steelGradeCode = 8
+        ElseIf sender Is Option355MenuItem Then
+            _steelGradeCode = 9
+        Else
+            _steelGradeCode = MenuItemsSpecial.GetIndex(sender)
+        End If
+        BoltCode(12, _steelGradeCode)
+    End Sub
+    ' Класс арматуры, диаметр хомутов и бетон подливки (B15..B40): в группе отмечен один пункт
+    Private Sub GroupItem_Click(sender As Object, e As EventArgs) Handles MenuArrayOne.Click, MenuItemsExit.Click, MenuItemsExtra.Click, m_podl_30.Click, m_podl_35.Click, m_podl_40.Click
+        Dim g() As ToolStripMenuItem
+        Dim t As ToolStripMenuItem
+        For Each g In {New ToolStripMenuItem() {ArchiveItem1, ArchiveItem2, ArchiveItem3, ArchiveItem4, ArchiveItem5}, New ToolStripMenuItem() {ExtraItem0, ExtraItem1, ExtraItem2, ExtraItem3, ExtraItem4}, New ToolStripMenuItem() {ButtonItem1, ButtonItem2, ButtonItem3, m_podl_30, m_podl_35, m_podl_40}}
+            If Array.IndexOf(g, sender) >= 0 Then
+                For Each t In g
+                    t.Checked = t Is sender
+                Next
+            End If
+        Next
+    End Sub
+    Private Sub RoundToStepMenuItem_Click(sender As Object, e As EventArgs) Handles RoundToStepMenuItem.Click
+        RoundToStepMenuItem.Checked = Not RoundToStepMenuItem.Checked
+    End Sub
+    ' Пункты-значения: число в начале текста (после буквы F/W) читают чертеж, fm.lsp и экспорт
+    Private Sub ValueItem_Click(sender As Object, e As EventArgs) Handles UtilMenuItem.Click, m_shhom.Click, HomeMenuItem.Click, m_podg_tol.Click, ShowItem1.Click, ShowItem2.Click, ShowItem3.Click, FilterItem.Click, WindowItem.Click, FileOpenMenuItem.Click, WindowCascadeMenuItem.Click, FileExitMenuItem.Click, WindowTileMenuItem.Click
+        Dim xa11, s1 As String
+        s1 = sender.Text
+        xa11 = InputBox("Укажите значение: " & Mid(s1, InStr(s1, "- ") + 2), sender.OwnerItem.Text)
+        If xa11 = "" Then Exit Sub
+        If Val(xa11) < 0 Then
+            MsgBox("Некорректное значение", MsgBoxStyle.Critical, sender.OwnerItem.Text)
+        Else
+            If IsNumeric(Strings.Left(s1, 1)) Then s1 = " " & s1
+            sender.Text = Strings.Left(s1, 1).Trim() & Format(Val(xa11), "0") & Mid(s1, InStr(2, s1, " "))
+        End If
+    End Sub
+    ' Расчет болтов в круглой базе (GroupBox1) и расчет заделки упора (Frame8) на одном месте формы
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click, ToolStripMenuItem2.Click
+        Frame8.Location = GroupBox1.Location
+        GroupBox1.Visible = sender Is ToolStripMenuItem1
+        Frame8.Visible = sender Is ToolStripMenuItem2
+    End Sub
 End Class

@@ -265,6 +265,24 @@ Partial Friend Class Fund
 		shivs.Text = Format(Int(Val(s)), "0") & " - Шаг изменения высоты ступени (при поборе), мм"
 	End Sub
 
+	' Шаг подбора подошвы и минимальные высоты ступеней (мм), полезная нагрузка на поверхности (т/м2):
+	' число в начале текста пункта читают подбор и расчет.
+	Private Sub MenuValue_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EdwfrwMenuItem.Click, MvvsMenuItem.Click, MvssMenuItem.Click, LabelMenu.Click, LoadMenuItem.Click
+		Dim s, t As String
+		t = Mid(eventSender.Text, InStr(eventSender.Text, " - "))
+		s = InputBox("Задайте значение:" & Mid(t, 3), "Дополнительно", Trim(Str(Val(eventSender.Text))))
+		If s = "" Then Exit Sub
+		s = Replace(s, ",", ".")
+		If Val(s) < 0 Or (Val(s) = 0 And eventSender IsNot LoadMenuItem) Then MsgBox("Некорректное значение", MsgBoxStyle.Critical, "Дополнительно") : Exit Sub
+		sys9 = sys8
+		If eventSender IsNot LoadMenuItem Then s = Str(Int(Val(s)))
+		eventSender.Text = Trim(Str(Val(s))) & t
+	End Sub
+
+	Private Sub MenuItem07_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem07.Click
+		MenuItem07.Checked = Not MenuItem07.Checked
+	End Sub
+
 	' Листание списка марок на страницу (16 строк) вниз / вверх.
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 		If kk = 0 Or Text1(1).Visible Then Beep() : Exit Sub
