@@ -1311,7 +1311,9 @@ Partial Public Class stoyka
                             End If
                             ' B and C are the coefficients of the quadratic for S. The
                             ' constants 0.5625 and 0.03125 are part of the formula as it is
-                            ' written out in the report below.
+                            ' written out in the report below. S is where Qu below is least:
+                            ' the friction f*F*(1-S) of Qu enters C as -fF*(1+A), beside the
+                            ' beam terms e1, e2.
                             bCoef = (3 * aCoef * nCoef - 0.5625) / (1.5 * (aCoef + nCoef + 1))
                             If ParameterComboBox3.SelectedIndex <> 3 Then
                                 tmp = 1
@@ -1321,7 +1323,7 @@ Partial Public Class stoyka
                             ' The sign held in tmp flips the Zb1/d term for variant 3
                             ' (banquette). The same sign is used in Qu below and in the
                             ' "+"/"-" text of the report, so keep all three in step.
-                            cCoef = -((2 * nCoef + 1) * (3 * aCoef + 3 * fd + 2) - nCoef - 3 * (e1 * (aCoef + zBeam1 * tmp / dM - yd1) - e2 * (aCoef - zBeam2 / dM + yd2 + 1) + 3 * fFp * (1 + aCoef)) + 0.03125) / (6 * (aCoef + nCoef + 1))
+                            cCoef = -((2 * nCoef + 1) * (3 * aCoef + 3 * fd + 2) - nCoef - 3 * (e1 * (aCoef + zBeam1 * tmp / dM - yd1) - e2 * (aCoef - zBeam2 / dM + yd2 + 1) - fFp * (1 + aCoef)) + 0.03125) / (6 * (aCoef + nCoef + 1))
                             ' S is the positive root of S^2 + B*S + C = 0, the relative depth
                             ' of the rotation centre. If (B/2)^2 < C, Math.Sqrt returns NaN
                             ' rather than raising an error, and the NaN carries through Qu and
@@ -1336,9 +1338,9 @@ Partial Public Class stoyka
                                     txt = "-"
                                 End If
                                 rep = rep & "Значение C = -({[(2*n+1)*(3*A+3*fd+2)-n]-3*[e1*(A" & txt & "Zb1/d-Yd1)-" & nl
-                                rep = rep & "-e2*(A-Zb2/d+Yd2+1)+3*fF*(1+A)]}+0.03125)/[6*(A+n+1)]" & nl
+                                rep = rep & "-e2*(A-Zb2/d+Yd2+1)-fF*(1+A)]}+0.03125)/[6*(A+n+1)]" & nl
                                 rep = rep & "C = -({[(2*" & Format(nCoef, fmt) & "+1)*(3*" & Format(aCoef, fmt) & "+3*" & Format(fd, fmt) & "+2)-" & Format(nCoef, fmt) & "]-3*[" & Format(e1, fmt) & "*(" & Format(aCoef, fmt) & txt & Format(zBeam1, fmt) & "/" & Format(dM, fmt) & "-" & Format(yd1, fmt) & ")-" & nl
-                                rep = rep & "-" & Format(e2, fmt) & "*(" & Format(aCoef, fmt) & "-" & Format(zBeam2, fmt) & "/" & Format(dM, fmt) & "+" & Format(yd2, fmt) & "+1)+3*" & Format(fFp, fmt) & "*(1+" & Format(aCoef, fmt) & ")]}+0.03125)/[6*(" & Format(aCoef, fmt) & "+" & Format(nCoef, fmt) & "+1)] = " & Format(cCoef, fmt) & nl
+                                rep = rep & "-" & Format(e2, fmt) & "*(" & Format(aCoef, fmt) & "-" & Format(zBeam2, fmt) & "/" & Format(dM, fmt) & "+" & Format(yd2, fmt) & "+1)-" & Format(fFp, fmt) & "*(1+" & Format(aCoef, fmt) & ")]}+0.03125)/[6*(" & Format(aCoef, fmt) & "+" & Format(nCoef, fmt) & "+1)] = " & Format(cCoef, fmt) & nl
                                 rep = rep & "Относительная глубина центра поворота:" & nl
                                 rep = rep & "S = -B/2+Корень[(B/2)^2-C] = -" & Format(bCoef, fmt) & "/2+Корень[(" & Format(bCoef, fmt) & "/2)^2-" & Format(cCoef, fmt) & "] = " & Format(sDepth, fmt) & nl
                             End If

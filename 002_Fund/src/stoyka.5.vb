@@ -54,4 +54,21 @@ Partial Public Class stoyka
             tb.SelectionStart = Len(tb.Text)
         End If
     End Sub
+    ' Вариант закрепления: видны поля, которые читает расчет выбранного варианта - верхний ригель
+    ' (одно-, двухригельное, с банкеткой), нижний ригель (двухригельное), банкетка; оттяжки - при
+    ' безригельном.
+    Private Sub ParameterComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParameterComboBox3.SelectedIndexChanged
+        Dim v As Short = ParameterComboBox3.SelectedIndex
+        Dim c As Control
+        For Each c In {Label15, TextBoxNine, Label12, TextBoxTen, Label14, TextBoxEleven, Label27, ParameterTextBox24, Label22, ParameterTextBox15, Label19, TextBoxSixteen, Label21, ParameterTextBox17, Label26, ParameterTextBox25}
+            c.Visible = v >= 1
+        Next
+        For Each c In {Label11, TextBoxTwelve, Label13, TextBoxThirteen, Label16, TextBoxFourteen, Label29, ParameterTextBox26, Label18, TextBoxEighteen, Label20, TextBoxNineteen, Label17, TextBoxTwenty, Label28, ParameterTextBox27}
+            c.Visible = v = 2
+        Next
+        For Each c In {Label25, ParameterTextBox21, Label24, ParameterTextBox22, Label23, ParameterTextBox23, Button9}
+            c.Visible = v = 3
+        Next
+        OptionCheckBox2.Visible = v = 0
+    End Sub
 End Class

@@ -638,7 +638,7 @@ Partial Class stoyka
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(92, 20)
         Me.Label19.TabIndex = 36
-        Me.Label19.Text = "Bb2y,мм:"
+        Me.Label19.Text = "Bb1y,мм:"
         Me.Label19.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TextBoxSixteen
