@@ -54,10 +54,10 @@ Partial Public Class stoyka
             tb.SelectionStart = Len(tb.Text)
         End If
     End Sub
-    ' Вариант закрепления: видны поля, которые читает расчет выбранного варианта - верхний ригель
-    ' (одно-, двухригельное, с банкеткой), нижний ригель (двухригельное), банкетка; оттяжки - при
-    ' безригельном.
-    Private Sub ParameterComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParameterComboBox3.SelectedIndexChanged
+    ' Вариант закрепления (и открытие формы): видны поля, которые читает расчет выбранного варианта -
+    ' верхний ригель (одно-, двухригельное, с банкеткой), нижний ригель (двухригельное), банкетка;
+    ' оттяжки - при безригельном.
+    Private Sub ParameterComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParameterComboBox3.SelectedIndexChanged, MyBase.Load
         Dim v As Short = ParameterComboBox3.SelectedIndex
         Dim c As Control
         For Each c In {Label15, TextBoxNine, Label12, TextBoxTen, Label14, TextBoxEleven, Label27, ParameterTextBox24, Label22, ParameterTextBox15, Label19, TextBoxSixteen, Label21, ParameterTextBox17, Label26, ParameterTextBox25}
