@@ -2,11 +2,6 @@ Imports System.Reflection
 
 ''' <summary>Jobs the main form's menus and buttons start, driven as a person would.</summary>
 Public Class HandlerTests
-    ''' <summary>A click on a label (labels have no PerformClick).</summary>
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub Stoyka_CalculatesAndShowsItsReportInForm33()
         Dim main = Ui.StartAnew()

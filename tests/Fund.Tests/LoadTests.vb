@@ -12,23 +12,6 @@ Public Class LoadTests
         Return Val(Regex.Match(text, Regex.Escape(label) & " ?= (-?[0-9.,]+)").Groups(1).Value.Replace(",", "."))
     End Function
 
-    ' Runs a step on the forms' thread; each input box titled as a key of `typed` gets that text and OK.
-    Private Shared Sub Typing(typed As Dictionary(Of String, String), stepAction As Action)
-        Ui.Run(Sub()
-                   Using timer As New Timer With {.Interval = 50}
-                       AddHandler timer.Tick,
-                           Sub()
-                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso typed.ContainsKey(x.Text)).ToList()
-                                   w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text)
-                                   CType(w.AcceptButton, Button).PerformClick()
-                               Next
-                           End Sub
-                       timer.Start()
-                       stepAction()
-                   End Using
-               End Sub)
-    End Sub
-
     ' "Выполнить расчет текущей марки с отчетом": the sizing's N and the sole's area A·B from its report.
     Private Function Sized() As Double()
         Dim r = Ui.Run(Function()
@@ -89,10 +72,10 @@ Public Class LoadTests
                    main.InputCommand0.PerformClick()
                    main.Command14.PerformClick()
                End Sub)
-        For Each cell In {({1, "-500"}), ({2, "-500"}), ({3, "1000"}), ({4, "1000"}), ({6, "10"})}
-            Typing(New Dictionary(Of String, String) From {{"Нагрузка на уступ", CStr(cell(1))}},
+        For Each typed In {({1, "-500"}), ({2, "-500"}), ({3, "1000"}), ({4, "1000"}), ({6, "10"})}
+            Typing(New Dictionary(Of String, String) From {{"Нагрузка на уступ", CStr(typed(1))}},
                    Sub()
-                       polez.MS1.Row = 1 : polez.MS1.Col = CInt(cell(0))
+                       polez.MS1.Row = 1 : polez.MS1.Col = CInt(typed(0))
                        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(polez.MS1, {EventArgs.Empty})
                    End Sub)
         Next

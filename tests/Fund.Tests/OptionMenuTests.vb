@@ -2,35 +2,18 @@ Imports M = Fund.Module1
 
 ''' <summary>Menu items that hold a choice or a value, set as a person does: the DWG constructor's bolt menus and the main form's sizing step.</summary>
 Public Class OptionMenuTests
-    ''' <summary>Runs a step on the forms' thread; the value box (InputBox, a plain Form) it opens gets `value` typed and OK.</summary>
-    Private Sub WithValue(value As String, stepAction As Action)
-        Ui.Run(Sub()
-                   Using timer As New Timer With {.Interval = 50}
-                       AddHandler timer.Tick,
-                           Sub()
-                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType() Is GetType(Form) AndAlso x.Visible).ToList()
-                                   w.Controls.OfType(Of TextBox)().First().Text = value
-                                   w.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                               Next
-                           End Sub
-                       timer.Start()
-                       stepAction()
-                   End Using
-               End Sub)
-    End Sub
-
     <Fact>
     Public Sub SizingStep_FromTheMenu_SizesTheSoleInItsSteps()
         Dim main = Ui.StartAnew()
         Ui.EnterMark(main, "ФШ", "60")
-        WithValue("150", Sub() main.EdwfrwMenuItem.PerformClick())
+        Typing(New Dictionary(Of String, String) From {{"Дополнительно", "150"}}, Sub() main.EdwfrwMenuItem.PerformClick())
         Try
             Assert.StartsWith("150 - ", Ui.Run(Function() main.EdwfrwMenuItem.Text))
             Ui.Run(Sub() main.RecalcButton.PerformClick())
             Dim a = CInt(M.f(M.kk, 14) * 1000), b = CInt(M.f(M.kk, 13) * 1000)
             Assert.True(a Mod 150 = 0 AndAlso b Mod 150 = 0 AndAlso (a Mod 300 <> 0 OrElse b Mod 300 <> 0), $"{a}x{b}")
         Finally
-            WithValue("300", Sub() main.EdwfrwMenuItem.PerformClick())
+            Typing(New Dictionary(Of String, String) From {{"Дополнительно", "300"}}, Sub() main.EdwfrwMenuItem.PerformClick())
         End Try
     End Sub
     <Fact>

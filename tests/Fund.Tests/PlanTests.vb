@@ -58,39 +58,10 @@ Public Class PlanTests
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
     End Sub
 
-    Private Shared Function Cell(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, c As Integer) As String
-        g.Row = r : g.Col = c
-        Return g.Text
-    End Function
-
-    Private Shared Sub SetRow(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, ParamArray texts As String())
-        g.Row = r
-        For c = 0 To texts.Length - 1
-            g.Col = c : g.Text = texts(c)
-        Next
-    End Sub
-
-    ''' <summary>Runs a step; each input box titled `title` it opens gets `text` typed and OK.</summary>
-    Private Shared Sub WithInput(title As String, text As String, stepAction As Action)
-        Ui.Run(Sub()
-                   Using timer As New Timer With {.Interval = 50}
-                       AddHandler timer.Tick,
-                           Sub()
-                               For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Text = title).ToList()
-                                   w.Controls.OfType(Of TextBox)().First().Text = text
-                                   CType(w.AcceptButton, Button).PerformClick()
-                               Next
-                           End Sub
-                       timer.Start()
-                       stepAction()
-                   End Using
-               End Sub)
-    End Sub
-
     <Fact>
     Public Sub WellLevel_TypedWithAComma_KeepsItsDecimals()
         Dim w = Ui.Run(Function() Global.Fund.My.MyProject.Forms.WellsForm)
-        WithInput("Отметки", "151,75", Sub()
+        Typing(New Dictionary(Of String, String) From {{"Отметки", "151,75"}}, Sub()
                                            w.ElevationGrid.Rows = 2
                                            w.ElevationGrid.Row = 1 : w.ElevationGrid.Col = 4
                                            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w.ElevationGrid, {EventArgs.Empty})

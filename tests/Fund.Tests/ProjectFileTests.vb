@@ -16,13 +16,6 @@ Public Class ProjectFileTests
                                                             End Function).ToArray()
     End Function
 
-    Private Shared Sub SetRow(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, ParamArray texts As String())
-        g.Row = r
-        For c = 0 To texts.Length - 1
-            g.Col = c : g.Text = texts(c)
-        Next
-    End Sub
-
     <Fact>
     Public Sub SavedProject_NewThenOpen_GivesBackMarksGeologyPlanAndFactMarkSettings()
         Ui.EnterMark(main, "Ф1", "60")

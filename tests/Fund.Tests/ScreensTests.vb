@@ -54,7 +54,11 @@ Public Class ScreensTests
                    main.InputCommand0.PerformClick()
                    main.Command11.PerformClick()
                End Sub)
-        Ui.Pump(300)
+        ' tipso acts on its choices once it is active, as after a user's click on it
+        For i = 1 To 30
+            Ui.Pump(100)
+            If Ui.Run(Function() Form.ActiveForm Is Global.Fund.My.MyProject.Forms.tipso) Then Exit For
+        Next
         Ui.Run(Sub()
                    Dim t = Global.Fund.My.MyProject.Forms.tipso
                    t.RadioButton2.Checked = True

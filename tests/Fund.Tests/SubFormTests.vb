@@ -35,23 +35,6 @@ Public Class SubFormTests
         Return Ui.Messages.Skip(messagesBefore)
     End Function
 
-    ''' <summary>A click of a label, picture or grid cell, as the mouse gives it.</summary>
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
-    Private Shared Function Cell(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, c As Integer) As String
-        g.Row = r : g.Col = c
-        Return g.Text
-    End Function
-
-    Private Shared Sub SetRow(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, ParamArray texts As String())
-        g.Row = r
-        For c = 0 To texts.Length - 1
-            g.Col = c : g.Text = texts(c)
-        Next
-    End Sub
-
     ''' <summary>Opens the geology window with the main form's "Скважины" button.</summary>
     Private Function OpenBoreholes() As Global.Fund.skvaj
         Return Ui.Run(Function()

@@ -142,4 +142,38 @@ Friend Module Ui
                 End Using
             End Sub)
     End Sub
+
+    ''' <summary>A click of a label, picture or grid cell, as the mouse gives it.</summary>
+    Public Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Public Function Cell(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, c As Integer) As String
+        g.Row = r : g.Col = c
+        Return g.Text
+    End Function
+
+    Public Sub SetRow(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, ParamArray texts As String())
+        g.Row = r
+        For c = 0 To texts.Length - 1
+            g.Col = c : g.Text = texts(c)
+        Next
+    End Sub
+
+    ''' <summary>Runs a step on the forms' thread; each input box titled as a key of `typed` gets that text and OK.</summary>
+    Public Sub Typing(typed As Dictionary(Of String, String), stepAction As Action)
+        Run(Sub()
+                Using timer As New Timer With {.Interval = 50}
+                    AddHandler timer.Tick,
+                        Sub()
+                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso typed.ContainsKey(x.Text)).ToList()
+                                w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text)
+                                CType(w.AcceptButton, Button).PerformClick()
+                            Next
+                        End Sub
+                    timer.Start()
+                    stepAction()
+                End Using
+            End Sub)
+    End Sub
 End Module
