@@ -53,5 +53,8 @@ Partial Friend Class Fund
 		Fund_Resize(Me, New System.EventArgs())
 		' Размер задается один раз при запуске; дальше окно меняет размер свободно.
 		RemoveHandler Me.Resize, AddressOf Fund_Resize
+		' Листание таблицы марок - поверх таблицы.
+		_Command1_0.BringToFront()
+		_Command2_1.BringToFront()
 	End Sub
 End Class

@@ -267,22 +267,35 @@ Partial Friend Class Fund
 		shivs.Text = Format(Int(Val(s)), "0") & " - Шаг изменения высоты ступени (при поборе), мм"
 	End Sub
 
-	' Листание списка марок на страницу (16 строк) вниз / вверх.
+	' Листание списка марок на страницу (видимые строки таблицы) вниз / вверх; текущей становится
+	' марка верхней строки страницы.
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 		If kk = 0 Or Text1(1).Visible Then Beep() : Exit Sub
-		_scrollIndex = _scrollIndex + 16
+		_scrollIndex = FlexGrid.TopRow + StranicaMarok()
 		If _scrollIndex > kk Then _scrollIndex = kk
+		_selectedIndex = _scrollIndex
 		MarkScrollBar.Value = _scrollIndex
 		pocaz()
 	End Sub
 
 	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
 		If kk = 0 Or Text1(1).Visible Then Beep() : Exit Sub
-		_scrollIndex = _scrollIndex - 16
+		_scrollIndex = FlexGrid.TopRow - StranicaMarok()
 		If _scrollIndex < 1 Then _scrollIndex = 1
+		_selectedIndex = _scrollIndex
 		MarkScrollBar.Value = _scrollIndex
 		pocaz()
 	End Sub
+
+	' Число строк марок, видимых в таблице.
+	Private Function StranicaMarok() As Short
+		Dim n As Short
+		Do While FlexGrid.TopRow + n < FlexGrid.Rows AndAlso FlexGrid.RowIsVisible(FlexGrid.TopRow + n)
+			n = n + 1
+		Loop
+		If n < 1 Then n = 1
+		Return n
+	End Function
 
 	' Сейсмика (нет/да): при вводе - запоминается cmdvvod в f(,35), иначе - сразу у всех строк марки.
 	Private Sub Command4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command4.Click

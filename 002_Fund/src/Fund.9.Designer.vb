@@ -711,7 +711,6 @@ Partial Class Fund
         Me._Command2_1.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.ToolTip1.SetToolTip(Me._Command2_1, " вверх на страницу")
         Me._Command2_1.UseVisualStyleBackColor = False
-        Me._Command2_1.Visible = False
         '
         '_Command1_0
         '
@@ -729,7 +728,6 @@ Partial Class Fund
         Me._Command1_0.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.ToolTip1.SetToolTip(Me._Command1_0, "вниз на страницу")
         Me._Command1_0.UseVisualStyleBackColor = False
-        Me._Command1_0.Visible = False
         '
         'Command13
         '

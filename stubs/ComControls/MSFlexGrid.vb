@@ -196,6 +196,13 @@ Namespace AxMSFlexGridLib
             End Set
         End Property
 
+        ''' <summary>Whether row index is shown: a fixed row, or one of the rows from TopRow that fit.</summary>
+        Public ReadOnly Property RowIsVisible(ByVal index As Integer) As Boolean
+            Get
+                Return index < _fixedRows OrElse (index >= TopRow AndAlso index < TopRow + VisibleRows())
+            End Get
+        End Property
+
         ''' <summary>Column headers separated by "|", then ";" and row headers; "&lt;", "^", "&gt;" align a column.</summary>
         Public Property FormatString As String
             Get

@@ -105,4 +105,22 @@ Public Class ScreensTests
         Assert.Equal("Торф", got.name)
         Assert.Equal({4S, 1S, 2S, 3S, 4S}, got.r)
     End Sub
+
+    <Fact>
+    Public Sub MarksTable_PagesByItsVisibleRowsAndSelectsTheTopMark()
+        Dim main = Ui.StartAnew()
+        For i = 1 To 30 : Ui.EnterMark(main, "Ф" & i, "60") : Next
+        Dim last = Ui.Run(Function() main.FlexGrid.TopRow)
+        Ui.Run(Sub() main.Command2(1).PerformClick())
+        Dim up = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row))
+        Assert.True(up.Item1 < last - 1 AndAlso up.Item2 = up.Item1, $"{last} -> {up}")
+        Ui.Run(Sub() main.Command1(0).PerformClick())
+        Dim down = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row))
+        Assert.Equal((last, last), down)
+        Assert.Equal("Ф" & last, Ui.Run(Function()
+                                            main.FlexGrid.Col = 1
+                                            Return main.FlexGrid.Text
+                                        End Function))
+        Ui.StartAnew()
+    End Sub
 End Class
