@@ -167,6 +167,8 @@ Partial Friend Class Fund
 		DcsdMenuItem.Text = Format(f(_selectedIndex, 132), "0.00") & " - Rb,ser(т/м2)"
 		DcreMenuItem.Text = Format(f(_selectedIndex, 133), "0.00") & " - Rbt,ser(т/м2)"
 		ModulusMenuItems(1).Text = Format(f(_selectedIndex, 134), "0") & " - Eb(т/м2)"
+		ModulusMenuItems(3).Text = Replace(Format(f(_selectedIndex, 83), "0.0##"), ",", ".") & " т/м3 - объемный вес материала подбетонки"
+		ModulusMenuItems(4).Text = Format(f(_selectedIndex, 84), "0") & " мм - отступ края подбетонки от края подошвы фундамента"
 		' Commas are replaced by dots so the values show a dot whatever the locale's decimal
 		' separator. The Eb text is formatted with no decimals, so it needs no replacement.
 		RbLabelItem.Text = Replace(RbLabelItem.Text, ",", ".")
@@ -204,6 +206,28 @@ Partial Friend Class Fund
 		f(_selectedIndex, 133) = Val(DcreMenuItem.Text)
 		f(_selectedIndex, 134) = Val(ModulusMenuItems(1).Text)
 		chod()
+		pocaz()
+	End Sub
+
+	' Подбетонка текущей марки: объемный вес материала f(,83), т/м3 (пункт 3) и отступ ее края
+	' от края подошвы f(,84), мм (пункт 4).
+	Private Sub ModulusMenuItems_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ModulusMenuItems.Click
+		Dim Index As Short = ModulusMenuItems.GetIndex(eventSender)
+		Dim s As String
+		If Index < 3 Then Exit Sub
+		If _selectedIndex <= 0 Or _selectedIndex > kk Then Beep() : Exit Sub
+		If f(_selectedIndex, 122) = 1 Then zamoroz() : Exit Sub
+		If Index = 3 Then
+			s = InputBox("Задайте объемный вес материала подбетонки, т/м3", "Подбетонка", Str(f(_selectedIndex, 83)))
+		Else
+			s = InputBox("Задайте отступ края подбетонки от края подошвы фундамента, мм", "Подбетонка", Str(f(_selectedIndex, 84)))
+		End If
+		s = Replace(s, ",", ".")
+		If s = "" Then Exit Sub
+		If Val(s) < 0 Then MsgBox("Некорректное значение", MsgBoxStyle.Critical, "Подбетонка") : Exit Sub
+		If Index = 3 Then f(_selectedIndex, 83) = Val(s) Else f(_selectedIndex, 84) = Val(s)
+		chod()
+		jsdhfu_Click(JsdhfuMenuItem, New System.EventArgs())
 		pocaz()
 	End Sub
 	
