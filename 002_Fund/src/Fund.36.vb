@@ -329,6 +329,9 @@ Partial Friend Class Fund
 			If kk = 0 Or Text1(1).Visible = True Then Beep() : Exit Sub
 			If FlexGrid.Row < 1 Or FlexGrid.Row > kk Then Beep() : Exit Sub
 			_selectedIndex = FlexGrid.Row
+			' таблица остается на той странице, где ее оставили (листание, колесо мыши)
+			_scrollIndex = FlexGrid.TopRow
+			MarkScrollBar.Value = _scrollIndex
 			pocaz()
 		End If
 		Text1(0).Text = sname(_selectedIndex)

@@ -287,6 +287,11 @@ Partial Friend Class Fund
 		pocaz()
 	End Sub
 
+	' Page Down / Page Up в таблице марок: текущей становится выделенная строка, как при щелчке.
+	Private Sub FlexGrid_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles FlexGrid.KeyUp
+		If eventArgs.KeyCode = Keys.PageDown Or eventArgs.KeyCode = Keys.PageUp Then MS1_ClickEvent(FlexGrid, New System.EventArgs())
+	End Sub
+
 	' Число строк марок, видимых в таблице.
 	Private Function StranicaMarok() As Short
 		Dim n As Short

@@ -121,6 +121,14 @@ Public Class ScreensTests
                                             main.FlexGrid.Col = 1
                                             Return main.FlexGrid.Text
                                         End Function))
+        ' Page Down moves the highlighted row a page on; the current mark follows it and the table stays
+        Dim key = Sub(m As String) GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.FlexGrid, {New KeyEventArgs(Keys.PageDown)})
+        Dim paged = Ui.Run(Function()
+                               main.Command2(1).PerformClick()
+                               key("OnKeyDown") : key("OnKeyUp")
+                               Return (main.FlexGrid.TopRow, main.FlexGrid.Row, main.Text1(0).Text)
+                           End Function)
+        Assert.True(paged.Item2 > up.Item2 AndAlso paged.Item2 >= paged.Item1 AndAlso paged.Item3 = "Ф" & paged.Item2, $"{up} -> {paged}")
         Ui.StartAnew()
     End Sub
 End Class
