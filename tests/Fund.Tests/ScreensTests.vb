@@ -109,4 +109,30 @@ Public Class ScreensTests
         Assert.Equal("Торф", got.name)
         Assert.Equal({4S, 1S, 2S, 3S, 4S}, got.r)
     End Sub
+
+    <Fact>
+    Public Sub MarksTable_PagesByItsVisibleRowsAndSelectsTheTopMark()
+        Dim main = Ui.StartAnew()
+        For i = 1 To 30 : Ui.EnterMark(main, "Ф" & i, "60") : Next
+        Dim last = Ui.Run(Function() main.FlexGrid.TopRow)
+        Ui.Run(Sub() main.Command2(1).PerformClick())
+        Dim up = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row))
+        Assert.True(up.Item1 < last - 1 AndAlso up.Item2 = up.Item1, $"{last} -> {up}")
+        Ui.Run(Sub() main.Command1(0).PerformClick())
+        Dim down = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row))
+        Assert.Equal((last, last), down)
+        Assert.Equal("Ф" & last, Ui.Run(Function()
+                                            main.FlexGrid.Col = 1
+                                            Return main.FlexGrid.Text
+                                        End Function))
+        ' Page Down moves the highlighted row a page on; the current mark follows it and the table stays
+        Dim key = Sub(m As String) GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.FlexGrid, {New KeyEventArgs(Keys.PageDown)})
+        Dim paged = Ui.Run(Function()
+                               main.Command2(1).PerformClick()
+                               key("OnKeyDown") : key("OnKeyUp")
+                               Return (main.FlexGrid.TopRow, main.FlexGrid.Row, main.Text1(0).Text)
+                           End Function)
+        Assert.True(paged.Item2 > up.Item2 AndAlso paged.Item2 >= paged.Item1 AndAlso paged.Item3 = "Ф" & paged.Item2, $"{up} -> {paged}")
+        Ui.StartAnew()
+    End Sub
 End Class
