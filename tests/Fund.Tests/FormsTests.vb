@@ -17,7 +17,7 @@ Public Class FormsTests
                            Dim idle = If(components?.Components.OfType(Of Timer)().Where(Function(t) Not t.Enabled).ToList(), New List(Of Timer))
                            f.Show()
                            ' What a desktop does on showing: the form is activated.
-                           GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                           Activated(f)
                            Application.DoEvents()
                            f.Visible = False
                            ' Timers the showing started (keyhttp's update check) do not outlive the test.

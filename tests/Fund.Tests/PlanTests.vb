@@ -31,7 +31,7 @@ Public Class PlanTests
                           b.Close()
                           p.ToolStripButton2.PerformClick()
                           Dim s = Global.Fund.My.MyProject.Forms.sh_f
-                          Activate(s)
+                          Activated(s)
                           SetRow(s.FoundationGrid, 1, "Ф1", "1", "0", "0")
                           SetRow(s.FoundationGrid, 2, "Ф2", "2", "0", "0")
                           s.Command1.PerformClick()
@@ -52,10 +52,6 @@ Public Class PlanTests
                    kk = marks.Item1 : sname(1) = marks.Item2(0) : sname(2) = marks.Item2(1)
                    f(1, 1) = marks.Item3(0, 0) : f(1, 2) = marks.Item3(0, 1) : f(2, 1) = marks.Item3(1, 0) : f(2, 2) = marks.Item3(1, 1)
                End Sub)
-    End Sub
-
-    Private Shared Sub Activate(w As Form)
-        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
     End Sub
 
     <Fact>
@@ -107,7 +103,7 @@ Public Class PlanTests
                    b.Rows = 4
                    SetRow(b, 1, "Г1") : SetRow(b, 2, "Г2")
                    plan.ToolStripButton3.PerformClick()
-                   Activate(w)
+                   Activated(w)
                    SetRow(w.WellGrid, 1, "Г1", "1", "0", "3000")
                    SetRow(w.WellGrid, 2, "Г2", "1", "1000", "3000")
                    w.WellGrid.Row = 2
@@ -134,7 +130,7 @@ Public Class PlanTests
                    SetRow(forms.skvaj.BoreholeGrid, 1, "Г1", "152.35", "151", "140")
                    lskv(1, 1) = 1 : lskv(1, 2) = 3 : lskv(1, 32) = 5000
                    plan.ToolStripButton3.PerformClick()
-                   Activate(forms.WellsForm)
+                   Activated(forms.WellsForm)
                    SetRow(forms.WellsForm.WellGrid, 1, "Г1", "2", "-1000", "500")
                    forms.WellsForm.Close()
                    ' A fresh window, as after its closing: an earlier test may have left it hidden.

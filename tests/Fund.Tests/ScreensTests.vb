@@ -55,10 +55,7 @@ Public Class ScreensTests
                    main.Command11.PerformClick()
                End Sub)
         ' tipso acts on its choices once it is active, as after a user's click on it
-        For i = 1 To 30
-            Ui.Pump(100)
-            If Ui.Run(Function() Form.ActiveForm Is Global.Fund.My.MyProject.Forms.tipso) Then Exit For
-        Next
+        Ui.Run(Sub() Activated(Global.Fund.My.MyProject.Forms.tipso))
         Ui.Run(Sub()
                    Dim t = Global.Fund.My.MyProject.Forms.tipso
                    t.RadioButton2.Checked = True

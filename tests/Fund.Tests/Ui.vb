@@ -148,6 +148,11 @@ Friend Module Ui
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>A window made active, as a click on it does (without a window manager none is made active by itself).</summary>
+    Public Sub Activated(w As Form)
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
+    End Sub
+
     Public Function Cell(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, c As Integer) As String
         g.Row = r : g.Col = c
         Return g.Text
