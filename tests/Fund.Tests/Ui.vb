@@ -128,19 +128,7 @@ Friend Module Ui
 
     ''' <summary>Runs a step on the forms' thread; each file dialog titled `title` it opens gets `file` typed into its name box and OK.</summary>
     Public Sub WithFile(title As String, file As String, stepAction As Action)
-        Run(Sub()
-                Using timer As New Timer With {.Interval = 50}
-                    AddHandler timer.Tick,
-                        Sub()
-                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Text = title).ToList()
-                                w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                CType(w.AcceptButton, Button).PerformClick()
-                            Next
-                        End Sub
-                    timer.Start()
-                    stepAction()
-                End Using
-            End Sub)
+        Answering(Function(w) w.Text = title, Sub(w) w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file, stepAction)
     End Sub
 
     ''' <summary>A click of a label, picture or grid cell, as the mouse gives it.</summary>
@@ -167,12 +155,17 @@ Friend Module Ui
 
     ''' <summary>Runs a step on the forms' thread; each input box titled as a key of `typed` gets that text and OK.</summary>
     Public Sub Typing(typed As Dictionary(Of String, String), stepAction As Action)
+        Answering(Function(w) typed.ContainsKey(w.Text), Sub(w) w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text), stepAction)
+    End Sub
+
+    ''' <summary>Runs a step on the forms' thread; each dialog it opens that `isFor` picks is filled in by `fill` and accepted.</summary>
+    Private Sub Answering(isFor As Func(Of Form, Boolean), fill As Action(Of Form), stepAction As Action)
         Run(Sub()
                 Using timer As New Timer With {.Interval = 50}
                     AddHandler timer.Tick,
                         Sub()
-                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso typed.ContainsKey(x.Text)).ToList()
-                                w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text)
+                            For Each w In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso isFor(x)).ToList()
+                                fill(w)
                                 CType(w.AcceptButton, Button).PerformClick()
                             Next
                         End Sub
