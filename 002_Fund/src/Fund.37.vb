@@ -310,6 +310,7 @@ nxt:
 		End If
 		For i = 1 To kk
 			For j = 0 To UBound(f, 2) : f(i, j) = 0 : Next j
+			For j = 0 To UBound(sfm, 2) : sfm(i, j) = "" : Next j
 			sname(i) = ""
 			skv(i) = ""
 		Next i

@@ -10,6 +10,11 @@ Partial Class Fund
         Dim j As Short
         Dim i1 As Short
 
+        ' Пустые строки фактических марок и армирования, как в VB6: Nothing пишется в файл проекта как #ERROR 448# и читается обратно этим текстом.
+        For i = 0 To UBound(sfm, 1)
+            For j = 0 To UBound(sfm, 2) : sfm(i, j) = "" : Next j
+        Next i
+
         For i = 1 To 100
 
 

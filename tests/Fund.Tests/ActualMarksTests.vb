@@ -48,6 +48,6 @@ Public Class ActualMarksTests
         Ui.WithFile("Открытие файла", file, Sub() main.Nfi1Item2.PerformClick())
         Assert.Equal({"ФМ-1", "ФМ-1", "ФМ-2"}, Enumerable.Range(1, 3).Select(Function(i) M.sfm(i, 1)).ToArray())
         Assert.Equal("ФМ-", Ui.Run(Function() form.Text2.Text))
-        Assert.DoesNotContain("Ошибка записи файла", Ui.Messages.Skip(messagesBefore))
+        Assert.DoesNotContain(Ui.Messages.Skip(messagesBefore), Function(s) s.StartsWith("Ошибка"))
     End Sub
 End Class
