@@ -520,11 +520,7 @@ Partial Friend Class skvaj
 		Dim mstbstop As Short
 		Dim mss As String
 		Dim i_i As Short
-		Dim ims1 As String
-		Dim ims2 As String
-		Dim ims3 As String
 		Dim ims As String
-		Dim bb As Short
 		
 		BoreholeGrid.Col = 0
 		If BoreholeGrid.Text = "" Or BoreholeGrid.Rows = 2 Or BoreholeGrid.Row = BoreholeGrid.Rows - 1 Or BoreholeGrid.Row = 0 Then Exit Sub
@@ -536,15 +532,6 @@ Partial Friend Class skvaj
 		
 		mstbstop = MsgBox("Копировать скважину " & BoreholeGrid.Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Копирование скважины")
 		If mstbstop = MsgBoxResult.No Then Exit Sub
-		
-		BoreholeGrid.Col = 1
-		ims1 = BoreholeGrid.Text
-		
-		BoreholeGrid.Col = 2
-		ims2 = BoreholeGrid.Text
-		
-		BoreholeGrid.Col = 3
-		ims3 = BoreholeGrid.Text
 		
 		msrow = BoreholeGrid.Row
 		ims = InputBox("Задайте номер или имя новой скважины :", "Скважина", "")
@@ -561,6 +548,27 @@ Partial Friend Class skvaj
 				Exit Sub
 			End If
 		Next i_i
+		
+		kopir_skv(msrow, ims)
+	End Sub
+	
+	' Copies the borehole of row msrow, with its layers, under the name ims: the borehole copy above
+	' and the plan's artificial wells.
+	Public Sub kopir_skv(ByVal msrow As Short, ByVal ims As String)
+		Dim ims1 As String
+		Dim ims2 As String
+		Dim ims3 As String
+		Dim bb As Short
+		
+		BoreholeGrid.Row = msrow
+		BoreholeGrid.Col = 1
+		ims1 = BoreholeGrid.Text
+		
+		BoreholeGrid.Col = 2
+		ims2 = BoreholeGrid.Text
+		
+		BoreholeGrid.Col = 3
+		ims3 = BoreholeGrid.Text
 		
 		' The new row is added at the end, and the copy goes into the former blank row. This keeps
 		' the blank entry row last.

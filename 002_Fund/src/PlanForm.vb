@@ -428,16 +428,7 @@ Partial Friend Class PlanForm
 				If skvaj.BoreholeGrid.Text = ims Then ims = ""
 			Next r
 		Loop While ims = ""
-		' Как при копировании скважины: новая строка - перед пустой последней.
-		skvaj.BoreholeGrid.Rows = skvaj.BoreholeGrid.Rows + 1
-		r = skvaj.BoreholeGrid.Rows - 2
-		For q = 1 To 3
-			skvaj.BoreholeGrid.Row = r1 : skvaj.BoreholeGrid.Col = q : s1 = skvaj.BoreholeGrid.Text
-			skvaj.BoreholeGrid.Row = r : skvaj.BoreholeGrid.Text = s1
-		Next q
-		skvaj.BoreholeGrid.Col = 0 : skvaj.BoreholeGrid.Text = ims
-		For q = 1 To 61 : lskv(r, q) = lskv(r1, q) : Next q
-		For q = 1 To 151 : nskv(r, q) = nskv(r1, q) : Next q
+		skvaj.kopir_skv(r1, ims)
 		WellsForm.WellGrid.Row = j1 : WellsForm.WellGrid.Col = 1 : s1 = WellsForm.WellGrid.Text
 		baz_t(Val(s1), bx, by, ug)
 		WellsForm.WellGrid.Rows = WellsForm.WellGrid.Rows + 1
@@ -510,7 +501,6 @@ Partial Friend Class PlanForm
 			sh_obj.ObjectsGrid.Row = j
 			sh_obj.ObjectsGrid.Col = 1
 			If baz_t(Val(sh_obj.ObjectsGrid.Text), x, y, ug) Then
-				sh_obj.ObjectsGrid.Row = j
 				sh_obj.ObjectsGrid.Col = 6
 				If sh_obj.ObjectsGrid.Text <> "нет" Then
 					Dim a, b As Single
