@@ -293,18 +293,11 @@ Partial Friend Class Fund
     Private Sub _m_qp_6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EleventhMenuItem.Click
 
     End Sub
-    ' "Общая полезная нагрузка qп": the value that the sizing and polez_na read from LoadMenuItem.
+    ' "Общая полезная нагрузка qп": the value that the sizing and polez_na read from LoadMenuItem, asked for as
+    ' Дополнительно's item asks for it.
     Private Sub _m_qp_0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SeventhMenuItem.Click
-        ss = InputBox("Введите значение общей полезной нагрузки qп на поверхности, т/м2", "Полезная нагрузка", CStr(Val(LoadMenuItem.Text)))
-        If ss = "" Then Exit Sub
-        sys9 = sys8
-        ss = Replace(ss, ",", ".")
-        If Val(ss) < 0 Then
-            MsgBox("Некорректное значение !", 16, "Полезная нагрузка")
-            Exit Sub
-        End If
-        LoadMenuItem.Text = ss & " - Значение расчетной полезной нагрузки на поверхности, т/м2"
-        SeventhMenuItem.Text = "Общая полезная нагрузка qп = " & ss & " т/м2"
+        MenuValue_Click(LoadMenuItem, eventArgs)
+        SeventhMenuItem.Text = "Общая полезная нагрузка qп = " & Trim(Str(Val(LoadMenuItem.Text))) & " т/м2"
     End Sub
     Private Sub m_umn_ma_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles UmnItemA.Click
         On Error GoTo 4

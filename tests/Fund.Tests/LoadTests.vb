@@ -49,7 +49,7 @@ Public Class LoadTests
                       End Function
         Dim before = perArea()
         Dim captions = Ui.Run(Function() {main.LoadMenuItem.Text, main.SeventhMenuItem.Text})
-        Typing(New Dictionary(Of String, String) From {{"Полезная нагрузка", "1,5"}}, Sub() main.SeventhMenuItem.PerformClick())
+        Typing(New Dictionary(Of String, String) From {{"Дополнительно", "1,5"}}, Sub() main.SeventhMenuItem.PerformClick())
         Dim shown = Ui.Run(Function() main.SeventhMenuItem.Text)
         Dim after = perArea()
         Ui.Run(Sub()
