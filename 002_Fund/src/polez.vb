@@ -212,44 +212,40 @@ Partial Friend Class polez
 
 	Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick, Timer2.Tick
 		' Fund ждет, пока s_pole не станет пустой: таблица нагрузок на уступы марки s_pole готова.
-		Dim i, c, n As Short
+		Dim i As Short
 		CType(sender, System.Windows.Forms.Timer).Enabled = False
 		MS3.Rows = 1
-		n = 0
-		For i = 1 To MS2.Rows - 1
-			MS2.Row = i : MS2.Col = 6
-			If MS2.Text = s_pole Then
-				n = n + 1
-				MS3.Rows = n + 2
-				MS3.Row = n
-				For c = 1 To 14
-					MS2.Col = kol2(c) : MS3.Col = c - 1
-					MS3.Text = MS2.Text
-				Next c
-				MS3.Col = 14 : MS3.Text = Format(n, "0")
-			End If
+		For i = 1 To stroki_marki(MS3, s_pole, 1)
+			MS3.Row = i : MS3.Col = 14 : MS3.Text = Format(i, "0")
 		Next i
 		s_pole = ""
 	End Sub
 
-	' Нагрузки текущей марки (Fund.Text1(0)) из MS2 в MS1; последняя строка - пустая для новой нагрузки.
-	Private Sub polez_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+	' Строки нагрузок марки sm из MS2 - в таблицу g с первой строки: колонки MS1 с c0-й (MS1: 0, MS3: 1) в колонки g
+	' с нулевой. Возвращает их число.
+	Private Function stroki_marki(ByVal g As AxMSFlexGridLib.AxMSFlexGrid, ByVal sm As String, ByVal c0 As Short) As Short
 		Dim i, c, n As Short
-		If Not Me.Visible Then Exit Sub
-		MS1.Rows = 2
 		n = 0
 		For i = 1 To MS2.Rows - 1
 			MS2.Row = i : MS2.Col = 6
-			If MS2.Text = Fund.Text1(0).Text Then
+			If MS2.Text = sm Then
 				n = n + 1
-				MS1.Rows = n + 2
-				MS1.Row = n
-				For c = 0 To 14
-					MS2.Col = kol2(c) : MS1.Col = c
-					MS1.Text = MS2.Text
+				g.Rows = n + 2
+				g.Row = n
+				For c = c0 To 14
+					MS2.Col = kol2(c) : g.Col = c - c0
+					g.Text = MS2.Text
 				Next c
 			End If
 		Next i
+		Return n
+	End Function
+
+	' Нагрузки текущей марки (Fund.Text1(0)) из MS2 в MS1; последняя строка - пустая для новой нагрузки.
+	Private Sub polez_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+		If Not Me.Visible Then Exit Sub
+		MS1.Rows = 2
+		stroki_marki(MS1, Fund.Text1(0).Text, 0)
 	End Sub
 
 	' Ввод значения ячейки; значение в пустой строке начинает новую нагрузку (постоянная, т/м2, прямоугольная площадка).
