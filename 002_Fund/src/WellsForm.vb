@@ -128,9 +128,7 @@ edi:
             ' Elevation is kept to three decimals with a dot separator whatever the locale,
             ' because Val only reads a dot (so a typed comma becomes a dot first). Other columns
             ' are whole millimetres.
-            co = InStr(1, buf, ",", CompareMethod.Text)
-            If co > 0 Then buf = Strings.Left(buf, co - 1) + "." + Strings.Right(buf, Len(buf) - co)
-            sr = VB6.Format(Val(buf), "0.000")
+            sr = VB6.Format(Val(Replace(buf, ",", ".")), "0.000")
             co = InStr(1, sr, ",", CompareMethod.Text)
             If co > 0 Then
                 sr = Strings.Left(sr, co - 1) + "." + Strings.Right(sr, Len(sr) - co)
