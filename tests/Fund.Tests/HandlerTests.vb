@@ -2,13 +2,12 @@ Imports System.Reflection
 
 ''' <summary>Jobs the main form's menus and buttons start, driven as a person would.</summary>
 Public Class HandlerTests
-    <Fact>
-    Public Sub Stoyka_CalculatesAndShowsItsReportInForm33()
-        Dim main = Ui.StartAnew()
+    ''' <summary>"Расчет закрепления стоек" opened from the main form with case 1: F 10, Mx 5, Qx 2 t; coarse sand, disturbed; post 300 x 300, d 2000; "Безригельное".</summary>
+    Private Shared Function StoykaCase1(main As Global.Fund.Fund) As Global.Fund.stoyka
         Ui.Run(Sub() main.m_stoyka.PerformClick())
         Dim st = Ui.Run(Function() Global.Fund.My.MyProject.Forms.stoyka)
-        Assert.True(Ui.Run(Function() st.Visible AndAlso Not main.Enabled))
         Ui.Run(Sub()
+                   st.ItemsGrid.Rows.Clear()
                    st.ItemsGrid.Rows.Add("10", "5", "2", "0", "0")
                    st.PrimaryComboBox.SelectedIndex = 0
                    st.RadioButtonOne.Checked = True
@@ -17,6 +16,16 @@ Public Class HandlerTests
                    st.TextBoxFive.Text = "300"
                    st.TextBoxSix.Text = "300"
                    st.ParameterComboBox3.SelectedIndex = 0
+               End Sub)
+        Return st
+    End Function
+
+    <Fact>
+    Public Sub Stoyka_CalculatesAndShowsItsReportInForm33()
+        Dim main = Ui.StartAnew()
+        Dim st = StoykaCase1(main)
+        Assert.True(Ui.Run(Function() st.Visible AndAlso Not main.Enabled))
+        Ui.Run(Sub()
                    st.TextBox3.Text = "0,01"
                    st.OptionCheckBox.Checked = True
                    st.Button4.PerformClick()
@@ -30,6 +39,31 @@ Public Class HandlerTests
                    st.Close()
                End Sub)
         Assert.True(Ui.Run(Function() main.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub UnbracedPost_AsksOnlyItsOwnFields_AndGivesAFiniteCapacity()
+        Dim main = Ui.StartAnew()
+        Dim st = StoykaCase1(main)
+        Dim shown = Ui.Run(Function()
+                               st.TextBoxOne.Text = "0"
+                               st.TextBoxTwo.Text = "38"
+                               st.TextBoxSeven.Text = "0"
+                               st.TextBoxEight.Text = "40"
+                               st.TextBoxThree.Text = "1.8"
+                               st.ParameterTextBox28.Text = "3000"
+                               st.TextBox3.Text = "0.01"
+                               st.OptionCheckBox.Checked = False
+                               Return st.ParameterTextBox22.Visible OrElse st.TextBoxNine.Visible OrElse st.TextBoxTwelve.Visible
+                           End Function)
+        Dim seen = Ui.Messages.Count
+        Ui.Run(Sub() st.Button4.PerformClick())
+        Dim ratio = Ui.Run(Function() st.TextBox1.Text)
+        Ui.Run(Sub() st.Close())
+        Assert.False(shown)
+        Assert.Empty(Ui.Messages.Skip(seen))
+        Dim q As Double
+        Assert.True(Double.TryParse(ratio, q) AndAlso q > 0 AndAlso Not Double.IsInfinity(q), ratio)
     End Sub
 
     <Fact>
