@@ -998,6 +998,7 @@ Partial Class Fund
         Me.BoreholeGrid.Size = New System.Drawing.Size(253, 151)
         Me.BoreholeGrid.TabIndex = 110
         Me.BoreholeGrid.Visible = False
+        Me.BoreholeGrid.FormatString = "№|N, т|X, мм|Y, мм"
         '
         'Check5
         '

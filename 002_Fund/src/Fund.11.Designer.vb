@@ -582,7 +582,6 @@ Partial Friend Class Fund
 		Me.Check4.TabIndex = 188
 		Me.Check4.Text = "Грунтовые воды"
 		Me.Check4.UseVisualStyleBackColor = False
-		Me.Check4.Visible = False
 		Me.GridPictureB.Location = New System.Drawing.Point(9, 18)
 		Me.GridPictureB.Name = "MS7"
 		Me.GridPictureB.OcxState = CType(resources.GetObject("MS7.OcxState"), System.Windows.Forms.AxHost.State)

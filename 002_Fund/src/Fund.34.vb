@@ -136,7 +136,7 @@ Partial Friend Class Fund
 	End Sub
 	
 	Private Sub VS1_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles MarkScrollBar.Scroll
-		
+		MarkaSverhu(eventArgs.NewValue)
 	End Sub
 	Private Sub m_seism_fkor_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_seism_fkor.Click
 		If m_seism_fkor.Checked = True Then

@@ -288,21 +288,20 @@ Partial Friend Class Fund
 	' Листание списка марок на страницу (видимые строки таблицы) вниз / вверх; текущей становится
 	' марка верхней строки страницы.
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-		If kk = 0 Or Text1(1).Visible Then Beep() : Exit Sub
-		_scrollIndex = FlexGrid.TopRow + StranicaMarok()
-		If _scrollIndex > kk Then _scrollIndex = kk
-		_selectedIndex = _scrollIndex
-		MarkScrollBar.Value = _scrollIndex
-		pocaz()
+		MarkaSverhu(FlexGrid.TopRow + StranicaMarok())
 	End Sub
 
 	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
+		MarkaSverhu(FlexGrid.TopRow - StranicaMarok())
+	End Sub
+
+	' Таблица листается к строке r (1..kk), и ее марка становится текущей, как при щелчке по строке.
+	Private Sub MarkaSverhu(ByVal r As Integer)
 		If kk = 0 Or Text1(1).Visible Then Beep() : Exit Sub
-		_scrollIndex = FlexGrid.TopRow - StranicaMarok()
-		If _scrollIndex < 1 Then _scrollIndex = 1
-		_selectedIndex = _scrollIndex
-		MarkScrollBar.Value = _scrollIndex
-		pocaz()
+		r = Math.Max(1, Math.Min(kk, r))
+		FlexGrid.TopRow = r
+		FlexGrid.Row = r
+		MS1_ClickEvent(FlexGrid, New System.EventArgs())
 	End Sub
 
 	' Page Down / Page Up в таблице марок: текущей становится выделенная строка, как при щелчке.
@@ -408,6 +407,31 @@ Partial Friend Class Fund
 			Me.Enabled = False
 			kolpod.Show()
 		End If
+	End Sub
+
+	' Таблица сил: значение ячейки задается двойным щелчком или Enter (номер строки ставится сам).
+	Private Sub MS3_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BoreholeGrid.DblClick
+		Dim s As String
+		Dim r As Short = BoreholeGrid.Row, c As Short = BoreholeGrid.Col
+		If r < 1 Then Exit Sub
+		If c = 0 Then MsgBox("Силы нумеруются автоматически.", MsgBoxStyle.Information, "Нейтральная ось") : Exit Sub
+		s = InputBox("Задайте " & Split(BoreholeGrid.FormatString, "|")(c) & ":", "Нейтральная ось", BoreholeGrid.Text)
+		If s = "" Then Exit Sub
+		BoreholeGrid.Text = Trim(Str(Val(Replace(s, ",", "."))))
+		sys9 = sys8
+		DrawGraph()
+		BoreholeGrid.Row = r : BoreholeGrid.Col = c
+	End Sub
+
+	Private Sub MS3_KeyPressEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles BoreholeGrid.KeyPressEvent
+		If eventArgs.keyAscii = System.Windows.Forms.Keys.Return Then MS3_DblClick(BoreholeGrid, New System.EventArgs())
+	End Sub
+
+	' "Грунтовые воды" (вода в весе засыпки - vzv, коэффициент трения подошвы): смена щелчком
+	' делает результаты всех марок устаревшими; чтение проекта ставит флажок без сброса.
+	Private Sub Check4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check4.Click
+		sys9 = sys8
+		nnhh()
 	End Sub
 
 	' Таблица сил (BoreholeGrid: 0 номер, 1 N т, 2 X мм, 3 Y мм): 7 добавить, 8 удалить строку.

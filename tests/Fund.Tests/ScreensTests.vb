@@ -1,24 +1,34 @@
 ''' <summary>Screens of the main form a new user reaches first: the force axis, the concrete menu, boreholes, structure type.</summary>
 Public Class ScreensTests
     <Fact>
-    Public Sub Axis_DrawsTheForcesAndGivesTheirResultant()
+    Public Sub Axis_ForcesTypedIntoTheTableGiveTheirResultant()
         Dim main = Ui.StartAnew()
         Dim seen = Ui.Messages.Count
-        Ui.Run(Sub()
-                   main.cmdrasch(4).PerformClick()
-                   Dim v = {"50", "100", "0", "50", "-100", "200", "100", "0", "-100"}
-                   For r = 1 To 3
-                       main.Command7.PerformClick()
-                       For c = 1 To 3 : main.BoreholeGrid.Col = c : main.BoreholeGrid.Text = v((r - 1) * 3 + c - 1) : Next
-                   Next
-                   main.Command9.PerformClick()
-               End Sub)
+        Ui.Run(Sub() main.cmdrasch(4).PerformClick())
+        Dim v = {"40", "100", "0", "60", "0", "200", "100", "-50", "-50"}
+        ' a value goes into a cell with Enter (or a double click) and the input box
+        Dim type = Sub(r As Integer, c As Integer, value As String) Ui.Typing(New Dictionary(Of String, String) From {{"Нейтральная ось", value}},
+                      Sub()
+                          main.BoreholeGrid.Row = r : main.BoreholeGrid.Col = c
+                          GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.BoreholeGrid, {New KeyPressEventArgs(ChrW(13))})
+                      End Sub)
+        For i = 0 To 8
+            If i Mod 3 = 0 Then Ui.Run(Sub() main.Command7.PerformClick())
+            type(i \ 3 + 2, i Mod 3 + 1, v(i))
+        Next
+        Ui.Run(Sub() main.Command9.PerformClick())
         Ui.Pump(200)
-        Assert.Contains(Ui.Messages.Skip(seen), Function(m) m.Contains("X=0.000 мм  Y=0.000 мм") AndAlso m.Contains("N(т)=200.0"))
+        Assert.Contains(Ui.Messages.Skip(seen), Function(m) m.Contains("X=-5.000 мм  Y=35.000 мм") AndAlso m.Contains("N(т)=200.0"))
         Ui.Run(Sub()
                    For r = 1 To 3 : main.BoreholeGrid.Row = 1 : main.Command8.PerformClick() : Next
+               End Sub)
+        type(1, 1, "0")
+        Ui.Run(Sub()
+                   main.Command9.PerformClick()
                    main.cmdrasch(4).PerformClick()
                End Sub)
+        Ui.Pump(200)
+        Assert.Equal("Сумма сил равна нулю !", Ui.Messages.Last())
     End Sub
 
     <Fact>
@@ -113,15 +123,21 @@ Public Class ScreensTests
         For i = 1 To 30 : Ui.EnterMark(main, "Ф" & i, "60") : Next
         Dim last = Ui.Run(Function() main.FlexGrid.TopRow)
         Ui.Run(Sub() main.Command2(1).PerformClick())
-        Dim up = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row))
-        Assert.True(up.Item1 < last - 1 AndAlso up.Item2 = up.Item1, $"{last} -> {up}")
+        Dim up = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row, main.Text1(0).Text))
+        Assert.True(up.Item1 < last - 1 AndAlso up.Item2 = up.Item1 AndAlso up.Item3 = "Ф" & up.Item1, $"{last} -> {up}")
         Ui.Run(Sub() main.Command1(0).PerformClick())
-        Dim down = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row))
-        Assert.Equal((last, last), down)
+        Dim down = Ui.Run(Function() (main.FlexGrid.TopRow, main.FlexGrid.Row, main.Text1(0).Text))
+        Assert.Equal((last, last, "Ф" & last), down)
         Assert.Equal("Ф" & last, Ui.Run(Function()
                                             main.FlexGrid.Col = 1
                                             Return main.FlexGrid.Text
                                         End Function))
+        ' the scroll bar beside the table scrolls it the same way
+        Dim scrolled = Ui.Run(Function()
+                                  GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.MarkScrollBar, {New ScrollEventArgs(ScrollEventType.ThumbTrack, 5)})
+                                  Return (main.FlexGrid.TopRow, main.FlexGrid.Row, main.Text1(0).Text)
+                              End Function)
+        Assert.Equal((5, 5, "Ф5"), scrolled)
         ' Page Down moves the highlighted row a page on; the current mark follows it and the table stays
         Dim key = Sub(m As String) GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.FlexGrid, {New KeyEventArgs(Keys.PageDown)})
         Dim paged = Ui.Run(Function()
