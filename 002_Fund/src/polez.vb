@@ -70,13 +70,13 @@ Partial Friend Class polez
 		Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
 		Me.SuspendLayout()
 		Me.ToolStripButton1.Name = "ToolStripButton1"
-		Me.ToolStripButton1.Text = "ToolStripButton1"
+		Me.ToolStripButton1.Text = "Полезная нагрузка qп1"
 		Me.ToolStripButton2.Name = "ToolStripButton2"
-		Me.ToolStripButton2.Text = "ToolStripButton2"
+		Me.ToolStripButton2.Text = "Полезная нагрузка qп2"
 		Me.ToolStripButton3.Name = "ToolStripButton3"
-		Me.ToolStripButton3.Text = "ToolStripButton3"
+		Me.ToolStripButton3.Text = "Полезная нагрузка qп3"
 		Me.ToolStripButton4.Name = "ToolStripButton4"
-		Me.ToolStripButton4.Text = "ToolStripButton4"
+		Me.ToolStripButton4.Text = "Полезная нагрузка qп4"
 		Me.chb1.Location = New System.Drawing.Point(8, 33)
 		Me.chb1.Name = "chb1"
 		Me.chb1.Size = New System.Drawing.Size(190, 24)
