@@ -55,74 +55,88 @@ Partial Friend Class fact_m
 		CType(Me.Check1, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.SuspendLayout()
 		Me.m_podg.Name = "m_podg"
+		Me.m_podg.Visible = False
 		Me.m_podg.Text = "m_podg"
 		Me.m_podl.Name = "m_podl"
+		Me.m_podl.Visible = False
 		Me.m_podl.Text = "m_podl"
 		Me.m_pdb.Name = "m_pdb"
+		Me.m_pdb.Visible = False
 		Me.m_pdb.Text = "m_pdb"
 		Me.m_unik.Name = "m_unik"
+		Me.m_unik.Visible = False
 		Me.m_unik.Text = "m_unik"
 		Me._Check1_0.Location = New System.Drawing.Point(8, 33)
 		Me._Check1_0.Name = "_Check1_0"
+		Me._Check1_0.Visible = False
 		Me._Check1_0.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_0.Text = "_Check1_0"
 		Me.Check1.SetIndex(Me._Check1_0, CType(0, Short))
 		Me._Check1_1.Location = New System.Drawing.Point(208, 33)
 		Me._Check1_1.Name = "_Check1_1"
+		Me._Check1_1.Visible = False
 		Me._Check1_1.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_1.Text = "_Check1_1"
 		Me.Check1.SetIndex(Me._Check1_1, CType(1, Short))
 		Me._Check1_2.Location = New System.Drawing.Point(408, 33)
 		Me._Check1_2.Name = "_Check1_2"
+		Me._Check1_2.Visible = False
 		Me._Check1_2.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_2.Text = "_Check1_2"
 		Me.Check1.SetIndex(Me._Check1_2, CType(2, Short))
 		Me._Check1_3.Location = New System.Drawing.Point(608, 33)
 		Me._Check1_3.Name = "_Check1_3"
+		Me._Check1_3.Visible = False
 		Me._Check1_3.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_3.Text = "_Check1_3"
 		Me.Check1.SetIndex(Me._Check1_3, CType(3, Short))
 		Me._Check1_4.Location = New System.Drawing.Point(8, 61)
 		Me._Check1_4.Name = "_Check1_4"
+		Me._Check1_4.Visible = False
 		Me._Check1_4.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_4.Text = "_Check1_4"
 		Me.Check1.SetIndex(Me._Check1_4, CType(4, Short))
 		Me._Check1_5.Location = New System.Drawing.Point(208, 61)
 		Me._Check1_5.Name = "_Check1_5"
+		Me._Check1_5.Visible = False
 		Me._Check1_5.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_5.Text = "_Check1_5"
 		Me.Check1.SetIndex(Me._Check1_5, CType(5, Short))
 		Me._Check1_6.Location = New System.Drawing.Point(408, 61)
 		Me._Check1_6.Name = "_Check1_6"
+		Me._Check1_6.Visible = False
 		Me._Check1_6.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_6.Text = "_Check1_6"
 		Me.Check1.SetIndex(Me._Check1_6, CType(6, Short))
 		Me._Check1_7.Location = New System.Drawing.Point(608, 61)
 		Me._Check1_7.Name = "_Check1_7"
+		Me._Check1_7.Visible = False
 		Me._Check1_7.Size = New System.Drawing.Size(190, 24)
 		Me._Check1_7.Text = "_Check1_7"
 		Me.Check1.SetIndex(Me._Check1_7, CType(7, Short))
-		Me.Check2.Location = New System.Drawing.Point(8, 89)
+		Me.Check2.Location = New System.Drawing.Point(8, 8)
 		Me.Check2.Name = "Check2"
 		Me.Check2.Size = New System.Drawing.Size(390, 24)
 		Me.Check2.Text = "Фактические марки в таблице марок и в экспорте в Revit"
-		Me.Label1.Location = New System.Drawing.Point(408, 92)
+		Me.Label1.Location = New System.Drawing.Point(408, 11)
 		Me.Label1.Name = "Label1"
 		Me.Label1.Size = New System.Drawing.Size(190, 20)
 		Me.Label1.Text = "Буквенный индекс марки"
-		Me.Text2.Location = New System.Drawing.Point(608, 89)
+		Me.Text2.Location = New System.Drawing.Point(608, 8)
 		Me.Text2.Name = "Text2"
 		Me.Text2.Size = New System.Drawing.Size(190, 24)
 		Me.Text1.Location = New System.Drawing.Point(8, 117)
 		Me.Text1.Name = "Text1"
+		Me.Text1.Visible = False
 		Me.Text1.Size = New System.Drawing.Size(190, 24)
 		Me.Text3.Location = New System.Drawing.Point(208, 117)
 		Me.Text3.Name = "Text3"
+		Me.Text3.Visible = False
 		Me.Text3.Size = New System.Drawing.Size(190, 24)
-		Me.P1.Location = New System.Drawing.Point(8, 145)
+		Me.P1.Location = New System.Drawing.Point(8, 40)
 		Me.P1.Name = "P1"
 		Me.P1.Size = New System.Drawing.Size(190, 200)
-		Me.Grid1.Location = New System.Drawing.Point(208, 145)
+		Me.Grid1.Location = New System.Drawing.Point(208, 40)
 		Me.Grid1.Name = "Grid1"
 		Me.Grid1.Size = New System.Drawing.Size(590, 200)
 		Me.Grid1.ReadOnly = True
@@ -136,8 +150,9 @@ Partial Friend Class fact_m
 		Me.Grid1.Columns(3).HeaderText = "Подбетонка, м3"
 		Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.m_podg, Me.m_podl, Me.m_pdb, Me.m_unik})
 		Me.MainMenu1.Name = "MainMenu1"
+		Me.MainMenu1.Visible = False
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-		Me.ClientSize = New System.Drawing.Size(816, 353)
+		Me.ClientSize = New System.Drawing.Size(816, 248)
 		Me.Controls.Add(Me._Check1_0)
 		Me.Controls.Add(Me._Check1_1)
 		Me.Controls.Add(Me._Check1_2)
