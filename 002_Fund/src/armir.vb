@@ -25,6 +25,7 @@ Partial Friend Class armir
 		Me.TextBox6.Size = New System.Drawing.Size(190, 24)
 		Me.Button4.Location = New System.Drawing.Point(408, 8)
 		Me.Button4.Name = "Button4"
+		Me.Button4.Visible = False
 		Me.Button4.Size = New System.Drawing.Size(190, 24)
 		Me.Button4.Text = "Button4"
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font

@@ -23,6 +23,7 @@ Partial Friend Class sh_kot
 		Me.SuspendLayout()
 		Me.dg1.Location = New System.Drawing.Point(8, 8)
 		Me.dg1.Name = "dg1"
+		Me.dg1.Visible = False
 		Me.dg1.Size = New System.Drawing.Size(796, 150)
 		Me.dg1.Columns.Add("Column1", "1")
 		Me.dg1.Columns.Add("Column2", "2")
@@ -34,17 +35,21 @@ Partial Friend Class sh_kot
 		Me.dg1.Columns.Add("Column8", "8")
 		Me.TextBox2.Location = New System.Drawing.Point(8, 164)
 		Me.TextBox2.Name = "TextBox2"
+		Me.TextBox2.Visible = False
 		Me.TextBox2.Size = New System.Drawing.Size(190, 24)
 		Me.RadioButton1.Location = New System.Drawing.Point(208, 164)
 		Me.RadioButton1.Name = "RadioButton1"
+		Me.RadioButton1.Visible = False
 		Me.RadioButton1.Size = New System.Drawing.Size(190, 24)
 		Me.RadioButton1.Text = "RadioButton1"
 		Me.RadioButton2.Location = New System.Drawing.Point(408, 164)
 		Me.RadioButton2.Name = "RadioButton2"
+		Me.RadioButton2.Visible = False
 		Me.RadioButton2.Size = New System.Drawing.Size(190, 24)
 		Me.RadioButton2.Text = "RadioButton2"
 		Me.Button3.Location = New System.Drawing.Point(608, 164)
 		Me.Button3.Name = "Button3"
+		Me.Button3.Visible = False
 		Me.Button3.Size = New System.Drawing.Size(190, 24)
 		Me.Button3.Text = "Button3"
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
