@@ -253,6 +253,9 @@ Friend Class vzv
 			' The 0.005 m margin lets a layer whose bottom sits at the level count as above water.
 			If h + 0.005 > Val(Label5.Text) Or Val(Label5.Text) <= 0 Or My.Forms.Fund.Check4.CheckState = CheckState.Unchecked Or My.Forms.Fund.Frame6.Visible = False Then
 
+				' A layer that was below water holds its submerged weight in column 4, so its YI is asked for again.
+				LayerGrid1.Col = 5
+				If LayerGrid1.Text = "Есть" Then LayerGrid1.Col = 4 : LayerGrid1.Text = ""
 				For i = 1 To 5
 					LayerGrid1.Col = i
 					LayerGrid1.Row = j

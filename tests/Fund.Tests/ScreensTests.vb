@@ -32,6 +32,40 @@ Public Class ScreensTests
     End Sub
 
     <Fact>
+    Public Sub Backfill_GroundwaterSwitchSplitsTheLayersAtTheWater()
+        Dim main = Ui.StartAnew()
+        Ui.EnterMark(main, "Ф1", "60")
+        Dim z = Ui.Run(Function() Global.Fund.My.MyProject.Forms.vzv)
+        Dim move = Sub(c As Control) GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
+        ' "Засыпка" for a base 1.8 m deep with the water 0.5 m above it: Y' of the two layers
+        Dim weight = Function(yi2 As String) Ui.Run(Function()
+                                                        main.Button1.PerformClick()
+                                                        Ui.SetRow(z.LayerGrid1, 2, {"2", "0.5", "2.7", "0.7", yi2}.Where(Function(t) t IsNot Nothing).ToArray())
+                                                        Ui.Activated(z)
+                                                        Dim w = z.Label4.Text
+                                                        z.Close()
+                                                        Return w
+                                                    End Function)
+        Ui.Run(Sub()
+                   main.rfrefe.PerformClick()
+                   Global.Fund.My.MyProject.Forms.skvaj.Text9.Text = "0.5"
+                   ' the help of a button leaves the information frame to the soil layers, with the groundwater switch
+                   move(main.PanelButton6) : move(main.Frame1)
+                   Ui.Click(main.Check4)
+                   z.LayerGrid1.Rows = 4
+                   Ui.SetRow(z.LayerGrid1, 1, "1", "1.3", "2.7", "0.7", "1.8")
+               End Sub)
+        Assert.True(Ui.Run(Function() main.Check4.Visible AndAlso main.Check4.Checked))
+        Assert.Equal("  Y' = 1.578", weight(Nothing))
+        Assert.Equal("Есть", Ui.Run(Function() Ui.Cell(z.LayerGrid1, 2, 5)))
+        Ui.Run(Sub() Ui.Click(main.Check4))
+        ' dry again: the lower layer's submerged weight is not taken for its YI, which is asked for
+        Assert.Equal(" Задайте все исходные данные !", weight(Nothing))
+        Assert.Equal("  Y' = 1.828", weight("1.9"))
+        Ui.Run(Sub() z.LayerGrid1.Rows = 2)
+    End Sub
+
+    <Fact>
     Public Sub ConcreteMenu_ClassReachesTheMarksPedestalReport()
         Dim main = Ui.StartAnew()
         Dim menu = Ui.Run(Function() {main.RbLabelItem.Text, main.RbtLabelItem.Text, main.DcsdMenuItem.Text, main.DcreMenuItem.Text, main.ModulusMenuItems(1).Text})
