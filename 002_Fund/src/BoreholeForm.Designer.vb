@@ -109,7 +109,7 @@ Partial Friend Class skvaj
 		Me.Frame1.Text = "Копировать набор в буфер"
 		Me.Frame10.Location = New System.Drawing.Point(744, 608)
 		Me.Frame10.Name = "Frame10"
-		Me.Frame10.Size = New System.Drawing.Size(388, 330)
+		Me.Frame10.Size = New System.Drawing.Size(388, 336)
 		Me.Frame10.Text = "Категории разработки грунтов"
 		Me.Frame10.Visible = False
 		Me.Frame13.Location = New System.Drawing.Point(204, 228)
@@ -194,7 +194,7 @@ Partial Friend Class skvaj
 		Me.Label2.Name = "Label2"
 		Me.Label2.Size = New System.Drawing.Size(330, 16)
 		Me.Label2.Text = "УГВ относительно подошвы hw, м (выше +, ниже −):"
-		Me.Label20.Location = New System.Drawing.Point(6, 302)
+		Me.Label20.Location = New System.Drawing.Point(6, 314)
 		Me.Label20.Name = "Label20"
 		Me.Label20.Size = New System.Drawing.Size(150, 16)
 		Me.Label20.Text = "Закрыть"
@@ -403,7 +403,7 @@ Partial Friend Class skvaj
 		Me.BackupGrid.FormatString = "№|Наименование грунта|Rгр|E/Ee, т/м2|YII, т/м3|фII, град|cII, т/м2|v|Просадочный|Тип|YI, т/м3|фI, град|cI, т/м2|Цвет|Rc,n|Выветрелость|Esw|psw|Усадка|IL"
 		Me.BaseGrid.Location = New System.Drawing.Point(6, 18)
 		Me.BaseGrid.Name = "BaseGrid"
-		Me.BaseGrid.Size = New System.Drawing.Size(376, 276)
+		Me.BaseGrid.Size = New System.Drawing.Size(376, 292)
 		CType(Me.BaseGrid, System.ComponentModel.ISupportInitialize).EndInit()
 		Me.BaseGrid.Rows = 17
 		Me.BaseGrid.Cols = 5
