@@ -47,6 +47,7 @@ Public Class ScreensTests
                                                         Return w
                                                     End Function)
         Ui.Run(Sub()
+                   main.FlexGrid.Row = 1 : Ui.Click(main.FlexGrid)
                    main.rfrefe.PerformClick()
                    Global.Fund.My.MyProject.Forms.skvaj.Text9.Text = "0.5"
                    ' the help of a button leaves the information frame to the soil layers, with the groundwater switch
