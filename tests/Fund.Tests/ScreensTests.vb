@@ -37,15 +37,21 @@ Public Class ScreensTests
         Ui.EnterMark(main, "Ф1", "60")
         Dim z = Ui.Run(Function() Global.Fund.My.MyProject.Forms.vzv)
         Dim move = Sub(c As Control) GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
-        ' "Засыпка" for a base 1.8 m deep with the water 0.5 m above it: Y' of the two layers
-        Dim weight = Function(yi2 As String) Ui.Run(Function()
-                                                        main.Button1.PerformClick()
-                                                        Ui.SetRow(z.LayerGrid1, 2, {"2", "0.5", "2.7", "0.7", yi2}.Where(Function(t) t IsNot Nothing).ToArray())
-                                                        Ui.Activated(z)
-                                                        Dim w = z.Label4.Text
-                                                        z.Close()
-                                                        Return w
-                                                    End Function)
+        ' "Засыпка" for a base 1.8 m deep with the water 0.5 m above it: Y' of the two layers once a cell of the
+        ' lower one is typed in (a double click and the input box)
+        Dim weight = Function(c As Integer, value As String)
+                         Ui.Run(Sub() main.Button1.PerformClick())
+                         Ui.Typing(New Dictionary(Of String, String) From {{"Грунтовые слои", value}},
+                                   Sub()
+                                       z.LayerGrid1.Row = 2 : z.LayerGrid1.Col = c
+                                       GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(z.LayerGrid1, {EventArgs.Empty})
+                                   End Sub)
+                         Return Ui.Run(Function()
+                                           Dim w = z.Label4.Text
+                                           z.Close()
+                                           Return w
+                                       End Function)
+                     End Function
         Ui.Run(Sub()
                    main.FlexGrid.Row = 1 : Ui.Click(main.FlexGrid)
                    main.rfrefe.PerformClick()
@@ -55,14 +61,15 @@ Public Class ScreensTests
                    Ui.Click(main.Check4)
                    z.LayerGrid1.Rows = 4
                    Ui.SetRow(z.LayerGrid1, 1, "1", "1.3", "2.7", "0.7", "1.8")
+                   Ui.SetRow(z.LayerGrid1, 2, "2", "0.5", "2.7", "0.7")
                End Sub)
         Assert.True(Ui.Run(Function() main.Check4.Visible AndAlso main.Check4.Checked))
-        Assert.Equal("  Y' = 1.578", weight(Nothing))
+        Assert.Equal("  Y' = 1.578", weight(1, "0.5"))
         Assert.Equal("Есть", Ui.Run(Function() Ui.Cell(z.LayerGrid1, 2, 5)))
         Ui.Run(Sub() Ui.Click(main.Check4))
         ' dry again: the lower layer's submerged weight is not taken for its YI, which is asked for
-        Assert.Equal(" Задайте все исходные данные !", weight(Nothing))
-        Assert.Equal("  Y' = 1.828", weight("1.9"))
+        Assert.Equal(" Задайте все исходные данные !", weight(1, "0.5"))
+        Assert.Equal("  Y' = 1.828", weight(4, "1.9"))
         Ui.Run(Sub() z.LayerGrid1.Rows = 2)
     End Sub
 
