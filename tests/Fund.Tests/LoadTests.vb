@@ -76,7 +76,7 @@ Public Class LoadTests
             Typing(New Dictionary(Of String, String) From {{"Нагрузка на уступ", CStr(typed(1))}},
                    Sub()
                        polez.MS1.Row = 1 : polez.MS1.Col = CInt(typed(0))
-                       GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(polez.MS1, {EventArgs.Empty})
+                       Ui.Raise(polez.MS1, "OnDoubleClick", EventArgs.Empty)
                    End Sub)
         Next
         Ui.Run(Sub()

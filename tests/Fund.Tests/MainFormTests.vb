@@ -162,7 +162,7 @@ Public Class MainFormTests
         Assert.Equal({0}, boxes())
         Ui.Run(Sub()
                    main.FlexGrid.Row = 1
-                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.FlexGrid, {EventArgs.Empty})
+                   Ui.Click(main.FlexGrid)
                End Sub)
         Assert.Equal("Ф1", Ui.Run(Function() main.Text1(0).Text))
         Assert.Equal({2}, boxes())

@@ -60,7 +60,7 @@ Public Class PlanTests
         Typing(New Dictionary(Of String, String) From {{"Отметки", "151,75"}}, Sub()
                                            w.ElevationGrid.Rows = 2
                                            w.ElevationGrid.Row = 1 : w.ElevationGrid.Col = 4
-                                           GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w.ElevationGrid, {EventArgs.Empty})
+                                           Ui.Raise(w.ElevationGrid, "OnDoubleClick", EventArgs.Empty)
                                        End Sub)
         Assert.Equal("151.750", Ui.Run(Function() Cell(w.ElevationGrid, 1, 4)))
         Ui.Run(Sub() w.ElevationGrid.Rows = 1)
@@ -111,7 +111,7 @@ Public Class PlanTests
                End Sub)
         Ui.Pump(300)
         Dim f2 = Soles()(1)
-        Ui.Run(Sub() GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(plan.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, CInt(f2.X + f2.Width / 2), CInt(f2.Y + f2.Height / 2), 0)}))
+        Ui.Run(Sub() Ui.Raise(plan.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(f2.X + f2.Width / 2), CInt(f2.Y + f2.Height / 2), 0)))
         ' The centre of Ф2, (6000,0), from base point 1 at (0,0).
         Ui.Run(Sub()
                    Assert.Equal({"Г2", "1"}, {Cell(w.WellGrid, 2, 0), Cell(w.WellGrid, 2, 1)})

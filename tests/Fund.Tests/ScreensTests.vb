@@ -10,7 +10,7 @@ Public Class ScreensTests
         Dim type = Sub(r As Integer, c As Integer, value As String) Ui.Typing(New Dictionary(Of String, String) From {{"Нейтральная ось", value}},
                       Sub()
                           main.BoreholeGrid.Row = r : main.BoreholeGrid.Col = c
-                          GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.BoreholeGrid, {New KeyPressEventArgs(ChrW(13))})
+                          Ui.Raise(main.BoreholeGrid, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                       End Sub)
         For i = 0 To 8
             If i Mod 3 = 0 Then Ui.Run(Sub() main.Command7.PerformClick())
@@ -36,7 +36,7 @@ Public Class ScreensTests
         Dim main = Ui.StartAnew()
         Ui.EnterMark(main, "Ф1", "60")
         Dim z = Ui.Run(Function() Global.Fund.My.MyProject.Forms.vzv)
-        Dim move = Sub(c As Control) GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
+        Dim move = Sub(c As Control) Ui.Raise(c, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0))
         ' "Засыпка" for a base 1.8 m deep with the water 0.5 m above it: Y' of the two layers once a cell of the
         ' lower one is typed in (a double click and the input box)
         Dim weight = Function(c As Integer, value As String)
@@ -44,7 +44,7 @@ Public Class ScreensTests
                          Ui.Typing(New Dictionary(Of String, String) From {{"Грунтовые слои", value}},
                                    Sub()
                                        z.LayerGrid1.Row = 2 : z.LayerGrid1.Col = c
-                                       GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(z.LayerGrid1, {EventArgs.Empty})
+                                       Ui.Raise(z.LayerGrid1, "OnDoubleClick", EventArgs.Empty)
                                    End Sub)
                          Return Ui.Run(Function()
                                            Dim w = z.Label4.Text
@@ -143,7 +143,7 @@ Public Class ScreensTests
                            main.Command15.PerformClick()
                            Return Global.Fund.My.MyProject.Forms.skvaj
                        End Function)
-        Dim import = Sub(txt As String) Ui.WithFile("Открытие файла", txt, Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s.Label17, {EventArgs.Empty}))
+        Dim import = Sub(txt As String) Ui.WithFile("Открытие файла", txt, Sub() Ui.Click(s.Label17))
         import(geo("geo2.txt", {"Глина", "Суглинок"}, "2,1,1000,2,1000"))
         import(geo("geo4.txt", {"Песок", "Супесь", "Гравий", "Торф"}, "4,1,1000,2,1000,3,1000,4,1000"))
         Dim got = Ui.Run(Function()
@@ -176,12 +176,12 @@ Public Class ScreensTests
                                         End Function))
         ' the scroll bar beside the table scrolls it the same way
         Dim scrolled = Ui.Run(Function()
-                                  GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.MarkScrollBar, {New ScrollEventArgs(ScrollEventType.ThumbTrack, 5)})
+                                  Ui.Raise(main.MarkScrollBar, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbTrack, 5))
                                   Return (main.FlexGrid.TopRow, main.FlexGrid.Row, main.Text1(0).Text)
                               End Function)
         Assert.Equal((5, 5, "Ф5"), scrolled)
         ' Page Down moves the highlighted row a page on; the current mark follows it and the table stays
-        Dim key = Sub(m As String) GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.FlexGrid, {New KeyEventArgs(Keys.PageDown)})
+        Dim key = Sub(m As String) Ui.Raise(main.FlexGrid, m, New KeyEventArgs(Keys.PageDown))
         Dim paged = Ui.Run(Function()
                                main.Command2(1).PerformClick()
                                key("OnKeyDown") : key("OnKeyUp")

@@ -131,14 +131,19 @@ Friend Module Ui
         Answering(Function(w) w.Text = title, Sub(w) w.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file, stepAction)
     End Sub
 
+    ''' <summary>An event of a control as the mouse, the keyboard or the window system gives it: its On... method run with e.</summary>
+    Public Sub Raise(c As Control, onEvent As String, e As EventArgs)
+        c.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
     ''' <summary>A click of a label, picture or grid cell, as the mouse gives it.</summary>
     Public Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Raise(c, "OnClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>A window made active, as a click on it does (without a window manager none is made active by itself).</summary>
     Public Sub Activated(w As Form)
-        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, {EventArgs.Empty})
+        Raise(w, "OnActivated", EventArgs.Empty)
     End Sub
 
     Public Function Cell(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, c As Integer) As String
