@@ -90,6 +90,31 @@ Partial Friend Class skvaj
 		Text4.Text = "0"
 	End Sub
 
+	' Количество глубин по просадке: Enter или уход из поля дает таблице просадки столько
+	' пронумерованных строк, оставшиеся строки сохраняют свои значения
+	Private Sub Text3_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text3.Leave
+		Dim i, n As Short
+		n = Val(Text3.Text)
+		If n < 0 Or n = BoreholeSummaryGrid.Rows - 1 Then Exit Sub
+		BoreholeSummaryGrid.Rows = n + 1
+		BoreholeSummaryGrid.Col = 0
+		For i = 1 To n
+			BoreholeSummaryGrid.Row = i
+			BoreholeSummaryGrid.Text = Str(i)
+		Next i
+		b_contr_skvaj = True
+		ms2_ms7()
+		checking()
+		pris()
+		ms_color()
+		Text4.Text = "0"
+		ris()
+	End Sub
+
+	Private Sub Text3_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text3.KeyPress
+		If eventArgs.KeyChar = Chr(13) Then Text3_Leave(Text3, New System.EventArgs())
+	End Sub
+
 	' BackupGrid (MS6) и BoreholeDetailGrid (MS7) стоят на месте MS1 и MS2 и правятся через них
 	Private Sub MS6_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BackupGrid.ClickEvent
 		DetailGrid1.Row = BackupGrid.Row

@@ -94,6 +94,7 @@ Partial Friend Class PlanForm
 		Me.ToolStripButton5.Text = "Дополнительные объекты"
 		Me.ToolStripButton6.Name = "ToolStripButton6"
 		Me.ToolStripButton6.Text = "Котлован"
+		Me.ToolStripButton6.Visible = False
 		Me.ToolStripButton7.Name = "ToolStripButton7"
 		Me.ToolStripButton7.Text = "Искусственные скважины"
 		Me.ToolStripButton45.Name = "ToolStripButton45"
@@ -274,11 +275,6 @@ Partial Friend Class PlanForm
 	Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
 		Me.Enabled = False
 		sh_obj.Show()
-	End Sub
-
-	Private Sub ToolStripButton6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
-		Me.Enabled = False
-		sh_kot.Show()
 	End Sub
 
 	Private Sub ToolStripButton7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click

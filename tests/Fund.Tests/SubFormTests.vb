@@ -180,6 +180,46 @@ Public Class SubFormTests
     End Sub
 
     <Fact>
+    Public Sub CollapseDepths_CountTypedIntoItsBoxGivesTheRowsThatTheCheckReads()
+        Dim s = OpenBoreholes()
+        Ui.Run(Sub()
+                   kk = 0
+                   OneBorehole(s)
+                   ' one collapsible 3 m layer, the water below the borehole
+                   SetRow(s.BoreholeGrid, 1, "С1", "152.35", "139", "138")
+                   s.DetailGrid1.Row = 1 : s.DetailGrid1.Col = 8 : s.DetailGrid1.Text = "Да"
+                   lskv(1, 32) = 3000
+               End Sub)
+        ' "Количество глубин" of the opened borehole, typed with Enter
+        Dim count = Sub(n As String) Ui.Run(Sub()
+                                                 s.BoreholeGrid.Row = 1 : Click(s.Label14)
+                                                 s.Text3.Text = n
+                                                 Ui.Raise(s.Text3, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                                             End Sub)
+        Dim type = Sub(r As Integer, c As Integer, value As String) Ui.Typing(New Dictionary(Of String, String) From {{"Просадка", value}},
+                      Sub()
+                          s.BoreholeSummaryGrid.Row = r : s.BoreholeSummaryGrid.Col = c
+                          Ui.Raise(s.BoreholeSummaryGrid, "OnDoubleClick", EventArgs.Empty)
+                      End Sub)
+        Dim check = Function() Ui.Run(Function()
+                                          s.Command2.PerformClick()
+                                          Return s.Label3.Text
+                                      End Function)
+        count("2")
+        Assert.Equal(3, Ui.Run(Function() s.BoreholeSummaryGrid.Rows))
+        For r = 1 To 2
+            type(r, 1, {"1.5", "2.995"}(r - 1))
+            For c = 2 To 5 : type(r, c, CStr(c)) : Next
+        Next
+        Assert.Equal("Ошибок не обнаружено.", check())
+        Assert.Equal({2.0F, 1.5F, 2.995F}, {nskv(1, 1), nskv(1, 2), nskv(1, 3)})
+        ' the row at the bottom of the layer is dropped, the one that stays keeps its depth
+        count("1")
+        Assert.Equal("Скважина С1. Не заданы данные по просадке в конце просадочного слоя.", check())
+        Assert.Equal({1.0F, 1.5F}, {nskv(1, 1), nskv(1, 2)})
+    End Sub
+
+    <Fact>
     Public Sub MarkOnABorehole_IsSizedWithTheROfTheSoilUnderItsBase()
         Ui.StartAnew()
         Dim s = OpenBoreholes()
