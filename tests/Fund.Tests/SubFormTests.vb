@@ -189,6 +189,8 @@ Public Class SubFormTests
                    SetRow(s.BoreholeGrid, 1, "С1", "152.35", "139", "138")
                    s.DetailGrid1.Row = 1 : s.DetailGrid1.Col = 8 : s.DetailGrid1.Text = "Да"
                    lskv(1, 32) = 3000
+                   ' a borehole without collapse data keeps the type shown for the one before
+                   s.Option1.Checked = True
                End Sub)
         ' "Количество глубин" of the opened borehole, typed with Enter
         Dim count = Sub(n As String) Ui.Run(Sub()
