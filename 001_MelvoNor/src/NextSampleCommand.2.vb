@@ -259,6 +259,7 @@ loop1:
 
                 ' "#Земля;code" is the default entry for each code. It is replaced by "#<chosen
                 ' material>;code", and rows that still read "Земля" are left alone.
+                If dllForm1.dgv1(0, i - 1).Value Is Nothing OrElse dllForm1.dgv1(1, (i - 1)).Value Is Nothing Then Continue For
                 istr1 = "" & "#" & "Земля" & ";" & dllForm1.dgv1(0, i - 1).Value.ToString
                 istr2 = "" & "#" & dllForm1.dgv1(1, (i - 1)).Value.ToString & ";" & dllForm1.dgv1(0, (i - 1)).Value.ToString
                 If istr1 <> istr2 Then
@@ -274,7 +275,7 @@ loop1:
                 For i = 1 To dllForm1.dgv1.RowCount
                     ' проверка существования Материала
                     For i_count = 0 To level_count - 1
-                        If elements2(i_count).Name = dllForm1.dgv1(1, (i - 1)).Value.ToString Then
+                        If elements2(i_count).Name = Convert.ToString(dllForm1.dgv1(1, (i - 1)).Value) Then
                             GoTo loopt
                         End If
                     Next
@@ -315,6 +316,7 @@ loopp:
                 For i = 0 To dllForm1.dgv1.RowCount - 1
 
                     ' проверка существования типоразмера в семействе *&_Zenmetro
+                    If dllForm1.dgv1(0, i).Value Is Nothing Then GoTo loopt2
                     For i_count = 0 To NeedFamily.Count - 1
                         If NeedFamily(i_count).Name = dllForm1.dgv1(0, i).Value.ToString & "_ZENMETRO" Then
                             GoTo loopt2
@@ -405,6 +407,10 @@ komp1:
             If level_count > 1 Then
                 ' Only used when there are several levels; it relies on the combo order matching
                 ' levelElements.
+                If dllForm.cmb1.SelectedIndex < 0 Then
+                    MsgBox("Не выбран уровень !", MsgBoxStyle.Exclamation, "Уровни")
+                    GoTo no_level
+                End If
                 level1 = TryCast(levelElements(dllForm.cmb1.SelectedIndex), Level)
                 If level1 Is Nothing Then
                     MsgBox("Ошибка преобразования к типу уровня !", MsgBoxStyle.Exclamation, "Уровни")
@@ -419,6 +425,7 @@ komp1:
             elements_1_1 = collector_1_1.OfClass(GetType(RebarBarType)).ToElements
             ' File number 1 stays open through MakeWork and is closed near the end. The first four
             ' fields read are the four grade names used in type names.
+            Try
             FileOpen(1, sF, OpenMode.Input)      ' чтение из текстового файла
 
             Input(1, six)
@@ -999,7 +1006,8 @@ loop_t:
                 End If
                 doc.Regenerate()
                 t61.Commit()
-                rShape1 = doc.GetElement(objId)
+                rShape1 = Nothing
+                If fm1 IsNot Nothing AndAlso objId IsNot Nothing Then rShape1 = doc.GetElement(objId)
 
                 If rShape1 Is Nothing And dllForm.CheckBox2.Checked = True Then
                     MsgBox("Не загружено семейство спирали",,)
@@ -1021,6 +1029,9 @@ loopf:
                 ' steps.
                 System.Windows.Forms.Application.DoEvents()
             Next
+            Catch ex As Exception
+                TaskDialog.Show("Ошибка!", ex.Message)
+            End Try
 no_level:
         End If
 
