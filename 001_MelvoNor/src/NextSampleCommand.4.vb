@@ -15,10 +15,8 @@ Partial Public Class NextSampleCommand
         Dim mass As Single
 
         Dim docs As FilteredElementCollector = New FilteredElementCollector(Me.doc)
-        Dim bar_architip_s As New List(Of Element)
 
         level_count = docs.OfClass(GetType(RebarBarType)).Count
-        bar_architip_s = docs.OfClass(GetType(RebarBarType)).ToElements
         ' Everything is written in one transaction. If an exception is thrown before Commit,
         ' disposing the transaction rolls back all writes.
         Using trans As New Transaction(Me.doc)
@@ -28,28 +26,8 @@ Partial Public Class NextSampleCommand
                 ' Only these 18 diameters are processed. The loop still steps through every
                 ' integer from 3 to 40.
                 If barDiam = 3 Or barDiam = 4 Or barDiam = 5 Or barDiam = 6 Or barDiam = 7 Or barDiam = 8 Or barDiam = 10 Or barDiam = 12 Or barDiam = 14 Or barDiam = 16 Or barDiam = 18 Or barDiam = 20 Or barDiam = 22 Or barDiam = 25 Or barDiam = 28 Or barDiam = 32 Or barDiam = 36 Or barDiam = 40 Then
-                    If (level_count >= 1) Then
-                        Me.i_count = 0
-                        While (Me.i_count <= level_count - 1)
-                            ' Str puts a leading space before a positive number, so the name
-                            ' compared here is, for example, " 12-" followed by the class string.
-                            If Str(barDiam) & "-" & six = bar_architip_s(Me.i_count).Name Then
-                                ' If any of the four class names already exists for this diameter,
-                                ' the jump lands before the increment, and the whole diameter, all
-                                ' four classes included, is skipped.
-                                GoTo 10
-                            ElseIf Str(barDiam) & "-" & six_ = bar_architip_s(Me.i_count).Name Then
-                                GoTo 10
-                            ElseIf Str(barDiam) & "-" & sixs = bar_architip_s(Me.i_count).Name Then
-                                GoTo 10
-                            ElseIf Str(barDiam) & "-" & sixs_ = bar_architip_s(Me.i_count).Name Then
-                                GoTo 10
-                            End If
-                            Me.i_count = Me.i_count + 1
-                        End While
-                    End If
-                    ' All four passes write to the same bar type. When several class strings
-                    ' match, the values from the last matching pass stay.
+                    ' Each pass writes to the bar type named Str(barDiam) & "-" & barClass, when a bar
+                    ' of that type exists.
                     For j4 As Integer = 1 To 4 Step 1
                         If (j4 = 1) Then barClass = six
                         If (j4 = 2) Then barClass = six_
@@ -57,7 +35,7 @@ Partial Public Class NextSampleCommand
                         If (j4 = 4) Then barClass = sixs_
 
                         Dim barTypeCollector As IEnumerable(Of Rebar) = New FilteredElementCollector(Me.doc).OfClass(GetType(Rebar)).Cast(Of Rebar)()
-                        Dim barsToUpgrade As List(Of Rebar) = barTypeCollector.Where(Function(x) x.GetTypeId() Is Nothing).ToList
+                        Dim barsToUpgrade As List(Of Rebar) = barTypeCollector.Where(Function(x) Me.doc.GetElement(x.GetTypeId()).Name = Str(barDiam) & "-" & barClass).ToList
                         If barsToUpgrade.Count > 0 Then
                             Dim barType As RebarBarType = barsToUpgrade(0).Document.GetElement(barsToUpgrade(0).GetTypeId())
                             If Not barType.LookupParameter("Арм.Наименование") Is Nothing Then
@@ -126,7 +104,6 @@ Partial Public Class NextSampleCommand
                     Next
 
                 End If
-10:
 
                 barDiam = barDiam + 1
             Loop While barDiam <= 40
