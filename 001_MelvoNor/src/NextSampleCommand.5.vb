@@ -22,7 +22,7 @@ Partial Public Class NextSampleCommand
 
             ' dxgipro and dygipro are used without the millimetre conversion, so they must already
             ' be in feet. Z is always 0, relative to level1.
-            column = document.Create.NewFamilyInstance(basePoint, symbol, level1, StructuralType.UnknownFraming)
+            column = document.Create.NewFamilyInstance(basePoint, symbol, level1, StructuralType.Footing)
 
         End If
 
@@ -139,13 +139,13 @@ Partial Public Class NextSampleCommand
                 ' A 200 mm hole 500 mm deep adds π * 0.656² / 4 * 1.640 ≈ 0.554 ft³.
                 vb_sv = vb_sv + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
                 ssip = ssip + 1
-                ip = Math.PI * (il / _foot_to_mm) ^ 2 / 4
+                ip = ip + Math.PI * (il / _foot_to_mm) ^ 2 / 4
             End If
 
         Loop
 
 Point1:
-        ' With a podg code and a shape other than "1", no dimensions are read and no layer is
+        ' With a podg code and a shape other than "1", the dimensions are read but no layer is
         ' built.
         If skod = "podg" And skod1 = "1" Then
             Input(1, ix) 'X
@@ -163,16 +163,23 @@ Point1:
                             ib / _foot_to_mm,
                             ih / _foot_to_mm
                             )
-            ' ip holds the area of the last round hole only, multiplied here by the count of round
-            ' holes, and rectangular holes are not subtracted. Volumes are in cubic feet: a 1000 x
+            ' ip holds the summed area of the round holes, and rectangular holes are not
+            ' subtracted. Volumes are in cubic feet: a 1000 x
             ' 1000 x 100 mm layer gives 3.281 * 3.281 * 0.328 ≈ 3.53 ft³, which is 0.1 m³.
-            vb_podg = il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm - ssip * ip * ih / _foot_to_mm
+            vb_podg = il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm - ip * ih / _foot_to_mm
             ' A layer thicker than 100 mm is booked to vb_podb instead of vb_podg, and vb_podg is
             ' reset to 0.
             If ih > 100 Then
                 vb_podb = vb_podg
                 vb_podg = 0
             End If
+        ElseIf skod = "podg" Then
+            Input(1, ix) 'X
+            Input(1, iy) 'Y
+            Input(1, iz) 'Z
+            Input(1, il) 'Length
+            Input(1, ib) 'Width
+            Input(1, ih) 'Height
         End If
         ' Reads the code pair after the layer so the checks below see the slab code.
         If skod = "podg" Then
@@ -444,7 +451,18 @@ Podk1:
                     vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
 
                 End If
-                If (stip = "kol" Or stip = "fund") Then
+                If skod1 = "100" Then
+                    CrExtrusion_arc(family,
+                                New XYZ(ix / _foot_to_mm,
+                                        iy / _foot_to_mm,
+                                        iz / _foot_to_mm
+                                        ),
+                                il / _foot_to_mm, 'Diametr
+                                ih / _foot_to_mm 'Height
+                                )
+                    vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
+                End If
+                If (stip = "kol" Or stip = "fund") And skod1 <> "100" Then
                     CrExtrusion(family,
                                 New XYZ(ix / _foot_to_mm,
                                         iy / _foot_to_mm,
@@ -454,8 +472,19 @@ Podk1:
                                 ib / _foot_to_mm,
                                 50 / _foot_to_mm)
 
+                    vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                 End If
-                vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
+                If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
+                    CrExtrusion_arc(family,
+                                New XYZ(ix / _foot_to_mm,
+                                        iy / _foot_to_mm,
+                                        (iz + ih) / _foot_to_mm
+                                        ),
+                                il / _foot_to_mm, 'Diametr
+                                50 / _foot_to_mm 'Height
+                                )
+                    vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
+                End If
 
                 Input(1, skod)
                 If skod = "end" Or
@@ -483,7 +512,18 @@ Podk1:
                                     ih / _foot_to_mm)
                         vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
                     End If
-                    If (stip = "kol" Or stip = "fund") Then
+                    If skod1 = "100" Then
+                        CrExtrusion_arc(family,
+                                    New XYZ(ix / _foot_to_mm,
+                                            iy / _foot_to_mm,
+                                            iz / _foot_to_mm
+                                            ),
+                                    il / _foot_to_mm, 'Diametr
+                                    ih / _foot_to_mm 'Height
+                                    )
+                        vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
+                    End If
+                    If (stip = "kol" Or stip = "fund") And skod1 <> "100" Then
                         CrExtrusion(family,
                                     New XYZ(ix / _foot_to_mm,
                                             iy / _foot_to_mm,
@@ -492,8 +532,19 @@ Podk1:
                                     il / _foot_to_mm,
                                     ib / _foot_to_mm,
                                     50 / _foot_to_mm)
+                        vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                     End If
-                    vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
+                    If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
+                        CrExtrusion_arc(family,
+                                    New XYZ(ix / _foot_to_mm,
+                                            iy / _foot_to_mm,
+                                            (iz + ih) / _foot_to_mm
+                                            ),
+                                    il / _foot_to_mm, 'Diametr
+                                    50 / _foot_to_mm 'Height
+                                    )
+                        vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
+                    End If
 
                     Input(1, skod)
                     If skod = "end" Or
@@ -520,7 +571,18 @@ Podk1:
                                         ih / _foot_to_mm)
                             vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
                         End If
-                        If (stip = "kol" Or stip = "fund") Then
+                        If skod1 = "100" Then
+                            CrExtrusion_arc(family,
+                                        New XYZ(ix / _foot_to_mm,
+                                                iy / _foot_to_mm,
+                                                iz / _foot_to_mm
+                                                ),
+                                        il / _foot_to_mm, 'Diametr
+                                        ih / _foot_to_mm 'Height
+                                        )
+                            vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
+                        End If
+                        If (stip = "kol" Or stip = "fund") And skod1 <> "100" Then
                             CrExtrusion(family,
                                         New XYZ(ix / _foot_to_mm,
                                                 iy / _foot_to_mm,
@@ -529,8 +591,19 @@ Podk1:
                                         il / _foot_to_mm,
                                         ib / _foot_to_mm,
                                         50 / _foot_to_mm)
+                            vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                         End If
-                        vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
+                        If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
+                            CrExtrusion_arc(family,
+                                        New XYZ(ix / _foot_to_mm,
+                                                iy / _foot_to_mm,
+                                                (iz + ih) / _foot_to_mm
+                                                ),
+                                        il / _foot_to_mm, 'Diametr
+                                        50 / _foot_to_mm 'Height
+                                        )
+                            vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
+                        End If
                     End If
                 End If
             End If
