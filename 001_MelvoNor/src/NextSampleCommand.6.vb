@@ -121,9 +121,10 @@ Partial Public Class NextSampleCommand
 
 
                     ' Each file point drives two adaptive placement points: the bottom one (ib)
-                    ' and the top one (it). For "G", the third file point goes to 6/7 and the
-                    ' fourth to 4/5, so the points must be listed in that order around the prism.
-                    If s_six = "G" Then
+                    ' and the top one (it). For a four-point element the third file point goes to
+                    ' 6/7 and the fourth to 4/5, so the points must be listed in that order around
+                    ' the prism.
+                    If info.Points.Count = 4 Then
                         If i = 0 Then
                             ib = 0
                             it = 1
@@ -141,7 +142,7 @@ Partial Public Class NextSampleCommand
                             it = 5
                         End If
                     End If
-                    If s_six = "T" Then
+                    If info.Points.Count <> 4 Then
                         If i = 0 Then
                             ib = 0
                             it = 1
@@ -229,6 +230,7 @@ Partial Public Class NextSampleCommand
 
             trans.Start("Назаначение материала")
             For i = 0 To dllForm1.dgv1.RowCount - 1
+                If dllForm1.dgv1.Item(0, i).Value Is Nothing OrElse dllForm1.dgv1.Item(1, i).Value Is Nothing Then Continue For
 
                 ' FamilyInstance.Name is the type name. Contains also matches any type whose name
                 ' includes this text.
@@ -275,6 +277,7 @@ Partial Public Class NextSampleCommand
                 trans.Start("join")
 
                 For i = 0 To dllForm1.dgv1.RowCount - 1
+                    If dllForm1.dgv1.Item(0, i).Value Is Nothing Then Continue For
                     Dim axlCollection As List(Of FamilyInstance) =
                   (New FilteredElementCollector(doc).OfClass(GetType(FamilyInstance)) _
                   .Cast(Of FamilyInstance).Where(Function(f) f.Name.Contains(dllForm1.dgv1.Item(0, i).Value.ToString & "_ZENMETRO"))).ToList()
