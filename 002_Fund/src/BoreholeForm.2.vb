@@ -150,6 +150,7 @@ err2:
 		bais = Fund.getfileOpen.FileName
 		If bais = "" Then Exit Sub
 		
+		On Error GoTo err1
 		FileOpen(1, bais, OpenMode.Input)
 		Input(1, buf)
 		' The version must match exactly. Any other file is rejected before any table changes.
@@ -237,6 +238,11 @@ err2:
 		ms1_ms6()
 		ms2_ms7()
 		
+		Exit Sub
+err1: 
+		MsgBox("Ошибка чтения файла", MsgBoxStyle.Critical, "Загрузка данных")
+		If FreeFile = 2 Then FileClose(1)
+		Exit Sub
 	End Sub
 	
 	Private Sub Command6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command6.Click
