@@ -190,7 +190,7 @@ Partial Friend Class skvaj
                     ' This applies only when "трел" appears after the first character. For "A - B
                     ' (C)", column 14 keeps "A", which ends two characters before the dash, and
                     ' column 15 gets "C". The field must contain "-", "(" and ")" in that order.
-                    If InStr(Stro, "трел") > 1 Then
+                    If InStr(Stro, "трел") > 1 And InStr(Stro, "-") > 1 And InStr(Stro, ")") > InStr(Stro, "(") Then
                         DetailGrid1.Text = Microsoft.VisualBasic.Left(Stro, InStr(Stro, "-") - 2)
                         DetailGrid1.Col = 15 : DetailGrid1.Text = Microsoft.VisualBasic.Mid(Stro, InStr(Stro, "(") + 1, InStr(Stro, ")") - InStr(Stro, "(") - 1) : DetailGrid1.Col = 14
                     End If
