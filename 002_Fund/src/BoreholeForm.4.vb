@@ -45,6 +45,7 @@ Dim k1 As Short
 Dim u131 As Short
 Dim oldFile As String
 Dim lastFile As String
+Dim colAdded As Boolean
 
 x111 = MsgBox("Загрузить данные по геологии из файла ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Геология")
 If x111 = MsgBoxResult.No Then GoTo konec1
@@ -84,6 +85,7 @@ j1 = 0
 ' The extra column is removed again at label 97. Every path that reaches this line also ends at
 ' 97.
 BackupGrid.Cols = BackupGrid.Cols + 1
+colAdded = True
 
 353:
 For i1 = 0 To BackupGrid.Cols
@@ -267,8 +269,8 @@ BoreholeGrid.Text = Strings.Left(BoreholeGrid.Text, s_geo - 1) & "." & Strings.R
 End If
 Next i
 
- ' Checked after the row is filled, so the 1000th borehole is rejected.
- If BoreholeGrid.Rows = 1001 Then
+ ' Checked after the row is filled, so the 1001st borehole is rejected.
+ If BoreholeGrid.Rows = 1002 Then
  		  MsgBox("Общее количество скважин не более 1000 шт.", MsgBoxStyle.Exclamation, "Скважины")
  		  GoTo 64
  		  End If
@@ -459,7 +461,7 @@ BackupGrid.Row = i
 BackupGrid.Text = Str(i)
 Next i
 97:
-BackupGrid.Cols = BackupGrid.Cols - 1
+If colAdded Then BackupGrid.Cols = BackupGrid.Cols - 1
  
   ms6_ms1()
 ' Проверка - по новому набору грунтов, уже перенесенному в DetailGrid1.

@@ -433,7 +433,7 @@ Partial Friend Class PlanForm
 				End If
 			Next r
 		End If
-		If skvaj.BoreholeGrid.Rows = 1001 Then
+		If skvaj.BoreholeGrid.Rows >= 1002 Then
 			MsgBox("Общее количество скважин не более 1000 шт.", MsgBoxStyle.Exclamation, "Скважины")
 			Return ""
 		End If
