@@ -99,10 +99,9 @@ Partial Class skvaj
             Frame7.Visible = False
             Label3.Visible = True
 
-            DetailGrid1.Visible = True
             BoreholeGrid.Visible = True
 
-            Exit Sub
+            GoTo 7738
 23:
         Next i
 555:
@@ -907,7 +906,7 @@ Partial Class skvaj
 5433:
                     ' A For loop that ends without Exit For leaves k one past its last value, so k
                     ' = count + 1 means no depth fell inside the layer.
-                    If k = nskv(i, 1) + 1 Then
+                    If k = Math.Abs(nskv(i, 1)) + 1 Then
                         Label3.Visible = True : Label3.Text = "Скважина " & BoreholeGrid.Text & ". Не заданы данные по просадке."
                         ichec = 0
                         Call Label14_Click(Label14, New System.EventArgs())
