@@ -94,10 +94,11 @@ Partial Friend Class skvaj
                     nachrow = DetailGrid1.Row
                     ' CellBackColor acts on the current cell, so Row and Col are set back to the
                     ' clicked cell before the chosen colour is assigned.
-                    Cdia1Color.ShowDialog()
-                    DetailGrid1.Row = nachrow
-                    DetailGrid1.Col = 13
-                    DetailGrid1.CellBackColor = Cdia1Color.Color
+                    If Cdia1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                        DetailGrid1.Row = nachrow
+                        DetailGrid1.Col = 13
+                        DetailGrid1.CellBackColor = Cdia1Color.Color
+                    End If
                     ms1_ms6()
                 Else
                     ' i_act is True while the value prompts below are open and is cleared once
@@ -109,10 +110,12 @@ Partial Friend Class skvaj
                         ' The characters ~ and ? are refused in layer names.
                         If InStr(1, b, "~") >= 1 Then
                             MsgBox("Символ ~ недопустим.", MsgBoxStyle.Critical, "Грунтовые слои")
+                            i_act = False
                             Exit Sub
                         End If
                         If InStr(1, b, "?") >= 1 Then
                             MsgBox("Символ ? недопустим.", MsgBoxStyle.Critical, "Грунтовые слои")
+                            i_act = False
                             Exit Sub
                         End If
                         If Frame8.Visible = True Then Label13_Click(Label13, New System.EventArgs())
@@ -124,6 +127,7 @@ Partial Friend Class skvaj
                             DetailGrid1.Row = a
                             If b = DetailGrid1.Text Then
                                 MsgBox("Такое имя слоя уже существует.", MsgBoxStyle.Critical, "Грунтовые слои")
+                                i_act = False
                                 Exit Sub
                             End If
                         Next a
@@ -415,9 +419,9 @@ peresh:
         row = BoreholeGrid.Row
         col = BoreholeGrid.Col
         b_contr_skvaj = True
-        ' 1001 rows is the header plus 1000. Filling the bottom row would append one more, so that
-        ' edit is refused.
-        If BoreholeGrid.Rows = 1001 And BoreholeGrid.Row = BoreholeGrid.Rows - 1 Then
+        ' 1002 rows is the header, 1000 boreholes and the blank row. Filling the bottom row would
+        ' append one more, so that edit is refused.
+        If BoreholeGrid.Rows >= 1002 And BoreholeGrid.Row = BoreholeGrid.Rows - 1 Then
             MsgBox("Общее количество скважин не более 1000 шт.", 48, "Скважины")
             Exit Sub
         End If
@@ -449,8 +453,9 @@ peresh:
             BoreholeGrid.Col = 2
             ' The wellhead must not be below the groundwater level in column 2. Val reads an empty
             ' cell as 0.
-            If Val(BoreholeGrid.Text) > Val(otmetka) Then
+            If otmetka <> "" AndAlso Val(BoreholeGrid.Text) > Val(Replace(otmetka, ",", ".")) Then
                 MsgBox("Отметка УГВ не должна превышать отметку устья скважины.", 16, "Скважины")
+                i_act = False
                 Exit Sub
             End If
             BoreholeGrid.Col = 1
@@ -460,8 +465,9 @@ peresh:
             otmetka = InputBox("Задайте абсолютную отметку уровня УГВ:", "Скважина")
             BoreholeGrid.Col = 1
             ' Groundwater must not be above the wellhead in column 1.
-            If Val(BoreholeGrid.Text) < Val(otmetka) Then
+            If otmetka <> "" AndAlso Val(BoreholeGrid.Text) < Val(Replace(otmetka, ",", ".")) Then
                 MsgBox("Отметка УГВ не должна превышать отметку устья скважины.", 16, "Скважины")
+                i_act = False
                 Exit Sub
             End If
             BoreholeGrid.Col = 2
@@ -471,8 +477,9 @@ peresh:
             otmetka = InputBox("Задайте абсолютную отметку водоупорного слоя:", "Скважина")
             BoreholeGrid.Col = 2
             ' The aquitard must be strictly below groundwater; equal levels are refused.
-            If Val(BoreholeGrid.Text) <= Val(otmetka) Then
+            If otmetka <> "" AndAlso Val(BoreholeGrid.Text) <= Val(Replace(otmetka, ",", ".")) Then
                 MsgBox("Отметка водоупора должна быть ниже отметки УГВ.", 16, "Скважины")
+                i_act = False
                 Exit Sub
             End If
             BoreholeGrid.Col = 3
