@@ -367,7 +367,7 @@ Partial Friend Class skvaj
 			Exit Sub
 		End If
 		
-		If BoreholeLayerGrid.Rows = 31 And BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then
+		If BoreholeLayerGrid.Rows = 32 And BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then
 			MsgBox("Не более 30 слоев для одной скважины.", MsgBoxStyle.Exclamation, "Состав скважины")
 			Exit Sub
 		End If
@@ -508,6 +508,11 @@ Partial Friend Class skvaj
 			Next kkm
 		Next kkg
 		
+		For kkg = 1 To kk
+			If f(kkg, 65) > ims1 Then f(kkg, 65) = f(kkg, 65) - 1
+			If f(kkg, 67) > ims1 Then f(kkg, 67) = f(kkg, 67) - 1
+		Next kkg
+		
 		
 		Call ms1_ms6()
 		Call ms_color()
@@ -525,7 +530,7 @@ Partial Friend Class skvaj
 		BoreholeGrid.Col = 0
 		If BoreholeGrid.Text = "" Or BoreholeGrid.Rows = 2 Or BoreholeGrid.Row = BoreholeGrid.Rows - 1 Or BoreholeGrid.Row = 0 Then Exit Sub
 		
-		If BoreholeGrid.Rows = 1001 Then
+		If BoreholeGrid.Rows >= 1002 Then
 			MsgBox("Общее количество скважин не более 1000 шт.", MsgBoxStyle.Exclamation, "Скважины")
 			Exit Sub
 		End If
