@@ -382,33 +382,33 @@ metka8:
             End If
             ul = ul & """_leader""" 'расст. на марке
             ul = ul & " (list (+ x1 " & Format((k6(cf, ii) - px(cf, ii) / 3) / vsc + vsh4, "0") & ") (+ y1 " & Format(150 / vsc, "0") & "))"
-            ul = ul & " (list (+ x1 " & Format((k6(cf, ii) + 3 * vsc1 / vsc) + vsh4, "0") & ") (+ y1 " & Format(-11 * vsc1 / vsc, "0") & "))"
-            ul = ul & " (list (+ x1 " & Format((k6(cf, ii) + 3 * vsc1 / vsc + 10 * vsc1 / vsc) + vsh4, "0") & ") (+ y1 " & Format(-11 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format((k6(cf, ii) / vsc + 3 * vsc1 / vsc) + vsh4, "0") & ") (+ y1 " & Format(-11 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format((k6(cf, ii) / vsc + 3 * vsc1 / vsc + 10 * vsc1 / vsc) + vsh4, "0") & ") (+ y1 " & Format(-11 * vsc1 / vsc, "0") & "))"
             ul = ul & " ""_f"" ""_n"" """" """" ""_n""" & uk 'здесь
             s1 = ""
             ul = ul & "(command ""_-lweight"" """ & acad.Text2(11).Text & """ )" & uk
             ul = ul & """_line""" 'ширина п/м отверстия
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 100) / vsc + 1 * vsc1 / vsc, "0") & "))"
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 100) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 100) / vsc + 1 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 100) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
             If (h(cf, ii) - 100 - c2) > 300 Then
                 ul = ul & """_line""" 'ширина п/м отверстия
-                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 400) / vsc + 1 * vsc1 / vsc, "0") & "))"
-                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 400) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
+                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 400) / vsc + 1 * vsc1 / vsc, "0") & "))"
+                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((h(cf, ii) - 400) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
             End If
             ul = ul & """_line""" 'ширина п/м отверстия
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 - 100) / vsc + 1 * vsc1 / vsc, "0") & "))"
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 - 100) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 - 100) / vsc + 1 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 - 100) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
             If (h(cf, ii) - 100 - c2 - 200) > 300 Then
                 ul = ul & """_line""" 'ширина п/м отверстия
-                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 + 200) / vsc + 1 * vsc1 / vsc, "0") & "))"
-                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 + 200) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
+                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 + 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 + 200) / vsc + 1 * vsc1 / vsc, "0") & "))"
+                ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4 - 1 * vsc1 / vsc, "0") & ") (+ y1 " & Format((c2 + 200) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
             End If
             ul = ul & """_line""" 'ширина п/м отверстия
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4, "0") & ") (+ y1 " & Format((h(cf, ii) - 75) / vsc + 1 * vsc1 / vsc, "0") & "))"
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 - 125) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4, "0") & ") (+ y1 " & Format((h(cf, ii) - 75) / vsc + 1 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 - 125) / vsc - 1 * vsc1 / vsc, "0") & ")) _c" & uk
             ul = ul & """_line""" 'ширина п/м отверстия
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) - 5 * vsc1 / vsc - 15 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc, "0") & "))"
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc, "0") & ")) _c" & uk
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc - 5 * vsc1 / vsc - 15 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc + (k6(cf, ii) - k5(cf, ii)) / 4 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc, "0") & ")) _c" & uk
             ' Builds a comma list of the distinct nonzero car2 values 1..5. For k = 1, kol is 0
             ' and the inner loop does not run. For example, 12,12,0,16,0 gives "12,16".
             For k = 1 To 5
@@ -426,16 +426,16 @@ metka8:
 metka5:
             Next k
             ul = ul & """_text""" 'ширина п/м отверстия
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) - 5 * vsc1 / vsc - 15 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc + 2 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc - 5 * vsc1 / vsc - 15 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc + 2 * vsc1 / vsc, "0") & "))"
             ul = ul & " """ & Str(Val(acad.Text1.Text) * vsc1 / vsc) & """ ""0"" """ & s1 & """" & uk
 
             ul = ul & """_text""" 'расст. на марке
-            ul = ul & " (list (+ x1 " & Format(k6(cf, ii) + 4 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format(-10 * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k6(cf, ii) / vsc + 4 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format(-10 * vsc1 / vsc, "0") & "))"
             ul = ul & " """ & Str(Val(acad.Text1.Text) * vsc1 / vsc) & """ ""0"" """ & s1 & """" & uk
 
 
             ul = ul & """_text""" 'расст. на марке
-            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) - 5 * vsc1 / vsc - 15 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc - (2 + Val(acad.Text1.Text)) * vsc1 / vsc, "0") & "))"
+            ul = ul & " (list (+ x1 " & Format(k5(cf, ii) / vsc - 5 * vsc1 / vsc - 15 * vsc1 / vsc + vsh4, "0") & ") (+ y1 " & Format((c2 + 100) / vsc + 15 * vsc1 / vsc - (2 + Val(acad.Text1.Text)) * vsc1 / vsc, "0") & "))"
             ul = ul & " """ & Str(Val(acad.Text1.Text) * vsc1 / vsc) & """ ""0"" ""шаг 300""" & uk
             ul = Strings.Left(ul, Len(ul) - 2) & " )" & vbCrLf
 metka2:
@@ -564,7 +564,7 @@ metka10:
                 ' a fixed offset.
                 smm = smm + 10 * vsc1 / vsc
                 If oo(cf, ii, m) = 0 And k7(cf, ii) + py(cf, ii) / 2 + oy(cf, ii, m) > sy_(cf, 1) / 2 + cr2 Then GoTo metka4
-                If oo(cf, ii, m) = 33000 And k7(cf, ii) + py(cf, ii) / 2 - oy(cf, ii, m) + vsho / vsc > sy_(cf, 1) / 2 + cr2 Then GoTo metka4
+                If oo(cf, ii, m) = 33000 And k7(cf, ii) + py(cf, ii) / 2 - oy(cf, ii, m) + os_(cf, ii, m) > sy_(cf, 1) / 2 + cr2 Then GoTo metka4
 
                 ul = ul & "(setvar ""celtype"" """ & acad.Combo1(1).Text & """)" & uk 'измен
                 ul = ul & tmp2 & uk
