@@ -166,9 +166,9 @@ met11:
         ' after its first increment its text carries that space too.
         If pomm = Text1(16).Text Then Text1(16).Text = Str(1 + Val(Text1(16).Text))
 
-        ' When car5(cf, 4) is zero or negative, the second callout on this side is skipped
-        ' entirely and takes no number.
-        If car5(cf, 4) <= 0 Then
+        ' When car5(cf, 4), or car6(cf, 4) under MirrorFlag = 1, is zero or negative, the second
+        ' callout on this side is skipped entirely and takes no number.
+        If (MirrorFlag = 0 And car5(cf, 4) <= 0) Or (MirrorFlag = 1 And car6(cf, 4) <= 0) Then
             GoTo met141
         End If
         ul = ul & Chr(34) & "_leader" & Chr(34)
@@ -322,7 +322,7 @@ met1:
         If MirrorFlag = 0 Then car4(cf, 1) = Val(pomm)
         If pomm = Text1(16).Text Then Text1(16).Text = Str(1 + Val(Text1(16).Text))
 
-        If car6(cf, 4) <= 0 Then
+        If (MirrorFlag = 0 And car6(cf, 4) <= 0) Or (MirrorFlag = 1 And car5(cf, 4) <= 0) Then
             GoTo met41
         End If
         ul = ul & Chr(34) & "_leader" & Chr(34)
