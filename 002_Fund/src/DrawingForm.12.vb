@@ -28,7 +28,7 @@ Partial Friend Class aut
         Else
             CR1 = 1
             ' With cf = 0, CR1 is already 1, so the next click goes straight back through ris().
-            If cf = 0 Then vsc = 1 : setka() : Exit Sub
+            If cf = 0 Then vsc = 1 : setka() : CB3.Dispose() : Exit Sub
             obmen1()
             c2 = 0
             ' c2 becomes the largest h(cf, i2) plus 300. Only when that stays 0, as when ckp is
@@ -218,6 +218,9 @@ m2:         For i2 = l To 1 Step -1
             Next m
             ' With no match the handler returns here and skips the level mark below.
             ipoi = -1
+            Picture1.Image = img111
+            obmen1()
+            CB3.Dispose()
             Exit Sub
 a10:
             igemp1 = 0 : igemp2 = 0 : igemp3 = 0
@@ -245,6 +248,7 @@ a10:
 
             Picture1.Image = img111
             obmen1()
+            CB3.Dispose()
             Exit Sub
 ' This mirrors the section above, with k_3, k_4, k7, k8, py, by and oy in place of k_1, k_2, k5,
 ' k6, px, bx and ox. The cut is sx_(cf, 1) / 2 + cr2 for both levels and columns.
@@ -365,6 +369,9 @@ m3:         For i2 = l To 1 Step -1
                 If k = VB6.GetItemString(Combo1, cf - 1) Then ipoi = m : GoTo a12
             Next m
             ipoi = -1
+            Picture1.Image = img111
+            obmen1()
+            CB3.Dispose()
             Exit Sub
 a12:
 
@@ -383,9 +390,11 @@ a12:
                 Graf111.DrawEllipse(_pen1, 14 + vsc * igemp1, n - (hc(cf, 1) + igemp3) * vsc + 11, 5, 5) : Graf111.FillEllipse(CB3, 14 + vsc * igemp1, n - (hc(cf, 1) + igemp3) * vsc + 11, 5, 5)
                 Graf111.DrawEllipse(_pen1, 25 + vsc * igemp1, n - (hc(cf, 1) + igemp3) * vsc + 11, 5, 5) : Graf111.FillEllipse(CB3, 25 + vsc * igemp1, n - (hc(cf, 1) + igemp3) * vsc + 11, 5, 5)
             End If
+            Picture1.Image = img111
             obmen1()
 
 
         End If
+        CB3.Dispose()
     End Sub
 End Class
