@@ -215,7 +215,7 @@ m77777:
                             ' hatch pick point is on screen.
                             ScriptBuffer = ScriptBuffer & """_zoom"" ""_w"""
                             ScriptBuffer = ScriptBuffer & " (list (+ x1 " & Format(0, "0") & ")" & " (+ y1 " & Format(0, "0") & "))"
-                            ScriptBuffer = ScriptBuffer & " (list (+ x1 " & Format(PlateWidth, "0") & ")" & " (+ y1 " & Format(PlateHeight, "0") & ")))" & uk
+                            ScriptBuffer = ScriptBuffer & " (list (+ x1 " & Format(PlateWidth / vsc, "0") & ")" & " (+ y1 " & Format(PlateHeight / vsc, "0") & ")))" & uk
                             ' The hatch pattern name comes from acad.Text4, with scale 0.1 and
                             ' angle 0. The pick point is the circle centre minus the radius,
                             ' which is its leftmost point. The trailing empty string ends
@@ -406,7 +406,7 @@ m77777:
 
                 ScriptBuffer = ScriptBuffer + "(command ""_line"""
                 ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(EdgeOffset / vsc, "0") & ")" & " (+ y1 " & Format((PlateHeight - EdgeOffset - BoltDiameter / 2 - PlateThickness / 2) / vsc, "0") & "))"
-                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(EdgeOffset / vsc + BoltDiameter * 2, "0") & ")" & " (+ y1 " & Format((PlateHeight - EdgeOffset - BoltDiameter / 2 - PlateThickness / 2) / vsc, "0") & ")) _c)" & uk
+                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((EdgeOffset + BoltDiameter * 2) / vsc, "0") & ")" & " (+ y1 " & Format((PlateHeight - EdgeOffset - BoltDiameter / 2 - PlateThickness / 2) / vsc, "0") & ")) _c)" & uk
 
                 ' k = 1 adds a second hooked corner at the top right.
                 If k = 1 Then
@@ -428,7 +428,7 @@ m77777:
 
                     ScriptBuffer = ScriptBuffer + "(command ""_line"""
                     ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((PlateWidth - EdgeOffset) / vsc, "0") & ")" & " (+ y1 " & Format((PlateHeight - EdgeOffset - BoltDiameter / 2 - PlateThickness / 2) / vsc, "0") & "))"
-                    ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((PlateWidth - EdgeOffset) / vsc - BoltDiameter * 2, "0") & ")" & " (+ y1 " & Format((PlateHeight - EdgeOffset - BoltDiameter / 2 - PlateThickness / 2) / vsc, "0") & ")) _c)" & uk
+                    ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((PlateWidth - EdgeOffset - BoltDiameter * 2) / vsc, "0") & ")" & " (+ y1 " & Format((PlateHeight - EdgeOffset - BoltDiameter / 2 - PlateThickness / 2) / vsc, "0") & ")) _c)" & uk
                 End If
 
                 ' l = 1 adds a second hooked corner at the bottom left.
@@ -451,7 +451,7 @@ m77777:
 
                     ScriptBuffer = ScriptBuffer + "(command ""_line"""
                     ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(EdgeOffset / vsc, "0") & ")" & " (+ y1 " & Format((EdgeOffset + BoltDiameter / 2 + PlateThickness / 2) / vsc, "0") & "))"
-                    ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(EdgeOffset / vsc + BoltDiameter * 2, "0") & ")" & " (+ y1 " & Format((EdgeOffset + BoltDiameter / 2 + PlateThickness / 2) / vsc, "0") & ")) _c)" & uk
+                    ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((EdgeOffset + BoltDiameter * 2) / vsc, "0") & ")" & " (+ y1 " & Format((EdgeOffset + BoltDiameter / 2 + PlateThickness / 2) / vsc, "0") & ")) _c)" & uk
                 End If
 
                 ' These are plain arcs for the other three corners; the top-left corner was
@@ -664,7 +664,7 @@ m80_80:
                         s_to_rev = s_to_rev & "," & Format(ix + tx + SpacingA * 2, "0")
                         s_to_rev = s_to_rev & "," & Format(iy + tx_ + ida / 2 + PlateThickness * 1.5 + TQQrc, "0")
                         s_to_rev = s_to_rev & "," & Format(ix + tx - idb / 2 - PlateThickness - BoltDiameter, "0")
-                        s_to_rev = s_to_rev & "," & Format(iy + f(i_trans3, 22), "0")
+                        s_to_rev = s_to_rev & "," & Format(iy - f(i_trans3, 22), "0")
                         s_to_rev = s_to_rev & "," & Format(ix + tx + SpacingA * 2, "0")
                         s_to_rev = s_to_rev & "," & Format(iy + ty - ida / 2 - PlateThickness * 1.5 - TQQrc, "0")
                         s_to_rev = s_to_rev & "," & Format(iz + xx1, "0")
@@ -677,7 +677,7 @@ m80_80:
                         s_to_rev = s_to_rev & "," & Format(ix + tz - SpacingA * 2, "0")
                         s_to_rev = s_to_rev & "," & Format(iy + ty - ida / 2 - PlateThickness * 1.5 - TQQrc, "0")
                         s_to_rev = s_to_rev & "," & Format(ix + tz + idb / 2 + PlateThickness + BoltDiameter, "0")
-                        s_to_rev = s_to_rev & "," & Format(iy + f(i_trans3, 22), "0")
+                        s_to_rev = s_to_rev & "," & Format(iy - f(i_trans3, 22), "0")
                         s_to_rev = s_to_rev & "," & Format(ix + tz - SpacingA * 2, "0")
                         s_to_rev = s_to_rev & "," & Format(iy + tx_ + ida / 2 + PlateThickness * 1.5 + TQQrc, "0")
                         s_to_rev = s_to_rev & "," & Format(iz + xx1, "0")
@@ -991,7 +991,7 @@ k5:
                     ' to k7.
                     If PlateWidth = PlateHeight And BottomBoltCount = 5 Then GoTo k7
 
-                    tor9 = "2_" & Format(PlateHeight - 2 * Val(HomeMenuItem.Text), "0") & "_" & Format(SpacingA * 2 + BoltDiameter, "0") & "_" & Format((2 * Math.Sqrt(((PlateHeight - 2 * Val(HomeMenuItem.Text)) / 2) ^ 2 + ((SpacingA * 2 + BoltDiameter) ^ 2)) + 6 * BoltDiameter), "0")
+                    tor9 = "2_" & Format(PlateHeight - 2 * EdgeOffset + BoltDiameter, "0") & "_" & Format(SpacingA * 2 + BoltDiameter, "0") & "_" & Format((2 * Math.Sqrt(((PlateHeight - 2 * EdgeOffset + BoltDiameter) / 2) ^ 2 + ((SpacingA * 2 + BoltDiameter) ^ 2)) + 6 * BoltDiameter), "0")
                     Combo5.Items.Add(tor9 + Format(Val(Text1(16).Text), "_0000"))
                     RoundGradeValues()
 
