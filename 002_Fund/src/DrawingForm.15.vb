@@ -32,12 +32,12 @@ Partial Friend Class aut
                 ScriptBuffer = ScriptBuffer + "(command ""_-lweight"" """ & acad.Text2.Item(9).Text & """ " & ")" & uk
                 ScriptBuffer = ScriptBuffer + "(command ""_leader"""
                 ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((EdgeOffset + SpacingA * (i - 1)) / vsc, "0") & ") (+ y1 " & Format((PlateHeight - EdgeOffset) / vsc, "0") & "))"
-                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((PlateWidth / vsc) / 2 / vsc, "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (20 * TextScale / vsc)), "0") & "))"
+                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format((PlateWidth / vsc) / 2, "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (20 * TextScale / vsc)), "0") & "))"
                 ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(((PlateWidth / vsc) / 2) + ((5 * TextScale) / vsc), "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (20 * TextScale / vsc)), "0") & "))"
                 ScriptBuffer = ScriptBuffer + " ""_f"" ""_n"" """" """" ""_n"")" & uk
                 ScriptBuffer = ScriptBuffer + usselt3 & uk
                 ScriptBuffer = ScriptBuffer + "(command ""_text"""
-                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(((PlateWidth / vsc) / 2 / vsc) + ((2 * TextScale) / vsc), "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (22 * TextScale / vsc)), "0") & "))"
+                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(((PlateWidth / vsc) / 2) + ((2 * TextScale) / vsc), "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (22 * TextScale / vsc)), "0") & "))"
                 ' xf picks the car1 column for the label. Bottom and top rows use 1 and side rows
                 ' use 2, swapped when MirrorFlag is non-zero.
                 If MirrorFlag = 0 Then xf = 1 Else xf = 2
@@ -84,7 +84,7 @@ Partial Friend Class aut
                 ScriptBuffer = ScriptBuffer + " ""_f"" ""_n"" """" """" ""_n"")" & uk
                 ScriptBuffer = ScriptBuffer + usselt3 & uk
                 ScriptBuffer = ScriptBuffer + "(command ""_text"""
-                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(((PlateWidth / vsc) / 2 / vsc) + ((2 * TextScale) / vsc), "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (22 * TextScale / vsc)), "0") & "))"
+                ScriptBuffer = ScriptBuffer + " (list (+ x1 " & Format(((PlateWidth / vsc) / 2) + ((2 * TextScale) / vsc), "0") & ") (+ y1 " & Format(((PlateHeight / vsc) + (22 * TextScale / vsc)), "0") & "))"
                 If MirrorFlag = 0 Then xf = 1 Else xf = 2
                 ScriptBuffer = ScriptBuffer + " """ & Str(Val(acad.Text1.Text) * TextScale / vsc) & """ ""0"" """ & Format(car1(cf, ii_trans, xf), "0") & """)" & uk
                 ScriptBuffer = ScriptBuffer + "(command ""_-lweight"" """ & acad.Text2.Item(1).Text & """ " & ")" & uk
