@@ -137,7 +137,7 @@ dd5:
                 For m1 = 1 To m4
                     ' Each stored item ends in the five characters "_NNNN" added below. Only the
                     ' text before them is compared with the key.
-                    If VB.Left(VB6.GetItemString(Combo5, m1 - 1), Len(VB6.GetItemString(Combo5, m1 - 1)) - 5) = m2 Then Exit For
+                    If VB.Left(VB6.GetItemString(Combo8, m1 - 1), Len(VB6.GetItemString(Combo8, m1 - 1)) - 5) = m2 Then Exit For
                 Next m1
 
                 ' The loop ran to the end without Exit For, so no item matched and a new shape is
@@ -230,7 +230,7 @@ dd7:
                 ul = ul & " (list (+ x1 " & Format(25 / vsc + m12 / vsc + vsh4, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14 - _valueIi50) / vsc, "0") & "))"
                 ul = ul & " (list (+ x1 " & Format((k_2(cf, 1) - 25 - m13) / vsc + vsh4, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14 - _valueIi50) / vsc, "0") & ")) _c" & uk
                 ul = ul & """_circle"""
-                ul = ul & " (list (+ x1 " & Format((k_2(cf, 1) - 100 - m13 / vsc) / vsc + vsh4, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14 - _valueIi75) / vsc, "0") & ")) " & Format(0.5 * vsc1 / vsc, "0") & uk
+                ul = ul & " (list (+ x1 " & Format((k_2(cf, 1) - 100 - m13) / vsc + vsh4, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14 - _valueIi75) / vsc, "0") & ")) " & Format(0.5 * vsc1 / vsc, "0") & uk
                 ul = ul & """_hatch"" """ & acad.Text4.Text & """ ""0.1"" ""0"" (list (+ x1 " & Format((k_2(cf, 1) - 100 - m13) / vsc + vsh4 - 0.5 * vsc1 / vsc, "0") & ") (+ y1 " & Format((hc(cf, 1) - _valueIi75 + m14) / vsc, "0") & ")) """"" & uk
                 ul = ul & """_circle"""
                 ul = ul & " (list (+ x1 " & Format((k_2(cf, 1) - 300 - m13) / vsc + vsh4, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14 - _valueIi75) / vsc, "0") & ")) " & Format(0.5 * vsc1 / vsc, "0") & uk
@@ -343,10 +343,10 @@ dd10:
                         ss = ss & """_hatch"" """ & acad.Text4.Text & """ ""0.1"" ""0"" (list (+ x1 " & Format(ls1 - (0.25 * vsc1 / vsc) * i - (0.25 * vsc1 / vsc) * i, "0") & ") (+ y1 " & Format(m6 / vsc, "0") & ")) """"" & uk
 
                     Next m6
-                    ls1 = ls1 + m3
+                    ls1 = ls1 + m3 / vsc
                 Next l1
                 ' This undoes the last m3 step, so l2 is the x of the last bar drawn.
-                l2 = ls1 - m3
+                l2 = ls1 - m3 / vsc
                 ss = ss & "(command ""_-lweight"" ""0"" )" & uk
                 ss = ss & """_leader"""
                 ss = ss & " (list (+ x1 " & Format(l2, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14) * 0.333 / vsc, "0") & "))"
@@ -363,21 +363,21 @@ dd10:
                 ss = ss & "(command ""_-lweight"" ""0"" )" & uk
 
                 ss = ss & """_leader"""
-                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14) * 0.5 / vsc, "0") & "))"
-                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 + 10 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((hc(cf, 1) + m14) * 0.5 + 200) / vsc, "0") & "))"
-                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 + 20 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((hc(cf, 1) + m14) * 0.5 + 200) / vsc, "0") & "))"
+                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 / vsc, "0") & ") (+ y1 " & Format((hc(cf, 1) + m14) * 0.5 / vsc, "0") & "))"
+                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 / vsc + 10 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((hc(cf, 1) + m14) * 0.5 + 200) / vsc, "0") & "))"
+                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 / vsc + 20 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((hc(cf, 1) + m14) * 0.5 + 200) / vsc, "0") & "))"
                 ss = ss & " ""_f"" ""_n"" """" """" ""_n""" & uk
                 ss = ss & usselt3 & uk
                 ss = ss & "(command ""_-lweight"" """ & acad.Text2(9).Text & """ )" & uk
 
                 ss = ss & """_text"""
-                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 + 12 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((hc(cf, 1) + m14) * 0.5 + 200) / vsc + 2 * vsc1 / vsc, "0") & "))"
+                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 / vsc + 12 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((hc(cf, 1) + m14) * 0.5 + 200) / vsc + 2 * vsc1 / vsc, "0") & "))"
                 ' The second shape uses the next number after car7(cf, 1). The spacing note says
                 ' 600, the spacing that car7(cf, 9) is counted with.
                 ss = ss & " """ & Str(Val(acad.Text1.Text) * vsc1 / vsc) & """ ""0"" """ & Format(car7(cf, 1) + 1, "0") & """" & uk
 
                 ss = ss & """_text"""
-                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 + 12 * vsc1 / vsc, "0") & ") (+ y1 " & Format((((hc(cf, 1) + m14) * 0.5 + 200) / vsc) - (2 + Val(acad.Text1.Text)) * vsc1 / vsc, "0") & "))"
+                ss = ss & " (list (+ x1 " & Format(l2 - (hc(cf, 1) + m14) / 4 / vsc + 12 * vsc1 / vsc, "0") & ") (+ y1 " & Format((((hc(cf, 1) + m14) * 0.5 + 200) / vsc) - (2 + Val(acad.Text1.Text)) * vsc1 / vsc, "0") & "))"
                 ss = ss & " """ & Str(Val(acad.Text1.Text) * vsc1 / vsc) & """ ""0"" ""шаг 600""" & uk
 
 
