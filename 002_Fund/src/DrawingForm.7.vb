@@ -31,7 +31,7 @@ Partial Friend Class aut
 		Dim y1, y2 As String
 		Dim vraz1, vraz2 As Single
 		Dim ktpl As String
-		Dim vshoSave As Single
+		Dim vshoSave, vscSave As Single
 		' Nothing runs without grades (cf = 0), a grade count per sheet in Text1(22), and line
 		' types chosen in the four acad combos.
 		If cf = 0 Then
@@ -139,19 +139,20 @@ sch2_adcih:
 				Next bz
 				If dist = 1 Or dist = 3 Or dist = 5 Or dist = 7 Or dist = 9 Or dist = 11 Or dist = 13 Or dist = 15 Or dist = 17 Or dist = 19 Or dist = 21 Or dist = 23 Then
 					msgResult = MsgBox("Количество болтов на каждом подколонике должно быть четным", MsgBoxStyle.Critical, "DWG Конструктор")
-					' Leaving here also skips the block after the loop, so cf, Text1(16) and the
-					' progress bar keep this pass's state.
-					Exit Sub
+					' Leaving here goes to the block after the loop, which puts back cf, Text1(16)
+					' and the progress bar.
+					GoTo schet6
 				End If
 				If dist = 25 Or dist = 27 Or dist = 29 Or dist = 31 Or dist = 33 Or dist = 35 Or dist = 37 Or dist = 39 Or dist = 41 Or dist = 43 Or dist = 45 Or dist = 47 Then
 					msgResult = MsgBox("Количество болтов на каждом подколонике должно быть четным", MsgBoxStyle.Critical, "DWG Конструктор")
-					Exit Sub
+					GoTo schet6
 				End If
 			Next j
 			' vsho is saved for the end of the pass and divided once by vsc. vsc is then forced to
 			' 1, so every later "/ vsc" in this pass leaves values unchanged until vsc is assigned
 			' again. Example: vsho = 300 and vsc = 2 give 150.
 			vshoSave = vsho
+			vscSave = vsc
 			vsho = vsho / vsc
 			vsc = 1
 			' Text1(15) is read as "a/b". The "1/" prefix makes this InStr test always true, so
@@ -167,7 +168,9 @@ sch2_adcih:
 			End If
 err1: 
 			msgResult = MsgBox("Не задан масштаб видового окна в пространстве модели для фундамента.", MsgBoxStyle.Exclamation, "DWG Конструктор")
-			Exit Sub
+			vsho = vshoSave
+			vsc = vscSave
+			GoTo schet6
 sch11: 
 			' TextScale is the part after the slash inside the field, so a field with no "/" or
 			' with 0 after it always fails here. "2/50" gives TextScale = 50, while "100" shows
@@ -179,7 +182,9 @@ sch11:
 			End If
 err2: 
 			msgResult = MsgBox("Не задан масштаб видового окна в пространстве модели для подколонника.", MsgBoxStyle.Exclamation, "DWG Конструктор")
-			Exit Sub
+			vsho = vshoSave
+			vsc = vscSave
+			GoTo schet6
 sch12: 
 			obmen2()
 			SetCommandFromSwatch5()
@@ -340,7 +345,7 @@ sch12:
 					ul = ul & "(command " & Chr(34) & "_dimlinear" & Chr(34) & ""
 					ul = ul & " (list (+ x1 " & Format(vsh2 - 10 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((sy_(cf, 1) / 2) / vsc), "0") & "))"
 					ul = ul & " (list (+ x1 " & Format(vsh2 - 10 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((sy_(cf, 1) - (k7(cf, j) + py(cf, j) / 2)) / vsc), "0") & "))"
-					ul = ul & " (list (+ x1 " & Format(vsh2 - 10 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((sy_(cf, 1) - (k5(cf, 1) / 2 + (k7(cf, j) + py(cf, j) / 2 - k5(cf, 1) / 2) / 2)) / vsc), "0") & ")))" & uk
+					ul = ul & " (list (+ x1 " & Format(vsh2 - 10 * vsc1 / vsc, "0") & ") (+ y1 " & Format(((sy_(cf, 1) - (sy_(cf, 1) / 2 + (k7(cf, j) + py(cf, j) / 2 - sy_(cf, 1) / 2) / 2)) / vsc), "0") & ")))" & uk
 				Next j
 			End If
 			If vraz2 = 1 Then
@@ -572,7 +577,7 @@ sch421:
 						ul = ul & " (list (+ x1 " & Format(((k5(cf, j) + px(cf, j) / 2) / vsc) + vsho, "0") & ") (+ y1 " & Format(vsh3, "0") & "))"
 						ul = ul & " (list (+ x1 " & Format(((k5(cf, j) + px(cf, j) / 2 - ox(cf, j, bz)) / vsc) + vsho, "0") & ") (+ y1 " & Format(((sy_(cf, 1) - (k7(cf, j) + py(cf, j) / 2 + oy(cf, j, bz))) / vsc) + 2 * vsc1 / vsc * 0.8, "0") & "))"
 						ul = ul & " (list (+ x1 " & Format(((k5(cf, j) + px(cf, j) / 2 - ox(cf, j, bz) / 2) / vsc) + vsho, "0") & ") (+ y1 " & Format(vsh3, "0") & ")))" & uk
-						If sx_(cf, j) / 2 = k5(cf, j) + px(cf, j) / 2 + vsho Then GoTo schet1
+						If sx_(cf, 1) / 2 = k5(cf, j) + px(cf, j) / 2 + vsho Then GoTo schet1
 						If vsho = 0 Then GoTo schet1
 						vsh3 = vsh3 + (10 * vsc1) / vsc
 						ul = ul & "(command " & Chr(34) & "_dimlinear" & Chr(34) & ""
@@ -759,7 +764,7 @@ sch180:
 				ul = ul & " (list (+ x1 " & Format(c2 - (15 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc, "0") & "))"
 				ul = ul & " (list (+ x1 " & Format(c2 - (5 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc, "0") & "))"
 				ul = ul & " (list (+ x1 " & Format(c2 - (10 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc - (5 * vsc1) / vsc, "0") & "))"
-				ul = ul & " (list (+ x1 " & Format(c2 - (5 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc - 5, "0") & "))"
+				ul = ul & " (list (+ x1 " & Format(c2 - (5 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc, "0") & "))"
 				ul = ul & " (list (+ x1 " & Format(c2, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc - (5 * vsc1) / vsc, "0") & "))"
 				ul = ul & " (list (+ x1 " & Format(c2 - (5 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc, "0") & "))"
 				ul = ul & " (list (+ x1 " & Format(c2 - (5 * vsc1) / vsc, "0") & ") (+ y1 " & Format((sy_(cf, 1) / 2) / vsc - c22 / vsc - (20 * vsc1) / vsc, "0") & ")) _c)" & uk
@@ -780,7 +785,7 @@ sch180:
 				ul = ul & " (list (+ x1 " & Format((sx_(cf, 1) / 2) / vsc + c22 / vsc + (20 * vsc1) / vsc, "0") & ") (+ y1 " & Format(c2 - (10 * vsc1) / vsc, "0") & ")) _c)" & uk
 				ul = ul & "(command " & Chr(34) & "_text" & Chr(34) & " (list (+ x1 " & Format((sx_(cf, 1) / 2) / vsc + (10 * vsc1) / vsc + c22 / vsc, "0") & ") (+ y1 " & Format(c2 - (20 * vsc1) / vsc, "0") & "))"
 				ul = ul & " " & Chr(34) & Str(7 * vsc1 / vsc) & Chr(34) & " " & Chr(34) & "0" & Chr(34) & " " & Chr(34) & Str(CShort(cf - ilsp1 + 1)) & Chr(34) & ")" & uk
-				c2 = sx_(cf, 1) / vsc + e + (50 * vsc1) / vsc
+				c2 = sy_(cf, 1) / vsc + e + (50 * vsc1) / vsc
 				ul = ul & "(command " & Chr(34) & "_line" & Chr(34) & ""
 				ul = ul & " (list (+ x1 " & Format((sx_(cf, 1) / 2) / vsc + c22 / vsc, "0") & ") (+ y1 " & Format(c2, "0") & "))"
 				ul = ul & " (list (+ x1 " & Format((sx_(cf, 1) / 2) / vsc + c22 / vsc, "0") & ") (+ y1 " & Format((c2 - (15 * vsc1) / vsc), "0") & "))"
@@ -859,6 +864,7 @@ osh_adcih2:
 schet5: 
 			obmen2()
 		Next io
+schet6: 
 		' Restores the state saved before the loop.
 		ilsp = 0
 		Text1(16).Text = ktpl
