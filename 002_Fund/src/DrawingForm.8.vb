@@ -623,6 +623,7 @@ Partial Class aut
 
         ScriptBuffer = ""
         zmas = 0
+        tpos2 = 0
         For q = 1 To 6
             For w = 2 To 2
                 ' The running quantity and the mass to deduct are reset once, before the first q,
@@ -1310,8 +1311,8 @@ Partial Class aut
                 sdob = sdob + 2 * (x + y) * (f(ipoi, 16) - igemp(ipoi, 7) / 1000) : GoTo 499
 
             'размер фактический
-            y1 = x - igemp(ipoi, 4) / 1000 - igemp(ipoi, 13) / 1000 - igemp(ipoi, 5) / 1000 - igemp(ipoi, 14) / 1000
-            y2 = y - igemp(ipoi, 1) / 1000 - igemp(ipoi, 10) / 1000 - igemp(ipoi, 2) / 1000 - igemp(ipoi, 11) / 1000
+            y1 = x - igemp(ipoi, 5) / 1000 - igemp(ipoi, 14) / 1000
+            y2 = y - igemp(ipoi, 2) / 1000 - igemp(ipoi, 11) / 1000
 
             If igemp(ipoi, 9) > 0 Then
                 sdob = sdob + x * y - y1 * y2
