@@ -167,6 +167,7 @@ Friend Class Form33
         R1.Text = op
         Exit Sub
 546:
+        FileClose(1)
         MsgBox("Не могу загрузить расчет ! " & Err.Description, MsgBoxStyle.Critical, "Расчет")
 
     End Sub
