@@ -113,17 +113,17 @@ Partial Friend Class sh_f
             ish_f(k - 1) = i
             FoundationGrid.Col = 1
             FoundationGrid.Text = ""
-            BufferGrid.Col = 2
+            FoundationGrid.Col = 2
             FoundationGrid.Text = ""
-            BufferGrid.Col = 3
+            FoundationGrid.Col = 3
             FoundationGrid.Text = ""
-            BufferGrid.Col = 4
+            FoundationGrid.Col = 4
             FoundationGrid.Text = ""
-            BufferGrid.Col = 5
+            FoundationGrid.Col = 5
             FoundationGrid.Text = ""
-            BufferGrid.Col = 6
+            FoundationGrid.Col = 6
             FoundationGrid.Text = ""
-            BufferGrid.Col = 7
+            FoundationGrid.Col = 7
             FoundationGrid.Text = ""
             fou = 0
             ' Every buffered row with this grade name is restored. The first match fills the row
@@ -142,17 +142,17 @@ Partial Friend Class sh_f
                         ish_f(k - 1) = i
                         FoundationGrid.Col = 1
                         FoundationGrid.Text = ""
-                        BufferGrid.Col = 2
+                        FoundationGrid.Col = 2
                         FoundationGrid.Text = ""
-                        BufferGrid.Col = 3
+                        FoundationGrid.Col = 3
                         FoundationGrid.Text = ""
-                        BufferGrid.Col = 4
+                        FoundationGrid.Col = 4
                         FoundationGrid.Text = ""
-                        BufferGrid.Col = 5
+                        FoundationGrid.Col = 5
                         FoundationGrid.Text = ""
-                        BufferGrid.Col = 6
+                        FoundationGrid.Col = 6
                         FoundationGrid.Text = ""
-                        BufferGrid.Col = 7
+                        FoundationGrid.Col = 7
                         FoundationGrid.Text = ""
                     End If
                     BufferGrid.Col = 1
@@ -556,8 +556,10 @@ L0:
             Exit Sub
         End If
 L0:
-        sh_bt.MS1.Row = row2
-        sh_bt.MS1.Col = fi1
+        If FoundationGrid.Col = 1 Then
+            sh_bt.MS1.Row = row2
+            sh_bt.MS1.Col = fi1
+        End If
         If FoundationGrid.Col = 2 Then
             xty = InputBox("Задайте привязку X центра фундамента к базовой точке,мм:", "Фундаменты", "")
         End If
@@ -731,9 +733,8 @@ L3:
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Cdia1Color.ShowDialog()
-        ' The button's back colour holds the colour chosen for imported foundations.
-        Button2.BackColor = Cdia1Color.Color
+        ' The button's back colour holds the colour chosen for imported foundations; Cancel keeps it.
+        If Cdia1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then Button2.BackColor = Cdia1Color.Color
     End Sub
 
     Private Sub FoundationGrid_ControlRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles FoundationGrid.ControlRemoved
