@@ -108,10 +108,10 @@ Partial Friend Class Fund
             Exit Sub
         End If
         ' Int drops the fraction, so 120.7 becomes 120.
+        ' f(, 19) is the pedestal side along A. A larger plate is not stored, and A is asked
+        ' again.
+        If Int(Val(s)) > f(_selectedIndex, 19) Then MsgBox("Размер плиты не может превышать размер подколонника!", MsgBoxStyle.Critical, "Размер плиты") : GoTo 100
         f(_selectedIndex, 23) = Int(Val(s))
-        ' f(, 19) is the pedestal side along A. A larger plate stores the value and then asks for
-        ' A again.
-        If f(_selectedIndex, 23) > f(_selectedIndex, 19) Then MsgBox("Размер плиты не может превышать размер подколонника!", MsgBoxStyle.Critical, "Размер плиты") : GoTo 100
 
 
 101:    s = VB.InputBox("Задайте размер опорной металлической плиты вдоль стороны В, мм", "Размеры плиты", VB.Str(f(_selectedIndex, 24)))
@@ -130,9 +130,9 @@ Partial Friend Class Fund
             im = MsgBox("Значение не менее 50 мм.", MsgBoxStyle.Question, "Размеры плиты")
             Exit Sub
         End If
-        f(_selectedIndex, 24) = Int(Val(s))
         ' The B side is checked against pedestal side f(, 20) in the same way.
-        If f(_selectedIndex, 24) > f(_selectedIndex, 20) Then MsgBox("Размер плиты не может превышать размер подколонника!", MsgBoxStyle.Critical, "Размер плиты") : GoTo 101
+        If Int(Val(s)) > f(_selectedIndex, 20) Then MsgBox("Размер плиты не может превышать размер подколонника!", MsgBoxStyle.Critical, "Размер плиты") : GoTo 101
+        f(_selectedIndex, 24) = Int(Val(s))
 
         If _selectedIndex <> 0 Then
             Label13.Text = "Пластина :" & Chr(13) & Chr(10) & VB.Str(f(_selectedIndex, 23)) & " x" & VB.Str(f(_selectedIndex, 24))
