@@ -252,7 +252,7 @@ Partial Friend Class Fund
             ElseIf _slabCrackWidth = -1 Then
                 FlexGrid2.Text = "Gs > Rs,ser"
                 FlexGrid2.Col = 2
-                FlexGrid2.CellBackColor = ColorTranslator.FromOle(&H80FF80)
+                FlexGrid2.CellBackColor = ColorTranslator.FromOle(&HFF)
             Else
                 If _slabCrackWidth > 0 Then FlexGrid2.Text = Format(_slabCrackWidth, "0.00")
                 FlexGrid2.Col = 2
@@ -280,7 +280,7 @@ Partial Friend Class Fund
             ElseIf _slabShortCrackWidth = -1 Then
                 FlexGrid2.Text = "Gs > Rs,ser"
                 FlexGrid2.Col = 2
-                FlexGrid2.CellBackColor = ColorTranslator.FromOle(&H80FF80)
+                FlexGrid2.CellBackColor = ColorTranslator.FromOle(&HFF)
             Else
                 If _slabShortCrackWidth >= 0 Then FlexGrid2.Text = Format(_slabShortCrackWidth, "0.00")
                 FlexGrid2.Col = 2
