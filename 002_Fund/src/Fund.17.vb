@@ -367,7 +367,7 @@ Partial Class Fund
                 _momentAtSectionA = MomentAt1010 - MomentAt111
             End If
             If _momentAtSectionA > 0 Then
-                If iris = 4 And MenuItem09.Checked = True Then _reportText = _reportText & "Мр,ом = " & Format(MomentAt1010 - MomentAt111, "0.000") & "тм > 0 - требуется расчет на обратный момент" & vbCrLf
+                If iris = 4 And MenuItem09.Checked = True Then _reportText = _reportText & "Мр,ом = " & Format(_momentAtSectionA, "0.000") & "тм > 0 - требуется расчет на обратный момент" & vbCrLf
                 If iris = 4 And MenuItem09.Checked = True Then _reportText = _reportText & "Ширина растянутой зоны Врз = В-Lb1-Lb1'-Lb2-Lb2' = " & Format(ReinforcementArea, "0.000") & "м" & vbCrLf
                 ' Section 3-3 uses the full-depth rectangle TotalDepth × Врз rather than the
                 ' stepped-section inertia used in section 2-2.
