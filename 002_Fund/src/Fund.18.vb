@@ -427,7 +427,7 @@ Partial Friend Class Fund
 			End If
 			
 			If MomentVsB > 0 Then
-				If iris = 4 And MenuItem09.Checked = True Then _reportText = _reportText + "Мр,ом = " + Format(MomentAt1010 - MomentAt111, "0.000") + "тм > 0 - требуется расчет на обратный момент" + vbCrLf
+				If iris = 4 And MenuItem09.Checked = True Then _reportText = _reportText + "Мр,ом = " + Format(MomentVsB, "0.000") + "тм > 0 - требуется расчет на обратный момент" + vbCrLf
 				If iris = 4 And MenuItem09.Checked = True Then _reportText = _reportText + "Ширина растянутой зоны Врз = В-La1-La1'-La2-La2' = " + Format(ReinforcementArea, "0.000") + "м" + vbCrLf
 				
 				' Rectangle over the full depth TotalDepth with width Врз, as the printed formula
