@@ -103,8 +103,8 @@ Partial Friend Class Fund
 			MomentAt111 = MomentAt111 * FoundationWidth
 		End If
 		MomentAt111 = MomentAt111
-		' This guards against division by zero when Span is 0. The shear is taken from the
-		' full-width moment before the per-metre conversion below.
+		' This guards against division by zero when Span is 0. In DesignMode 0 the shear is
+		' divided by FoundationWidth below together with the moment.
 		If Span <> 0 Then
 			ShearAt111 = (2 * MomentAt111) / Span
 		Else
@@ -112,6 +112,7 @@ Partial Friend Class Fund
 		End If
 		
 		If DesignMode = 0 Then MomentAt111 = MomentAt111 / FoundationWidth
+		If DesignMode = 0 Then ShearAt111 = ShearAt111 / FoundationWidth
 		
 		' These are reset so they add nothing to MomentAt1010 and ShearAt1010 unless columns 49
 		' and 55 are both 1.
@@ -158,8 +159,8 @@ Partial Friend Class Fund
 			If DesignSubMode = 1 Then EffectiveHeight = FoundationWidth
 			' The inner step offset cannot exceed the free half-width beside the column, less the
 			' column 22 offset.
-			If FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 < OffsetB1 Then
-				OffsetB1Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000
+			If FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - System.Math.Abs(f(_rowIndex, 22)) / 1000 < OffsetB1 Then
+				OffsetB1Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - System.Math.Abs(f(_rowIndex, 22)) / 1000
 			Else
 				OffsetB1Inner = OffsetB1
 			End If
@@ -168,8 +169,8 @@ Partial Friend Class Fund
 			If DesignSubMode = 2 Then EffectiveHeight = FoundationWidth * (FoundationWidth * _layerHeight1 + (FoundationWidth - OffsetB1 - OffsetB1Inner) * _layerHeight2) / (FoundationWidth * (_layerHeight1 + _layerHeight2))
 			
 			' OffsetB2Inner changes only in sub-mode 3; otherwise it keeps its earlier value.
-			If DesignSubMode = 3 And FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 - OffsetB1Inner < OffsetB2 Then
-				OffsetB2Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 - OffsetB1Inner
+			If DesignSubMode = 3 And FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - System.Math.Abs(f(_rowIndex, 22)) / 1000 - OffsetB1Inner < OffsetB2 Then
+				OffsetB2Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - System.Math.Abs(f(_rowIndex, 22)) / 1000 - OffsetB1Inner
 			Else
 				If DesignSubMode = 3 Then OffsetB2Inner = OffsetB2
 			End If
@@ -252,6 +253,7 @@ Partial Friend Class Fund
 		Else
 			DrawPanel.ForeColor = Color.Black
 		End If
+		LinePen.Color = DrawPanel.ForeColor
 		
 		' And binds tighter than Or. A line shows if its offset is positive in preview, or
 		' non-zero in the matching mode 11, 12 or 13.
