@@ -165,8 +165,8 @@ Partial Friend Class Fund
         End If
         MomentAt111 = MomentAt111
         ' Dividing the full-width moment by Span gives the shear; a zero Span would make that
-        ' division produce infinity or NaN, so the shear is forced to 0 instead. This runs before
-        ' the DesignMode 0 division below, so the shear always keeps the BaseWidth factor.
+        ' division produce infinity or NaN, so the shear is forced to 0 instead. In DesignMode 0
+        ' the shear is divided by BaseWidth below together with the moment.
         If Span <> 0 Then
             ShearAt111 = 2 * MomentAt111 / Span
         Else
@@ -174,6 +174,7 @@ Partial Friend Class Fund
         End If
         If DesignMode = 0 Then
             MomentAt111 = MomentAt111 / BaseWidth
+            ShearAt111 = ShearAt111 / BaseWidth
         End If
 
         ' These are reset for every row. When the f(_rowIndex, 49)/f(_rowIndex, 55) block is
