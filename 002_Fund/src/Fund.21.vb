@@ -26,7 +26,7 @@ Partial Friend Class Fund
             _reportText = _reportText + "равной 0.89d, где d - диаметр круглого подколонника." & vbCrLf & vbCrLf
         End If
 
-        _reportText = _reportText + "*** Расчет на поперечную силу и момент от действия Tа и Mа ***" & vbLf & vbCr
+        _reportText = _reportText + "*** Расчет на поперечную силу и момент от действия Tа и Mа ***" & vbCrLf
     End Sub
 
 End Class
