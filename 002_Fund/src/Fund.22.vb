@@ -625,7 +625,7 @@ TakeAreaA:
         If InStr(1, sspl3, ">40") > 0 Then srez1 = ">40"
         concreteDone = 0
         direction = 2
-        If iris = 4 Then _reportText &= vbLf & vbCr & "*** Расчет на поперечную силу и момент от действия Tb и Mb ***" & vbLf & vbCr
+        If iris = 4 Then _reportText &= vbCrLf & "*** Расчет на поперечную силу и момент от действия Tb и Mb ***" & vbCrLf
         ' Side B repeats side A with depth and width swapped: h0 and h come from f(20), and the
         ' width from f(19).
         _effectiveDepth = Module1.f(ind, 20) / 1000 - Val(ZsavoMenuItem.Text) / 1000
@@ -863,7 +863,7 @@ TakeAreaA:
                 If Not ererw.Checked And Module1.b_arm Then
                     If iris = 4 And MenuItem09.Checked Then _reportText &= "Прочность бетонного сечения не обеспечена." & vbCrLf
                     ratio = asReq * 10000 + 1
-                    If nkion < ratio Then nkion = ratio
+                    If nkion >= 0 And nkion < ratio Then nkion = ratio
                 End If
             Else
                 If iris = 4 And MenuItem09.Checked Then _reportText &= vbCrLf & "Подбираем арматуру как для внецентренно растянутого элемента:" & vbCrLf
@@ -877,7 +877,7 @@ TakeAreaA:
                 If Not ererw.Checked And Module1.b_arm And asReq > 0 Then
                     If iris = 4 And MenuItem09.Checked Then _reportText &= "Прочность бетонного сечения не обеспечена." & vbCrLf
                     ratio = asReq * 10000 + 1
-                    If nkion < ratio Then nkion = ratio
+                    If nkion >= 0 And nkion < ratio Then nkion = ratio
                 End If
                 If Not ererw.Checked And Module1.b_arm Then GoTo 55
                 If eccPrime > _effectiveDepth - Val(ZsavoMenuItem.Text) / 1000 Then
@@ -891,12 +891,12 @@ TakeAreaA:
                     If amTension <= ReinforcementRatio And MenuItem09.Checked And iris = 4 Then _reportText &= "Условие выполняется" & vbCrLf
                     If amTension > ReinforcementRatio * Val(KstMenuItem.Text) Then
                         If amTension >= 0 Then
-                            nkion = amTension / ReinforcementRatio
+                            If nkion >= 0 And nkion < amTension / ReinforcementRatio Then nkion = amTension / ReinforcementRatio
                             errCode = "A0"
                             GoTo 2375
                         End If
                         If amTension < 0 Then
-                            nkion = 1 + Math.Abs(amTension)
+                            If nkion >= 0 And nkion < 1 + Math.Abs(amTension) Then nkion = 1 + Math.Abs(amTension)
                             errCode = "A0"
                             GoTo 2375
                         End If
@@ -1106,10 +1106,10 @@ TakeAreaB:
         ' A positive N(-) replaces N. With no moment, the larger N is kept instead.
         If _verticalForceDn > 0 Then forceKg = _verticalForceDn * 1000
         If _verticalForceDn > 0 And _verticalForceDn < _verticalForce And Moment = 0 Then forceKg = _verticalForce * 1000
-        ' With no compression, side A goes to record its result and side B jumps to the
-        ' stress-strain module.
+        ' With no compression, side A goes to record its result and side B goes to record its
+        ' result before the stress-strain module.
         If forceKg <= 0 And direction = 1 Then GoTo 578
-        If forceKg <= 0 And direction = 2 Then GoTo 7832
+        If forceKg <= 0 And direction = 2 Then GoTo 4
         If direction = 1 And showReport Then _reportText &= vbCrLf & "*** Расчет подколонника на действие N, Tа и Mа (как внецентренно сжатого элемента) ***" & vbCrLf & vbCrLf
         If direction = 2 And showReport Then _reportText &= vbCrLf & "*** Расчет подколонника на действие N, Tb и Mb (как внецентренно сжатого элемента) ***" & vbCrLf & vbCrLf
         ' Plain concrete means Not ererw.Checked together with b_arm. In reinforced mode As is
@@ -1241,8 +1241,8 @@ TakeAreaB:
             If ncr < 0 And passMode = 0 Then nkion = forceKg / ncr
             ' N above Ncr on the final pass ends the side with "N!" and skips the strength check.
             If ncr < forceKg And passMode = 0 Then
-                If errCode = "" Then errCode = "N!"
-                If showReport And _verticalForceDn = 0 Or _verticalForceDn = _verticalForce Then _reportText &= "N > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
+                If errCode = "" Or errCode = "500" Then errCode = "N!"
+                If showReport And (_verticalForceDn = 0 Or _verticalForceDn = _verticalForce) Then _reportText &= "N > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
                 If showReport And _verticalForceDn > 0 And _verticalForceDn <> _verticalForce Then _reportText &= "Nmax > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
                 GoTo 4
             End If
@@ -1293,7 +1293,7 @@ TakeAreaB:
                     ratio = forceKg / ratio
                     If nkion < ratio Then nkion = ratio
                     If showReport Then _reportText &= "Неравенство не выполняется. Прочность бетонного сечения не обеспечена." & vbCrLf
-                    If errCode = "" Then errCode = "N!"
+                    If errCode = "" Or errCode = "500" Then errCode = "N!"
                     GoTo 5004
                 End If
             End If
@@ -1340,7 +1340,7 @@ TakeAreaB:
                     _reportText &= Format(sigmaX, "0.0#") & " <= 1" & vbCrLf
                     _reportText &= "Неравенство не выполняется. Прочность бетонного сечения не обеспечена." & vbCrLf
                 End If
-                If errCode = "" Then errCode = "N!"
+                If errCode = "" Or errCode = "500" Then errCode = "N!"
             End If
             If sigmaX > nkion Then nkion = sigmaX
             GoTo 5004
@@ -1393,8 +1393,8 @@ TakeAreaB:
             End If
             If ncr < 0 And passMode = 0 Then nkion = forceKg / ncr
             If ncr < forceKg And passMode = 0 Then
-                If errCode = "" Then errCode = "N!"
-                If showReport And _verticalForceDn = 0 Or _verticalForceDn = _verticalForce Then _reportText &= "N > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
+                If errCode = "" Or errCode = "500" Then errCode = "N!"
+                If showReport And (_verticalForceDn = 0 Or _verticalForceDn = _verticalForce) Then _reportText &= "N > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
                 If showReport And _verticalForceDn > 0 And _verticalForceDn <> _verticalForce Then _reportText &= "Nmax > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
                 GoTo 4
             End If
@@ -1446,7 +1446,7 @@ TakeAreaB:
         ' sentinel.
         If amValue >= arLimit Then
             If showReport Then _reportText &= "Предельная работа сечения - Aм >= Ar, необходимо увеличение размеров сечения или класса бетона !" & vbCrLf
-            If errCode = "" And passMode = 0 Then errCode = "A0"
+            If (errCode = "" Or errCode = "500") And passMode = 0 Then errCode = "A0"
             If passMode <> 0 Then
                 ratio = amValue / arLimit
                 If nkion < ratio Then nkion = ratio
@@ -1546,7 +1546,7 @@ TakeAreaB:
             Else
                 If showReport Then _reportText &= "Неравенство не выполняется - прочность нормального сечения не обеспечена!" & vbCrLf
                 If showReport Then _reportText &= "Требуется увеличение класса бетона или размеров сечения подколонника" & vbCrLf
-                If errCode = "" Then errCode = "N!"
+                If errCode = "" Or errCode = "500" Then errCode = "N!"
             End If
         End If
 4:
@@ -1768,6 +1768,7 @@ TakeAreaB:
                 Loop
                 GoTo 888
 8384:
+                FileClose(1)
                 Resume 85855
 888:
                 On Error GoTo 9999
@@ -1861,6 +1862,11 @@ TakeAreaB:
             _reportText &= vbCrLf & "Рисунок. Принятое армирование подколонника" & vbCrLf & vbCrLf
         End If
         ' Local bearing is checked only for compression, and not when f(89) = 1.
+        If forceKg = 0 Then
+            forceKg = _verticalForce * 1000
+            If _verticalForceDn > 0 Then forceKg = _verticalForceDn * 1000
+            If _verticalForceDn > 0 And _verticalForceDn < _verticalForce And Moment = 0 Then forceKg = _verticalForce * 1000
+        End If
         If forceKg <= 0 Or Module1.f(ind, 89) = 1 Then GoTo 44
         If Module1.wr_p = 3 Then _reportText &= "$m_mes1$"
         If iris = 4 Then _reportText &= vbCrLf & "*** Расчет подколонника на местное сжатие согласно" & vbCrLf
@@ -2112,16 +2118,17 @@ TakeAreaB:
         Resume 678
 8383:
         ' A missing file is not an error here. Otherwise, outside admin mode, the user may start
-        ' Kill_file.exe elevated, and Resume retries the Kill. In admin mode the error is shown
-        ' and skipped.
+        ' Kill_file.exe elevated, and Resume retries the Kill; declining skips it, as in admin
+        ' mode, where the error is shown and skipped.
         If Not IO.File.Exists(Module1.stempdir_ & "ndm_tr_xxx") Then Resume Next
         MsgBox("Ошибка удаления временного файла." & Err.Description, MsgBoxStyle.Critical, "Вычисление осадки")
         If Not Module1.b_admin Then
             diamIdx = MsgBox(Err.Description & " Ошибка удаления файла " & Module1.stempdir_ & "ndm_tr_xxx. Запустить удаление файла с правами администратора ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Удаление файла")
             If diamIdx = 6 Then
                 Process.Start(New ProcessStartInfo() With {.FileName = Module1.stempdir_ & "Kill_file.exe", .Arguments = "ndm_tr_xxx", .Verb = "runas"})
+                Resume
             End If
-            Resume
+            Resume Next
         End If
         diamIdx = MsgBox(Err.Description & " Ошибка удаления файла " & Module1.stempdir_ & "ndm_tr_xxx", MsgBoxStyle.Exclamation, "Сообщение")
         Resume Next
