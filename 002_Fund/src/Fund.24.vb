@@ -143,7 +143,7 @@ Partial Friend Class Fund
                 If inapr = 1 Then
                     smt4 = FoundationWidth * 100 * _layerHeight1 * 100 + qbx * _layerHeight2 * 100 + dfg * srtd + Psp * srtd
                     If iris = 4 Then srastre = srastre & "Площадь приведенного сечения (формула 8.126) Ared = B*h1+Всз*h2+Ae*As+Ae*As' =" & Format(smt4, "0.0##") & "см2" & vbCrLf
-                    hsh = (qbx * 100 * (_layerHeight2 * 100) ^ 2 + FoundationWidth * _layerHeight1 * 100 * (2 * _layerHeight2 * 100 + _layerHeight1 * 100)) / 2 + Psp * srtd * Val(szsl) / 10 + dfg * srtd * (_layerHeight1 * 100 + _layerHeight2 * 100 - Val(szsl) / 10)
+                    hsh = (qbx * (_layerHeight2 * 100) ^ 2 + FoundationWidth * 100 * _layerHeight1 * 100 * (2 * _layerHeight2 * 100 + _layerHeight1 * 100)) / 2 + Psp * srtd * Val(szsl) / 10 + dfg * srtd * (_layerHeight1 * 100 + _layerHeight2 * 100 - Val(szsl) / 10)
                     If iris = 4 Then srastre = srastre & "Статический момент полного приведенного сечения относительно растянутой грани:" & vbCrLf
                     If iris = 4 Then srastre = srastre & "Sred = (Bсз*h2*h2+В*h1*(2*h2+h1))/2+Ae*As'*а'+Ae*As*(h1+h2-a) =" & Format(hsh, "0.0##") & "см3" & vbCrLf
                     If iris = 4 Then srastre = srastre & "где B = " & Format(FoundationWidth, "0.0##") & "м, " & vbCrLf
@@ -151,7 +151,7 @@ Partial Friend Class Fund
                 Else
                     smt4 = BaseWidth * 100 * _layerHeight1 * 100 + qbx * _layerHeight2 * 100 + dfg * srtd + Psp * srtd
                     If iris = 4 Then srastre = srastre & "Площадь приведенного сечения (формула 8.126) Ared = A*h1+Асз*h2+Ae*As+Ae*As' =" & Format(smt4, "0.0##") & "см2" & vbCrLf
-                    hsh = (qbx * 100 * (_layerHeight2 * 100) ^ 2 + BaseWidth * _layerHeight1 * 100 * (2 * _layerHeight2 * 100 + _layerHeight1 * 100)) / 2 + Psp * srtd * Val(szsl) / 10 + dfg * srtd * (_layerHeight1 * 100 + _layerHeight2 * 100 - Val(szsl) / 10)
+                    hsh = (qbx * (_layerHeight2 * 100) ^ 2 + BaseWidth * 100 * _layerHeight1 * 100 * (2 * _layerHeight2 * 100 + _layerHeight1 * 100)) / 2 + Psp * srtd * Val(szsl) / 10 + dfg * srtd * (_layerHeight1 * 100 + _layerHeight2 * 100 - Val(szsl) / 10)
                     If iris = 4 Then srastre = srastre & "Статический момент полного приведенного сечения относительно растянутой грани:" & vbCrLf
                     If iris = 4 Then srastre = srastre & "Sred = (Aсз*h2*h2+A*h1*(2*h2+h1))/2+Ae*As'*а'+Ae*As*(h1+h2-a) =" & Format(hsh, "0.0##") & "см3" & vbCrLf
                     If iris = 4 Then srastre = srastre & "где A = " & Format(BaseWidth, "0.0##") & "м " & vbCrLf
@@ -172,10 +172,10 @@ Partial Friend Class Fund
                 If iris = 4 Then srastre = srastre & "Площадь приведенного сечения (формула 8.126) Ared = b*h+Ae*As+Ae*As' =" & Format(smt4, "0.0##") & "см2" & vbCrLf
                 If iris = 4 Then srastre = srastre & "Статический момент полного приведенного сечения относительно растянутой грани:" & vbCrLf
                 If iris = 4 Then srastre = srastre & "Sred = b*h*h*0.5+Ae*As'*а'+Ae*As*(h-a) =" & Format(hsh, "0.0##") & "см3" & vbCrLf
-                If iris = 4 And sCommand = "" And inapr = 1 Then srastre = srastre & "где b = B = " & Format(qbx, "0.0##") & "см, h = h1 = " & Format(_sectionHeight, "0.0##") & "см   " & vbCrLf
-                If iris = 4 And sCommand = "" And inapr = 1 Then srastre = srastre & "где b = Bсз = " & Format(qbx, "0.0##") & "cм   h = h1+h2+h3 = " & Format(_sectionHeight, "0.0##") & "cм   " & vbCrLf
-                If iris = 4 And sCommand = "" And inapr = 2 Then srastre = srastre & "где b = A = " & Format(qbx, "0.0##") & "cм   h = h1 = " & Format(_sectionHeight, "0.0##") & "cм   " & vbCrLf
-                If iris = 4 And sCommand = "" And inapr = 2 Then srastre = srastre & "где b = Aсз = " & Format(qbx, "0.0##") & "cм   h = h1+h2+h3 = " & Format(_sectionHeight, "0.0##") & "cм   " & vbCrLf
+                If iris = 4 And sCommand = "" And inapr = 1 And f(PedestalIndex, 95) = 12 Then srastre = srastre & "где b = B = " & Format(qbx, "0.0##") & "см, h = h1 = " & Format(_sectionHeight, "0.0##") & "см   " & vbCrLf
+                If iris = 4 And sCommand = "" And inapr = 1 And f(PedestalIndex, 95) = 10 Then srastre = srastre & "где b = Bсз = " & Format(qbx, "0.0##") & "cм   h = h1+h2+h3 = " & Format(_sectionHeight, "0.0##") & "cм   " & vbCrLf
+                If iris = 4 And sCommand = "" And inapr = 2 And f(PedestalIndex, 95) = 12 Then srastre = srastre & "где b = A = " & Format(qbx, "0.0##") & "cм   h = h1 = " & Format(_sectionHeight, "0.0##") & "cм   " & vbCrLf
+                If iris = 4 And sCommand = "" And inapr = 2 And f(PedestalIndex, 95) = 10 Then srastre = srastre & "где b = Aсз = " & Format(qbx, "0.0##") & "cм   h = h1+h2+h3 = " & Format(_sectionHeight, "0.0##") & "cм   " & vbCrLf
             End If
         End If
         If iris = 4 Then srastre = srastre & "Расстояние от наиболее растянутого волокна бетона до центра тяжести приведенного сечения:" & vbCrLf
@@ -214,14 +214,14 @@ Partial Friend Class Fund
                 If inapr = 1 Then
                     phi6 = (FoundationWidth * _layerHeight1 ^ 3 + qbx / 100 * _layerHeight2 ^ 3) / 12 + FoundationWidth * _layerHeight1 * (shp / 100 - _layerHeight1 / 2) ^ 2 + qbx / 100 * _layerHeight2 * (_layerHeight2 / 2 + _layerHeight1 - shp / 100) ^ 2
                     phi6 = phi6 * 100000000.0#
-                    phi6 = phi6 + (srtd * dfg * (shp - Val(szsl) / 10) ^ 2) + (srtd * Psp * (_layerHeight1 + _layerHeight2 - shp - Val(szsl) / 10) ^ 2)
+                    phi6 = phi6 + (srtd * dfg * (shp - Val(szsl) / 10) ^ 2) + (srtd * Psp * ((_layerHeight1 + _layerHeight2) * 100 - shp - Val(szsl) / 10) ^ 2)
                     If iris = 4 Then srastre = srastre & "Момент инерции приведенного сечения относительно его центра тяжести (формула 8.125):" & vbCrLf
                     If iris = 4 Then srastre = srastre & "Ired = (B*h1*h1*h1+Врз*h2*h2*h2)/12+B*h1*(Yt-h1/2)*(Yt-h1/2)+Врз*h2*(h2/2+h1-Yt)*(h2/2+h1-Yt)+Ae*As*(Yt-а)^2+Ae*As'*(h-Yt-a')^2" & vbCrLf
                     If iris = 4 Then srastre = srastre & "Ired = " & Format(phi6, "0.0##") & "см4" & vbCrLf
                 Else
                     phi6 = (BaseWidth * _layerHeight1 ^ 3 + qbx / 100 * _layerHeight2 ^ 3) / 12 + BaseWidth * _layerHeight1 * (shp / 100 - _layerHeight1 / 2) ^ 2 + qbx / 100 * _layerHeight2 * (_layerHeight2 / 2 + _layerHeight1 - shp / 100) ^ 2
                     phi6 = phi6 * 100000000.0#
-                    phi6 = phi6 + (srtd * dfg * (shp - Val(szsl) / 10) ^ 2) + (srtd * Psp * (_layerHeight1 + _layerHeight2 - shp - Val(szsl) / 10) ^ 2)
+                    phi6 = phi6 + (srtd * dfg * (shp - Val(szsl) / 10) ^ 2) + (srtd * Psp * ((_layerHeight1 + _layerHeight2) * 100 - shp - Val(szsl) / 10) ^ 2)
                     If iris = 4 Then srastre = srastre & "Момент инерции приведенного сечения относительно его центра тяжести (формула 8.125):" & vbCrLf
                     If iris = 4 Then srastre = srastre & "Ired = (A*h1*h1*h1+Врз*h2*h2*h2)/12+A*h1*(Yt-h1/2)*(Yt-h1/2)+Врз*h2*(h2/2+h1-Yt)*(h2/2+h1-Yt)+Ae*As*(Yt-а)^2+Ae*As'*(h-Yt-a')^2" & vbCrLf
                     If iris = 4 Then srastre = srastre & "Ired = " & Format(phi6, "0.0##") & "см4" & vbCrLf
