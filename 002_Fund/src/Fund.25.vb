@@ -16,12 +16,12 @@ Partial Friend Class Fund
 		
         'неправильно вставляется в word, 26.03.2013
 
-		On Error GoTo 11
+		On Error GoTo 1
 		
 		My.Computer.Clipboard.SetImage(Image3.Item(0).Image)
 		k_bufer = 0
 		' Up to three more attempts are made while the clipboard still shows no image, and bufer
-		' is called on the third. If SetImage raises an error, the method goes to label 11
+		' is called on the third. If SetImage raises an error, the clipboard message is shown
 		' instead.
 		Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage
 			My.Computer.Clipboard.SetImage(Image3.Item(0).Image)
@@ -58,7 +58,7 @@ Partial Friend Class Fund
 		My.Computer.Clipboard.Clear()
 		
         'неправильно вставляется в word, 26.03.2013
-		On Error GoTo 11
+		On Error GoTo 1
 		
 		My.Computer.Clipboard.SetImage(Image3.Item(1).Image)
 		k_bufer = 0
@@ -78,7 +78,7 @@ Partial Friend Class Fund
         End If
 		
 		If kk > 0 Then
-			Form33.R1.SelectionStart = kk - 21
+			Form33.R1.SelectionStart = kk - 20
 			Form33.R1.SelectionLength = 0
 		End If
 		
@@ -90,8 +90,6 @@ Partial Friend Class Fund
 		MsgBox("Ошибка доступа у буферу обмена.", MsgBoxStyle.Critical, "Ошибка")
 		Exit Sub
 11: 
-		' A failed SetImage ends the method here with no message, and only i_err_cli records it.
-		' Any figure after the failure is not pasted.
 		i_err_cli = 1
 	End Sub
 	
@@ -198,6 +196,7 @@ Partial Friend Class Fund
         grSource = Graphics.FromImage(bmSource)
 
         grSource.DrawImage(GridPictureB.Picture, New Rectangle(0, 0, W, H), New Rectangle(0, 0, GridPictureB.Picture.Width, GridPictureB.Picture.Height), GraphicsUnit.Pixel)
+        grSource.Dispose()
 
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetImage(bmSource)
@@ -228,6 +227,8 @@ Partial Friend Class Fund
 
             My.Computer.Clipboard.Clear()
         End If
+
+        bmSource.Dispose()
 
         '------------------
         kk = InStr(1, Form33.R1.Text, "Здание с подвалом")
@@ -276,13 +277,15 @@ Partial Friend Class Fund
 
         ' ipic(1) and ipic(4) decide whether the punching pictures saved in stempdir_ are pasted.
         If ipic(1) > 0 Then
-            My.Computer.Clipboard.SetImage(System.Drawing.Image.FromFile(stempdir_ & "systempic$$$5.jpg"))
+            Dim picTmp5 As System.Drawing.Image = System.Drawing.Image.FromFile(stempdir_ & "systempic$$$5.jpg")
+            My.Computer.Clipboard.SetImage(picTmp5)
             k_bufer = 0
             Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage
-                My.Computer.Clipboard.SetImage(System.Drawing.Image.FromFile(stempdir_ & "systempic$$$5.jpg"))
+                My.Computer.Clipboard.SetImage(picTmp5)
                 k_bufer = k_bufer + 1
                 If k_bufer = 3 Then Call bufer()
             Loop
+            picTmp5.Dispose()
             ' The plain N heading is used only when both moments and both horizontal forces are
             ' zero. Otherwise the heading with Ma is used.
             If _moment1 = 0 And _horizontalForce1 = 0 And _moment2 = 0 And _horizontalForce2 = 0 Then
@@ -302,13 +305,15 @@ Partial Friend Class Fund
         End If
 
         If ipic(4) > 0 Then
-            My.Computer.Clipboard.SetImage(System.Drawing.Image.FromFile(stempdir_ & "systempic$$$8.jpg"))
+            Dim picTmp8 As System.Drawing.Image = System.Drawing.Image.FromFile(stempdir_ & "systempic$$$8.jpg")
+            My.Computer.Clipboard.SetImage(picTmp8)
             k_bufer = 0
             Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage
-                My.Computer.Clipboard.SetImage(System.Drawing.Image.FromFile(stempdir_ & "systempic$$$8.jpg"))
+                My.Computer.Clipboard.SetImage(picTmp8)
                 k_bufer = k_bufer + 1
                 If k_bufer = 3 Then Call bufer()
             Loop
+            picTmp8.Dispose()
             If _moment1 = 0 And _horizontalForce1 = 0 And _moment2 = 0 And _horizontalForce2 = 0 Then
                 kk = InStr(1, Form33.R1.Text, "*** Проверка на продавливание от подколонника на действие N")
             Else
