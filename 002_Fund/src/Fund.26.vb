@@ -8,8 +8,8 @@ Partial Class Fund
     ''' R1.Text after the earlier pastes, so the order of the blocks matters.
     ''' </summary>
     Private Sub CopyReportImages()
-        ' Errors under label 1 show the clipboard message. Inside the clipboard blocks that switch
-        ' to label 11, an error ends the whole sequence silently, and nothing after it is pasted.
+        ' Errors under label 1 show the clipboard message. Inside the clipboard blocks an error
+        ' also shows that message and ends the whole sequence, and nothing after it is pasted.
         On Error GoTo 1
         krgru = _selectedIndex
         _statusMessage = ""
@@ -64,7 +64,7 @@ Partial Class Fund
             ' Clearing first keeps ContainsImage from being fooled by an image left over from an
             ' earlier paste.
             My.Computer.Clipboard.Clear()
-            On Error GoTo 11
+            On Error GoTo 1
             My.Computer.Clipboard.SetImage(polez.Image10.Image)
             k_bufer = 0
             ' SetImage is retried up to three more times until the clipboard reports an image, and
@@ -88,7 +88,7 @@ Partial Class Fund
         End If
         If os4 > 0 Then
             My.Computer.Clipboard.Clear()
-            On Error GoTo 11
+            On Error GoTo 1
             My.Computer.Clipboard.SetImage(polez.p1.Image)
             k_bufer = 0
             Do Until k_bufer >= 3 Or My.Computer.Clipboard.ContainsImage
@@ -108,7 +108,7 @@ Partial Class Fund
         End If
         If os4 > 0 Then
             My.Computer.Clipboard.Clear()
-            On Error GoTo 11
+            On Error GoTo 1
             My.Computer.Clipboard.SetImage(polez.Image1.Image)
             k_bufer = 0
             Do Until k_bufer >= 3 Or My.Computer.Clipboard.ContainsImage
