@@ -206,9 +206,9 @@ Partial Friend Class Fund
 		' A negative remainder means the earlier steps already used all the room.
 		If OffsetA3Inner < 0 Then OffsetA3Inner = 0
 
-		If FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 < OffsetB1 Then OffsetB1Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 Else OffsetB1Inner = OffsetB1
+		If FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - Math.Abs(f(_rowIndex, 22)) / 1000 < OffsetB1 Then OffsetB1Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - Math.Abs(f(_rowIndex, 22)) / 1000 Else OffsetB1Inner = OffsetB1
 		If _layerHeight2 <> 0 Then
-			If FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 - OffsetB1Inner < OffsetB2 Then OffsetB2Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - f(_rowIndex, 22) / 1000 - OffsetB1Inner Else OffsetB2Inner = OffsetB2
+			If FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - Math.Abs(f(_rowIndex, 22)) / 1000 - OffsetB1Inner < OffsetB2 Then OffsetB2Inner = FoundationWidth / 2 - f(_rowIndex, 20) / 2000 - Math.Abs(f(_rowIndex, 22)) / 1000 - OffsetB1Inner Else OffsetB2Inner = OffsetB2
 		End If
 		If _layerHeight3 <> 0 Then OffsetB3Inner = FoundationWidth / 2 - OffsetB1Inner - OffsetB2Inner - f(_rowIndex, 20) / 2000 - Math.Abs(f(_rowIndex, 22)) / 1000
 		If OffsetB3Inner < 0 Then OffsetB3Inner = 0
