@@ -114,6 +114,7 @@ Partial Class Fund
 ' Any runtime error in the function lands here and returns Nothing. If the reported size is 0,
 ' Left gets a length of -1 and raises an error, which also ends here.
 errhandler1:
+        If keyHand <> 0 Then RegCloseKey(keyHand)
     End Function
 
     ''' <summary>
@@ -240,10 +241,10 @@ m1:
                      CInt((BaseWidth - Abs(nsva11) + Abs(_rebarOffset11)) * dmas), _baseY * _flipVertical - CInt(FoundationWidth * dmas * _flipSign))
                 End If
             Else ' окружность
-                ' The circle is inset by nsva1 on every side of a BaseWidth square, so its
-                ' diameter is BaseWidth - 2*nsva1. With BaseWidth = 100, nsva1 = 10 and dmas = 2,
+                ' The circle is inset by |nsva1| on every side of a BaseWidth square, so its
+                ' diameter is BaseWidth - 2*|nsva1|. With BaseWidth = 100, nsva1 = 10 and dmas = 2,
                 ' it is drawn at (20, 20) with size 160.
-                Graff.DrawEllipse(LinePen, nsva1 * dmas, nsva1 * dmas, 2 * (BaseWidth / 2 - nsva1) * dmas, 2 * (BaseWidth / 2 - nsva1) * dmas)
+                Graff.DrawEllipse(LinePen, Abs(CInt(nsva1 * dmas)), Abs(CInt(nsva1 * dmas)), CInt(2 * (BaseWidth / 2 - Abs(nsva1)) * dmas), CInt(2 * (BaseWidth / 2 - Abs(nsva1)) * dmas))
             End If
         End If
 
