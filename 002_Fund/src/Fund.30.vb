@@ -81,7 +81,7 @@ Partial Friend Class Fund
         ' check for code 33 is skipped here and made in the report section instead, so the report
         ' explains the failure before the routine leaves.
         If krkf <> 0 And MenuItem09.Checked = True And _displaySubMode = 1 And _selectedIndex = kr1 Then
-        ElseIf (Ma / qb2 > 1 / 6 Or Mb / qa2 > 1 / 6) And f(krgru, 37) = 9 Then
+        ElseIf (Ma / (qb2 + f(krgru, 84) * 2 / 1000) > 1 / 6 Or Mb / (qa2 + f(krgru, 84) * 2 / 1000) > 1 / 6) And f(krgru, 37) = 9 Then
             kotv_trans = 33
             Exit Sub
         End If
@@ -103,7 +103,7 @@ Partial Friend Class Fund
         ' This split matches the 1/6 check above. With the report on, a negative C is caught at
         ' the report step (code 24), so the stress formulas below still run with that C.
         If krkf <> 0 And MenuItem09.Checked = True And _displaySubMode = 1 And _selectedIndex = kr1 Then
-        ElseIf Ea < 0 Or Eb < 0 Then
+        ElseIf Ea < 0 Or Eb < 0 Or Ea0 < 0 Or Eb0 < 0 Then
             kotv_trans = 24
             Exit Sub
         End If
@@ -223,7 +223,7 @@ Partial Friend Class Fund
             qga1rp = Val(LoadMenuItem.Text) + qy * qh1 * 1.15 + qyp * f(krgru, 82) * 1.15 + (_verticalForce + fndop) / qa2 / qb2 + (_moment2 + fmbdop + _horizontalForce2 * qhz) * 6 / qa2 / qa2 / qb2
             qga2rp = Val(LoadMenuItem.Text) + qy * qh1 * 1.15 + qyp * f(krgru, 82) * 1.15 + (_verticalForce + fndop) / qa2 / qb2 - (_moment2 + fmbdop + _horizontalForce2 * qhz) * 6 / qa2 / qa2 / qb2
         Else
-            qga1rp = 2 * (Val(LoadMenuItem.Text) * qa2 * qb2 + (_verticalForce + fndop) + (qy * 1.15 + qyp * f(krgru, 82) * 1.15) * qh1 * qa2 * qb2) / 3 / qb2 / Eb0
+            qga1rp = 2 * (Val(LoadMenuItem.Text) * qa2 * qb2 + (_verticalForce + fndop) + (qy * qh1 * 1.15 + qyp * f(krgru, 82) * 1.15) * qa2 * qb2) / 3 / qb2 / Eb0
             qga2rp = -qga1rp * (qa2 - 3 * Eb0) / 3 / Eb0
             If fish2 <> 0 And fish1 <> 0 And f(krgru, 56) <> 0 Then
             Else
@@ -243,8 +243,8 @@ Partial Friend Class Fund
         Else
             qga1p = 2 * (Val(LoadMenuItem.Text) / fkq * qa2 * qb2 + (_verticalForce + fndop) / fkp + (qy * qh1 + qyp * f(krgru, 82)) * qa2 * qb2) / 3 / qb2 / Eb
             qga2p = -qga1p * (qa2 - 3 * Eb) / 3 / Eb
-            qga1rp = 2 * (Val(LoadMenuItem.Text) * qa2 * qb2 + (_verticalForce + fndop) + (qy * 1.15 + qyp * f(krgru, 82) * 1.15) * qh1 * qa2 * qb2) / 3 / qb2 / Eb
-            qga2rp = -qga1rp * (qa2 - 3 * Eb) / 3 / Eb
+            qga1rp = 2 * (Val(LoadMenuItem.Text) * qa2 * qb2 + (_verticalForce + fndop) + (qy * qh1 * 1.15 + qyp * f(krgru, 82) * 1.15) * qa2 * qb2) / 3 / qb2 / Eb0
+            qga2rp = -qga1rp * (qa2 - 3 * Eb0) / 3 / Eb0
             Qgg = qga1p / 2
             If fish2 <> 0 And fish1 <> 0 And f(krgru, 56) <> 0 Then
                 ' With both directions loaded, the larger mean stress is kept here as well.
