@@ -231,8 +231,9 @@ Partial Friend Class Fund
 
             If MenuItem09.Checked Then stts = stts + "Объем бетона фундамента: " + Format(hsl2, "0.0##") + "м3" + stt
 
-            ' CShort rounds f129. A grade outside 1 to 16 leaves ii at 17. The price index is 84 +
-            ' ii, so grade 3 reads ibaza2(87).
+            ' CShort rounds f129. A grade outside 1 to 16 leaves ii at 17. Concrete prices start at
+            ' ibaza2(88) for grade 5 (B10), the first grade the menu shows, so grade 7 (B15) reads
+            ' ibaza2(90), and ii = 17 reads ibaza2(100), which holds the B15 price.
             For ii = 1 To 16
                 If CShort(f(_selectedIndex, 129)) = ii Then Exit For
             Next ii
@@ -313,7 +314,7 @@ Partial Friend Class Fund
                         If hcsh <= 25 Then
                             hsl2 = hcsh * ibaza2(104)
                         Else
-                            hsl2 = vdo * ibaza2(105)
+                            hsl2 = hcsh * ibaza2(105)
                         End If
                     End If
                 End If
@@ -326,7 +327,7 @@ Partial Friend Class Fund
 4395:   If f(_selectedIndex, 65) <= 0 Then
         Else
 
-            If f(_selectedIndex, 65) > 0 Then Asl = Asl
+            If f(_selectedIndex, 65) > 0 Then Asl = f(_selectedIndex, 66) / 1000
             If f(_selectedIndex, 67) > 0 Then Asl = Asl + f(_selectedIndex, 68) / 1000
 
             ' Same 45 degree mid-height rule, with side = sqrt(hc1) + height.
@@ -451,9 +452,11 @@ Partial Friend Class Fund
                 sr = sr * Vsl1 / Vsl2
                 If MenuItem09.Checked Then stts = stts + "Вес вывозимого грунта: " + Format(sr, "0.0##") + "т" + stt
 
-                hsl2 = sr * ibaza2(84 + ibaza2(113)) / 100
-                If MenuItem09.Checked Then stts = stts + "Стоимость (в базе) вывоза грунта: " + Format(hsl2, "0.0##") + "руб" + stt
-                h5 = h5 + hsl2
+                If ibaza2(113) >= 0 Then
+                    hsl2 = sr * ibaza2(84 + ibaza2(113)) / 100
+                    If MenuItem09.Checked Then stts = stts + "Стоимость (в базе) вывоза грунта: " + Format(hsl2, "0.0##") + "руб" + stt
+                    h5 = h5 + hsl2
+                End If
 
             End If
 
