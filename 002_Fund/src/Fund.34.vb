@@ -29,7 +29,7 @@ Partial Friend Class Fund
 			MsgBox("Для фиксации марки необходимо выполнить все расчеты, включая расчет армирования (команда ПОДКОЛОННИК) !", MsgBoxStyle.Exclamation, "Фиксация марки")
 			Exit Sub
 		End If
-		If likisp(_selectedIndex, 2) = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Red) Or likisp(_selectedIndex, 1) = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Red) And f(_selectedIndex, 122) = 0 Then
+		If (likisp(_selectedIndex, 2) = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Red) Or likisp(_selectedIndex, 1) = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Red)) And f(_selectedIndex, 122) = 0 Then
 			MsgBox("По марке получены неудовлетворительные результаты расчета !", MsgBoxStyle.Exclamation, "Фиксация марки")
 			Exit Sub
 		End If
@@ -113,9 +113,11 @@ Partial Friend Class Fund
 				f(i, 122) = 0
 				f(i, 1) = f(i, 123)
 				f(i, 2) = f(i, 124)
-				f(i, 17) = f(_selectedIndex, 126)
-				If f(i, 125) <> 2 And i = _selectedIndex Then
-					Check1(0).Checked = True
+				f(i, 17) = f(i, 126)
+				If i = _selectedIndex Then
+					If f(i, 125) <> 2 Then
+						Check1(0).Checked = True
+					End If
 					_checkIndex = Int(f(_selectedIndex, 17))
 					_checkIndex = _checkIndex - 1
 					If _checkIndex = -1 Then
