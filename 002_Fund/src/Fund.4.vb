@@ -236,14 +236,13 @@ Partial Friend Class Fund
                             xmin = -f(krgru, 19) / 2
                         End If
                         If ymax_y + f(krgru, 22) < -f(krgru, 20) / 2 And ymax_y + f(krgru, 22) + xmax_y > -f(krgru, 20) / 2 Then
-                            ' Clips the y column patch the same way as the x one, but with the
-                            ' offset term as written here.
-                            resix_y = xmax_y - Math.Abs(ymax_y + f(krgru, 22) / 2 + f(krgru, 20) / 2)
+                            ' Clips the y column patch the same way as the x one.
+                            resix_y = xmax_y - Math.Abs(ymax_y + f(krgru, 22) + f(krgru, 20) / 2)
                             xmin_y = -f(krgru, 20) / 2
                         End If
 
-                        If CInt(Math.Abs(xmin - f(krgru, 21))) <= CInt(f(krgru, 19) / 2) And xmin - f(krgru, 21) + resix > f(krgru, 19) / 2 Then resix = f(krgru, 19) / 2 - (xmin - f(krgru, 21))
-                        If CInt(Math.Abs(xmin_y + f(krgru, 22))) <= CInt(f(krgru, 20) / 2) And xmin_y + f(krgru, 22) + resix_y > f(krgru, 20) / 2 Then resix_y = f(krgru, 20) / 2 - (xmin_y + f(krgru, 22))
+                        If CInt(Math.Abs(xmin)) <= CInt(f(krgru, 19) / 2) And xmin + resix > f(krgru, 19) / 2 Then resix = f(krgru, 19) / 2 - xmin
+                        If CInt(Math.Abs(xmin_y)) <= CInt(f(krgru, 20) / 2) And xmin_y + resix_y > f(krgru, 20) / 2 Then resix_y = f(krgru, 20) / 2 - xmin_y
                     End If
 
                     ' Centre of the footing patch in metres, used as the lever arm of its vertical
