@@ -134,6 +134,8 @@ l_rgt1:                 ss3 = VB.Right(ss3, Len(ss3) - 1)
 
                     ss3 = VB.Right(ss3, Len(ss3) - 1)
 
+                Else
+                    ss3 = ""
                 End If
 
                 ' For type 12, any pad height above zero is refused.
@@ -406,10 +408,10 @@ l_4h:
             End If
 
             ' The second field of ss is dropped to reach the pad height, so "1.5/2.0/0.3"
-            ' leaves "0.3".
+            ' leaves "0.3", and "1.5/2.0" has no pad.
             If InStr(1, Text1(3).Text, "/") = 0 Then GoTo l_5h
             i1 = InStr(1, Text1(3).Text, "/")
-            If InStr(i1 + 1, Text1(3).Text, "/") = 0 Then GoTo l_5h
+            If InStr(i1 + 1, Text1(3).Text, "/") = 0 Then ss = "" : GoTo l_5h
             For i1 = (i1 + 1) To Len(Text1(3).Text)
                 If VB.Left(ss, 1) = "/" Then ss = VB.Right(ss, Len(ss) - 1) : Exit For
                 ss = VB.Right(ss, Len(ss) - 1)
@@ -906,11 +908,11 @@ lab7:
             If kr1 <> 0 Then
                 Text6(2).Text = Format(f(kr1, 39), "0.0#")
                 Text6(7).Text = Format(f(kr1, 40), "0")
-                FirstTextBox.Text = Format(f(kr1, 92), "0.0#")
+                FirstTextBox.Text = Replace(Format(f(kr1, 92), "0.0#"), ",", ".")
                 SecondTextBox.Text = Format(f(kr1, 93), "0")
-                ThirdTextBox.Text = Format(f(kr1, 94), "0.0#")
-                FourthTextBox.Text = Format(f(kr1, 97), "0.0#")
-                FifthTextBox.Text = Format(f(kr1, 98), "0.0#")
+                ThirdTextBox.Text = Replace(Format(f(kr1, 94), "0.0#"), ",", ".")
+                FourthTextBox.Text = Replace(Format(f(kr1, 97), "0.0#"), ",", ".")
+                FifthTextBox.Text = Replace(Format(f(kr1, 98), "0.0#"), ",", ".")
                 Text6(0).Text = f(kr1, 41)
                 Text6(1).Text = f(kr1, 42)
                 Text6(3).Text = f(kr1, 43)
@@ -1099,6 +1101,9 @@ lab7:
                 f_i69 = 1000
 
                 f_i75 = 0
+                f_i76 = 0
+                f_i77 = 0
+                f_i30 = 0
                 If CheckedMenuItem.Checked = True Then
                     f_i74 = 1
                 Else
@@ -1269,9 +1274,9 @@ XSXS:
                     f(i_p, 12) = -30000
                     f(i_p, 13) = -30000
                     f(i_p, 14) = -30000
-                    f(_selectedIndex, 70) = 0
-                    f(_selectedIndex, 71) = 0
-                    f(_selectedIndex, 72) = 0
+                    f(i_p, 70) = 0
+                    f(i_p, 71) = 0
+                    f(i_p, 72) = 0
                     i_p = i_p - 1
                     If i_p > 0 Then GoTo XSXS
                 End If
@@ -1292,9 +1297,9 @@ lb_2:
                     f(i_p, 12) = -30000
                     f(i_p, 13) = -30000
                     f(i_p, 14) = -30000
-                    f(_selectedIndex, 70) = 0
-                    f(_selectedIndex, 71) = 0
-                    f(_selectedIndex, 72) = 0
+                    f(i_p, 70) = 0
+                    f(i_p, 71) = 0
+                    f(i_p, 72) = 0
                     i_p = i_p + 1
                     If i_p <= kk Then GoTo lb_2
                 End If
