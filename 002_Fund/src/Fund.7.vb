@@ -112,6 +112,7 @@ Partial Friend Class Fund
         mutexvalue = CreateMutex(0, 1, "ZENMETRO-OS_")
         'проверка на запуск программы
         If Err.LastDllError = 183 Then
+            CloseHandle(mutexvalue)
             If wr_p = 12 Then
                 wr_p = 13
                 Exit Sub
@@ -186,7 +187,10 @@ Partial Friend Class Fund
         ' Only when this second name exists is the data sent; otherwise a third name decides which
         ' message is shown.
         mutexvalue = CreateMutex(0, 1, "ZENMETRO-OS_ok")
-        If Err.LastDllError = 183 Then GoTo 9494
+        If Err.LastDllError = 183 Then
+            CloseHandle(mutexvalue)
+            GoTo 9494
+        End If
         ReleaseMutex(mutexvalue)
         CloseHandle(mutexvalue)
         mutexvalue = CreateMutex(0, 1, "ZENMETRO-OS_ok!")
@@ -225,8 +229,6 @@ Partial Friend Class Fund
             End If
         End If
 
-        If hWnd <> 0 Then CloseHandle(CInt(hWnd))
-        If hwnd0 <> 0 Then CloseHandle(CInt(hwnd0))
 
         MsgBox("Ошибка экспорта данных. Возможно не загружена программа ZENMETRO-Осадка.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Отчет")
         If wr_p = 20 Then wr_p = 23
