@@ -227,7 +227,7 @@ n2:
                 End If
 
                 If MenuItem09.Checked Then sgrup = sgrup & "Приведенная длина фундамента по формуле (5.29): " & nl
-                Akp = 3.1415 * vrasch ^ 2 / 4
+                Akp = (vrasch + 2 * MGru) ^ 2
                 VRsch1 = Sqrt(Akp) - 2 * l2
                 sgrup = sgrup & "L' = корень(3.1415*D^2/4)-2*eb = " & Format(VRsch1, "0.0##") & "м" & nl
                 If VRsch1 <= 0 Then
@@ -398,7 +398,7 @@ n4:
                             hsl = hsl * Val(slu)
                             For Jk = 2 To GridPictureB.Rows - 2
                                 GridPictureB.Row = Jk : GridPictureB.Col = 5 : Jj3 = Val(GridPictureB.Text)
-                                If CShort(Jj3) = 8 And Jk = 2 Then hsl = hsl / Val(slu) : GoTo n8
+                                If CShort(Jj3) = 8 And Jk = 2 Then hsl = hsl / klg11 : GoTo n8
                                 If CShort(Jj3) = 8 And Jk > 2 Then GoTo n1
                                 GridPictureB.Col = 7 : If CSng(Val(GridPictureB.Text)) < FIrad6 Then FIrad6 = Val(GridPictureB.Text)
                                 GridPictureB.Col = 8 : If CSng(Val(GridPictureB.Text)) < CI Then CI = Val(GridPictureB.Text)
@@ -463,7 +463,7 @@ n7:
             Else
                 If MenuItem09.Checked Then sgrup = sgrup & "Не выполняется" & nl
                 If MenuItem09.Checked Then sgrup = sgrup & "Вычисляем значение pb по формуле 6.50 СП22.13330.2016" & nl
-                pb = p0 + Sy * Val(CStr(Val(slu))) * vrasch * (kF2 - keq * kF3)
+                pb = p0 + Sy * Val(slu) * vrasch * (kF2 - keq * kF3)
                 If MenuItem09.Checked Then sgrup = sgrup & "pb = p0+Sy*YI*b*(F2-keq*F3) = " & Format(pb, "0.0##") & "т/м2" & nl
             End If
 
@@ -617,7 +617,7 @@ n11:
             ' With partial uplift, the edge pressure Pmax is checked against pb, and formula
             ' 6.56 is used. Without uplift, the choice between 6.53 and 6.54 depends on ea
             ' compared with eu.
-            If B7 / 6 < MGru Then
+            If (f(krgru, 89) = 0 And B7 / 6 < MGru) Or (f(krgru, 89) = 1 And B7 / 8 < MGru) Then
                 If MenuItem09.Checked Then sgrup = sgrup & "Максимальное расчетное краевое давление по подошве фундамента Pmax = " & Format(Vl1arG, "0.0##") & "т/м2" & nl
                 If MenuItem09.Checked Then sgrup = sgrup & "( смотри расчет напряжений Gmax,ar и Gmax,br в начале отчета )" & nl
                 If MenuItem09.Checked Then sgrup = sgrup & "Проверяем условие Pmax <= pb = " & Format(pb, "0.0##") & nl
