@@ -242,6 +242,7 @@ met100:
         ' A grid spacing of 0 skips the grid; a zero step would never end the loops. The step is
         ' spacing/lraz of the 2580-twip plot: spacing 100 with lraz 1100 is about 235 twips.
         If Val(Command10.Text) = 0 Then GoTo met200
+        If lraz = 0 OrElse CInt(Val(Command10.Text) / lraz * TwipsToPixelsY(645 * 4)) = 0 Then GoTo met200
         'для удобства расчета i сетка
         For k = TwipsToPixelsY(645 * 2) To TwipsToPixelsY(645 * 4) Step Val(Command10.Text) / lraz * TwipsToPixelsY(645 * 4)
             LinePen.Color = System.Drawing.Color.White
@@ -401,11 +402,11 @@ err_Renamed:
             Check1(4).CheckState = System.Windows.Forms.CheckState.Unchecked
             If _selectedIndex <> 0 Then f(_selectedIndex, 30) = 1
         ElseIf Index = 1 And Check1(Index).CheckState = System.Windows.Forms.CheckState.Unchecked Then
-            Check1(0).CheckState = System.Windows.Forms.CheckState.Checked
-            Check1(2).CheckState = System.Windows.Forms.CheckState.Unchecked
+            Check1(0).CheckState = System.Windows.Forms.CheckState.Unchecked
+            Check1(2).CheckState = System.Windows.Forms.CheckState.Checked
             Check1(3).CheckState = System.Windows.Forms.CheckState.Unchecked
             Check1(4).CheckState = System.Windows.Forms.CheckState.Unchecked
-            If _selectedIndex <> 0 Then f(_selectedIndex, 30) = 0
+            If _selectedIndex <> 0 Then f(_selectedIndex, 30) = 2
         ElseIf Index = 1 And Check1(Index).CheckState = System.Windows.Forms.CheckState.Checked Then
             Check1(0).CheckState = System.Windows.Forms.CheckState.Unchecked
             Check1(2).CheckState = System.Windows.Forms.CheckState.Unchecked
