@@ -450,7 +450,7 @@ Friend Class vzv
 		Dim eo, av As Double
 
 		Command1.Enabled = False
-		Command1.Visible = False
+		Command1.Visible = True
 
 		h = 0
 		LayerGrid2.Col = 1
@@ -526,7 +526,14 @@ Friend Class vzv
 					If i = 1 Then gg = Val(LayerGrid2.Text)
 					If i = 2 Then eo = Val(LayerGrid2.Text)
 					If i = 3 Then av = Val(LayerGrid2.Text)
-					If i = 4 Then f = f + Val(LayerGrid2.Text) * gg
+					If i = 4 Then
+						LayerGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(12648447)
+						If Val(LayerGrid2.Text) = 0 Then
+							LayerGrid2.Text = " ?"
+							nf = 1
+						End If
+						f = f + Val(LayerGrid2.Text) * gg
+					End If
 
 				Next i
 				LayerGrid2.Text = "Есть"
