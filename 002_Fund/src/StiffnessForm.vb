@@ -13,9 +13,9 @@ Partial Friend Class jest
         If IsInitializing Then
             ' Self-weight and surcharge exclude each other. Checking one clears the other.
             If Check1.CheckState = 1 Then
+                Check4.CheckState = 0
                 Text1.Enabled = False
                 Label1.Enabled = False
-                Check4.CheckState = 0
             Else
                 Text1.Enabled = True
                 Label1.Enabled = True
@@ -756,7 +756,7 @@ Partial Friend Class jest
                 If Check1.CheckState = 1 Or Check4.CheckState = 1 Then
                     vneo1 = vneo0
                 End If
-                If Check3.CheckState = 1 And Check4.CheckState = 0 Or Check5.CheckState = 1 Then
+                If Check3.CheckState = 1 Then
                     If (Check1.CheckState = 0 And Check4.CheckState = 0) Or Check5.CheckState = 1 Then
                         If Option4.Checked Then
                             PrintLine(1, str0 & Chr(9) & VB6.Format(lx0 + vneo1, "0.0##") & Chr(9) & VB6.Format(pr, "0.0##") & Chr(9) & VB6.Format(llx, "0") & Chr(9) & VB6.Format(jx, "0.0##") & Chr(9) & VB6.Format(cx * 1000, "0.0##") & Chr(9) & VB6.Format(etaxpr, "0") & Chr(9) & VB6.Format(fpr, "0.0##") & Chr(9) & VB6.Format(cy * 1000, "0.0##") & Chr(9) & VB6.Format(nmaxpr, "0") & Chr(9) & VB6.Format(ly0, "0.0##") & Chr(9) & VB6.Format(etaxtek, "0.0###") & Chr(9) & VB6.Format(etaxt, "0") & Chr(9) & VB6.Format(lly, "0.0##") & Chr(9) & VB6.Format(nmaxtek, "0.0###") & Chr(9) & VB6.Format(nmax, "0"))
