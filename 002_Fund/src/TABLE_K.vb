@@ -100,6 +100,10 @@ Public Class table_k
                 Exit Sub
             End If
 
+            If n_line = 0 Then
+                MsgBox("Некорректные данные !", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Ошибка")
+                Exit Sub
+            End If
             y = Strings.Left(s_bufer, n_line - 1)
             y = Replace(y, ",", ".")
             s_bufer = Strings.Right(s_bufer, Len(s_bufer) - n_line)
@@ -110,6 +114,10 @@ Public Class table_k
                 Exit Sub
             End If
 
+            If n_line = 0 Then
+                MsgBox("Некорректные данные !", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Ошибка")
+                Exit Sub
+            End If
             s3 = Strings.Left(s_bufer, n_line - 1)
             s3 = Replace(s3, ",", ".")
             s_bufer = Strings.Right(s_bufer, Len(s_bufer) - n_line)
@@ -293,6 +301,7 @@ nxt_m:
             End If
         Next
         k_pos = sh_bt.MS1.Row
+        j = sh_f.FoundationGrid.Row
         sh_bt.MS1.Col = 1
         ' The selected base point text is used as the row number in sh_bt.MS1, whose columns 1 and
         ' 2 give the point's drawing position.
