@@ -44,6 +44,7 @@ Partial Friend Class Fund
 		' Row 0 and the last row are skipped. Column 4 selects the row's kind, and only kind "0"
 		' reaches the totals.
 		For i = 1 To polez.MS3.Rows - 2
+			qa_3 = 0
 			qnra_ = 0
 			qnla_ = 0
 			qnrw_ = 0
