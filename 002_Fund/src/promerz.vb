@@ -1091,7 +1091,7 @@ SloiKonec:
         ' ComboBox2 backfill down to the mouth.
         If RadioButton2.Checked = True And ng_otm > hsk Then
             gsk(0, 0) = ng_otm - hsk
-            par0 = gsk(0, 0)
+            par0 = 0.0
             ngsk(0, 0) = -ComboBox2.SelectedIndex
             slsk = slsk + 1
         Else
@@ -1253,16 +1253,16 @@ SloiKonec:
                 If (n_otm_pod - gsk(0, 0)) > dfmin Then
                     ' gg follows the level of each next layer's bottom.
                     gg = n_otm_pod - gsk(0, 0)
-                    For ng = 1 To slsk
+                    For ng = 1 To slsk - 1
                         gg = gg - gsk(ng, 0)
                         If ngsk(ng, 0) <> -3 And ngsk(ng, 0) <> -4 And ngsk(ng, 1) <> 1 And ngsk(ng, 1) <> 8 Then
                             s = s & "Требования по таблице 5.3 СП22.13330.2016 не выполняются:" & cret & "Под подошвой фундамента в пределах глубины промерзания встречаются грунты, не относящиеся к типу скальные, крупнообломочные с песчаным заполнителем, пески гравелистые, крупные и средней крупности" & cret
                             ResultBox.BackColor = Color.Orange
                             GoTo Itog
                         End If
-                        If gg <= (Val(TextBox7.Text) - df_pod) Then
+                        If gg <= dfmin Then
                             s = s & "Требования по таблице 5.3 СП22.13330.2016 выполняются" & cret
-                            Exit For
+                            GoTo Itog
                         End If
                     Next ng
                 End If
@@ -1291,13 +1291,13 @@ SloiKonec:
                 End If
                 If (n_otm_pod - gsk(0, 0)) > dfmin Then
                     gg = n_otm_pod - gsk(0, 0)
-                    For ng = 1 To slsk
+                    For ng = 1 To slsk - 1
                         gg = gg - gsk(ng, 0)
                         ' Code 8 also counts as acceptable when walking down.
                         If ngsk(ng, 0) = -3 Or ngsk(ng, 0) = -4 Or ngsk(ng, 0) = -2 Or ngsk(ng, 0) = -5 Or ngsk(ng, 1) = 1 Or ngsk(ng, 1) = 2 Or ngsk(ng, 1) = 3 Or ngsk(ng, 1) = 4 Or ngsk(ng, 1) = 9 And ngrnastr(ng) < 0 Or ngsk(ng, 1) = 8 Then
-                            If gg <= (Val(TextBox7.Text) - df_pod) Then
+                            If gg <= dfmin Then
                                 s = s & "Требования по таблице 5.3 СП22.13330.2016 выполняются" & cret
-                                Exit For
+                                GoTo Itog
                             End If
                         Else
                             s = s & "Требования по таблице 5.3 СП22.13330.2016 не выполняются:" & cret & "Под подошвой фундамента в пределах глубины промерзания встречаются грунты, не относящиеся к типу скальные, крупнообломочные с песчаным заполнителем, пески гравелистые, крупные и средней крупности, пески мелкие и пылеватые, супеси с IL<=0" & cret
@@ -1305,6 +1305,10 @@ SloiKonec:
                             GoTo Itog
                         End If
                     Next ng
+                    ' The log ends above dfmin, as in the dw <= df+2 case.
+                    s = s & "Требования по таблице 5.3 СП22.13330.2016 не выполняются:" & cret & "Отметка подошвы выше отметки промерзания грунта" & cret
+                    ResultBox.BackColor = Color.Orange
+                    GoTo Itog
                 End If
             End If
             ' These heaving top layers need the full depth: backfill items 0 and 6, codes 6 and 7,
@@ -1318,9 +1322,9 @@ SloiKonec:
                     GoTo Itog
                 End If
             End If
-            ' Code 5 with IL < 0.25 may sit up to half the frost depth higher, so it is tested
-            ' against dfmink.
-            If ngsk(0, 1) = 5 And ngrnastr(0) < 0.25 Then
+            ' Code 5 with IL < 0.25, and backfill item 1 (loam or clay with IL < 0.25), may sit up
+            ' to half the frost depth higher, so they are tested against dfmink.
+            If (ngsk(0, 1) = 5 And ngrnastr(0) < 0.25) Or ngsk(0, 0) = -1 Then
                 If n_otm_pod <= dfmink Then
                     s = s & "Требования по таблице 5.3 СП22.13330.2016 выполняются" & cret
                 Else
