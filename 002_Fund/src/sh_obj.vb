@@ -75,7 +75,7 @@ Friend Class sh_obj
     End Sub
 	
 	Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3.Click
-		Dim ch10, ch9, ch8, ch7, bc7, bc6, bc5 As String
+		Dim ch10, ch9, ch8, ch7, bc7, bc6, bc5, bc4, bc3 As String
 		Dim i, col, i1 As Short
         ' Row 0 is the header.
         If ObjectsGrid.Row = 0 Then Exit Sub
@@ -99,6 +99,8 @@ Friend Class sh_obj
 			ObjectsGrid.Col = 4 : bc7 = ObjectsGrid.Text
 			ObjectsGrid.Col = 5 : bc6 = ObjectsGrid.Text
 			ObjectsGrid.Col = 6 : bc5 = ObjectsGrid.Text
+			ObjectsGrid.Col = 8 : bc4 = ObjectsGrid.Text
+			ObjectsGrid.Col = 9 : bc3 = ObjectsGrid.Text
 			' Column 7 holds a cell colour rather than text, so the hidden Text1 carries it to the
 			' row above.
 			ObjectsGrid.Col = 7   : Text1.BackColor = ObjectsGrid.CellBackColor
@@ -112,6 +114,8 @@ Friend Class sh_obj
             ObjectsGrid.Col = 5  : ObjectsGrid.Text = bc6
             ObjectsGrid.Col = 6  : ObjectsGrid.Text = bc5
             ObjectsGrid.Col = 7  : ObjectsGrid.CellBackColor = Text1.BackColor
+            ObjectsGrid.Col = 8  : ObjectsGrid.Text = bc4
+            ObjectsGrid.Col = 9  : ObjectsGrid.Text = bc3
 		Next 
 		' After every later row moves up one, the now-duplicate last row is dropped.
 		ObjectsGrid.Rows = ObjectsGrid.Rows - 1
@@ -171,8 +175,7 @@ Friend Class sh_obj
 			Exit Sub
 		End If
 456:
-		sh_bt.MS1.Row = i1
-		sh_bt.MS1.Col = i2
+		If ObjectsGrid.Col = 1 Then sh_bt.MS1.Row = i1 : sh_bt.MS1.Col = i2
         If ObjectsGrid.Col = 2 Then st = InputBox("Задайте привязку X центра объекта к базовой точке,мм:", "Дополнительные объекты")
 		If ObjectsGrid.Col = 3 Then st = InputBox("Задайте привязку Y центра объекта к базовой точке,мм:", "Дополнительные объекты")
 		If ObjectsGrid.Col = 4 Then st = InputBox("Задайте размер в плане X объекта,мм:", "Дополнительные объекты")
@@ -186,8 +189,7 @@ Friend Class sh_obj
             Exit Sub
 		End If
 		If ObjectsGrid.Col = 7 Then
-			Cdia1Color.ShowDialog()
-			ObjectsGrid.CellBackColor = Cdia1Color.Color
+			If Cdia1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then ObjectsGrid.CellBackColor = Cdia1Color.Color
 			Exit Sub
         End If
 
