@@ -38,7 +38,7 @@ Partial Public Class stoyka
             If er = vbNo Then Return
             ' The prompt comes after the index check, so choosing the last row does nothing and
             ' shows no message.
-            ItemsGrid.Rows.Remove(ItemsGrid.CurrentRow)
+            If Not ItemsGrid.CurrentRow.IsNewRow Then ItemsGrid.Rows.Remove(ItemsGrid.CurrentRow)
         End If
     End Sub
 

@@ -42,7 +42,7 @@ Partial Public Class stoyka
         End If
         If LoadDataGrid2.CurrentRow.Index = 0 Or LoadDataGrid2.CurrentRow.Index <= LoadDataGrid2.RowCount - 2 Then
             If MsgBox("Удалить текущую строку ?", vbQuestion + vbYesNo, "Таблица") = vbNo Then Return
-            LoadDataGrid2.Rows.Remove(LoadDataGrid2.CurrentRow)
+            If Not LoadDataGrid2.CurrentRow.IsNewRow Then LoadDataGrid2.Rows.Remove(LoadDataGrid2.CurrentRow)
         End If
     End Sub
 
