@@ -153,19 +153,19 @@ Partial Public Class stoyka
             For idx = 0 To LoadDataGrid2.RowCount - 2
                 If LoadDataGrid2(1, idx).Value = Nothing Then
                     MsgBox("В таблице грунтовых слоев не заданы все толщины грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                    Exit Sub
+                    GoTo 444
                 End If
                 If CShort(LoadDataGrid2(1, idx).Value) = 0 Then
                     MsgBox("В таблице грунтовых слоев не заданы все толщины грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                    Exit Sub
+                    GoTo 444
                 End If
                 If LoadDataGrid2(0, idx).Value = Nothing Then
                     MsgBox("В таблице грунтовых слоев не заданы все типы грунтов слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                    Exit Sub
+                    GoTo 444
                 End If
                 If LoadDataGrid2(2, idx).Value = Nothing Then
                     MsgBox("В таблице грунтовых слоев не заданы сруктура для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                    Exit Sub
+                    GoTo 444
                 End If
                 ' A topsoil row is allowed only as the first row. It may not be thicker than
                 ' d.
@@ -174,13 +174,13 @@ Partial Public Class stoyka
                 End If
                 If idx > 0 And LoadDataGrid2(0, idx).Value = "Почвенно-растительный слой" Then
                     MsgBox("Почвенно-растительный слой следует задавать только верхним слоем.", MsgBoxStyle.Critical, "Исходные данные")
-                    Exit Sub
+                    GoTo 444
                 End If
                 If idx = 0 And layered Then
                     topH = CShort(LoadDataGrid2(1, idx).Value)
                     If topH > Val(TextBoxFour.Text) Then
                         MsgBox("Толщина почвенно-растительного слоя превысила глубину заделки опоры d.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                 End If
                 ' Each layer except the topsoil row is tried in PrimaryComboBox. Grid item
@@ -216,7 +216,7 @@ Partial Public Class stoyka
             ' The grid must reach at least the depth d.
             If sumH < dMm Then
                 MsgBox("В таблице грунтовых слоев суммарная толщина грунтовых слоев меньше заданной глубины заделки опоры d.", MsgBoxStyle.Critical, "Исходные данные")
-                Exit Sub
+                GoTo 444
             End If
             cIAvg = 0
             cIIAvg = 0
@@ -238,21 +238,21 @@ Partial Public Class stoyka
                 Else
                     layerH(1) = layerH(1) + topH - 300
                     reducedFlag = 1
-                    If InStr(ItemsGrid(0, 1).Visible.ToString(), "IL") > 0 Then
+                    If InStr(LoadDataGrid2(0, 1).Value.ToString(), "IL") > 0 Then
                         If LoadDataGrid2(9, 1).Value = Nothing Then
                             tmp = 0.9
                         Else
-                            If Val(Replace(LoadDataGrid2(9, idx).Value.ToString(), ",", ".")) <= 0.5 Then
+                            If Val(Replace(LoadDataGrid2(9, 1).Value.ToString(), ",", ".")) <= 0.5 Then
                                 tmp = 0.9
                             End If
-                            If Val(Replace(LoadDataGrid2(9, idx).Value.ToString(), ",", ".")) > 0.5 Then
+                            If Val(Replace(LoadDataGrid2(9, 1).Value.ToString(), ",", ".")) > 0.5 Then
                                 tmp = 1
                             End If
                         End If
                     Else
                         If LoadDataGrid2(10, 1).Value = Nothing Then
                             MsgBox("В таблице грунтовых слоев для второго слоя не задана плотность песчаного грунта.", MsgBoxStyle.Critical, "Исходные данные")
-                            Exit Sub
+                            GoTo 444
                         End If
                         If LoadDataGrid2(10, 1).Value.ToString() = "Плотный" Then
                             tmp = 0.7
@@ -286,35 +286,35 @@ Partial Public Class stoyka
                     End If
                     If LoadDataGrid2(5, idx).Value = Nothing Then
                         MsgBox("В таблице грунтовых слоев не задано значение ФI для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If Val(Replace(LoadDataGrid2(5, idx).Value.ToString(), ",", ".")) = 0 Then
                         MsgBox("В таблице грунтовых слоев не задано значение ФI для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If LoadDataGrid2(6, idx).Value = Nothing Then
                         MsgBox("В таблице грунтовых слоев не задано значение ФII для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If Val(Replace(LoadDataGrid2(6, idx).Value.ToString(), ",", ".")) = 0 Then
                         MsgBox("В таблице грунтовых слоев не задано значение ФII для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If LoadDataGrid2(7, idx).Value = Nothing Then
                         MsgBox("В таблице грунтовых слоев не задано значение YI для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If Val(Replace(LoadDataGrid2(7, idx).Value.ToString(), ",", ".")) = 0 Then
                         MsgBox("В таблице грунтовых слоев не задано значение YI для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If LoadDataGrid2(8, idx).Value = Nothing Then
                         MsgBox("В таблице грунтовых слоев не задано значение E для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If Val(Replace(LoadDataGrid2(8, idx).Value.ToString(), ",", ".")) = 0 Then
                         MsgBox("В таблице грунтовых слоев не задано значение E для всех грунтовых слоев.", MsgBoxStyle.Critical, "Исходные данные")
-                        Exit Sub
+                        GoTo 444
                     End If
                     If LoadDataGrid2(9, idx).Value = Nothing Then
                         LoadDataGrid2(9, idx).Value = "0"
@@ -451,12 +451,12 @@ Partial Public Class stoyka
                         ' IL is printed only for the deepest layer within d. That is the layer
                         ' whose IL was kept in ilValue.
                         If idx = maxLayer Then
-                            If InStr(LoadDataGrid2(0, idx).Visible.ToString(), "IL") > 0 Then
+                            If InStr(LoadDataGrid2(0, idx).Value.ToString(), "IL") > 0 Then
                                 rep = rep & Label32.Text & " " & Format(ilValue, fmt) & nl
                             End If
                         Else
                             If layerH(idx + 1) = 0 Then
-                                If InStr(LoadDataGrid2(0, idx).Visible.ToString(), "IL") > 0 Then
+                                If InStr(LoadDataGrid2(0, idx).Value.ToString(), "IL") > 0 Then
                                     rep = rep & Label32.Text & " " & Format(ilValue, "0.0###") & nl
                                 End If
                             End If
@@ -1249,7 +1249,7 @@ Partial Public Class stoyka
                                 fb1 = lBeam1 * bBeam1 * (gcI + gPhi1)
                                 If OptionCheckBox.Checked Then
                                     rep = rep & "Сила от общего давление грунта на ригель:" & nl
-                                    rep = rep & "Fb1 = Lb1*Bb1*(GcI+Gф1) = " & Format(lBeam1, fmt) & "*" & Format(bBeam1, fmt) & "*(" & Format(gcI / kUnit, fmt) & "+" & Format(gPhi1 / kUnit, fmt) & ")*(1+0.3/" & Format(lBeam1, fmt) & ") = " & Format(fb1 / kUnit, fmt) & unitF & nl
+                                    rep = rep & "Fb1 = Lb1*Bb1*(GcI+Gф1) = " & Format(lBeam1, fmt) & "*" & Format(bBeam1, fmt) & "*(" & Format(gcI / kUnit, fmt) & "+" & Format(gPhi1 / kUnit, fmt) & ") = " & Format(fb1 / kUnit, fmt) & unitF & nl
                                 End If
                             End If
                             ' Beam terms are zeroed for the variants that lack them. This
@@ -1761,6 +1761,14 @@ Partial Public Class stoyka
         Exit Sub
 1:
         MsgBox("Ошибка вычислений.", MsgBoxStyle.Critical, "Ошибка")
+        ' Puts back the single-soil controls once they were saved (saved(1) is "True" or "False").
+        If Module1.b_mno And saved(1) <> "" Then
+            PrimaryComboBox.SelectedIndex = Val(saved(0))
+            RadioButtonOne.Checked = saved(1)
+            If Not RadioButtonOne.Checked Then RadioButtonTwo.Checked = True
+            TextBoxOne.Text = saved(2) : TextBoxSeven.Text = saved(3) : TextBoxTwo.Text = saved(4) : TextBoxEight.Text = saved(5)
+            TextBoxThree.Text = saved(6) : ParameterTextBox28.Text = saved(7) : TextBox32.Text = saved(8)
+        End If
         ' Resume 3 clears the error state and leaves through "On Error GoTo 0" and Exit Sub.
         Resume 3
 2:
