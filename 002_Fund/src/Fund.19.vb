@@ -102,7 +102,6 @@ Partial Friend Class Fund
 			MomentAt111 = MomentAt111 + ((ngmin111 - GemPrices(_rowIndex, 10)) * Span ^ 2 / 6)
 			MomentAt111 = MomentAt111 * FoundationWidth
 		End If
-		MomentAt111 = MomentAt111
 		' This guards against division by zero when Span is 0. In DesignMode 0 the shear is
 		' divided by FoundationWidth below together with the moment.
 		If Span <> 0 Then

@@ -163,7 +163,6 @@ Partial Friend Class Fund
             MomentAt111 = MomentAt111 + (ngmin111 - GemPrices(_rowIndex, 12)) * Math.Pow(Span, 2) / 6
             MomentAt111 = MomentAt111 * BaseWidth
         End If
-        MomentAt111 = MomentAt111
         ' Dividing the full-width moment by Span gives the shear; a zero Span would make that
         ' division produce infinity or NaN, so the shear is forced to 0 instead. In DesignMode 0
         ' the shear is divided by BaseWidth below together with the moment.

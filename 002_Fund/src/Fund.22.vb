@@ -541,7 +541,6 @@ TakeAreaA:
             If Not Module1.b_arm And iris = 4 And crackFlag = "!" And srastre <> "" And MenuItem09.Checked Then _reportText &= "(Подобран по результам расчета на трещинообразование)" & vbCrLf
             If iris = 4 And srastre <> "" And MenuItem09.Checked Then _reportText &= srastre & vbCrLf
             diamText = diamStr & percentMark
-            qrdna = qrdna
             ' Bar utilization is (required − areaExcess) divided by the area of ikoa bars.
             ' Example: 8.38 cm² on 4 bars of 18 mm (10.18 cm²) gives 0.82.
             nkiom = (asReq - areaExcess) / (Val(diamStr) ^ 2 * 3.141592654 / 4 / 1000000.0 * ikoa)
@@ -1036,8 +1035,6 @@ TakeAreaB:
             If Not Module1.b_arm And iris = 4 And crackFlag = "!" And srastre <> "" And MenuItem09.Checked Then _reportText &= "(Подобран по результам расчета на трещинообразование)" & vbCrLf
             If iris = 4 And srastre <> "" And MenuItem09.Checked Then _reportText &= srastre & vbCrLf
             diamText = diamStr & percentMark
-            qrdna = qrdna
-            qrdnb = qrdnb
             If nkiom < (asReq - areaExcess) / (Val(diamStr) ^ 2 * 3.141592654 / 4 / 1000000.0 * ikob) Then
                 nkiom = (asReq - areaExcess) / (Val(diamStr) ^ 2 * 3.141592654 / 4 / 1000000.0 * ikob)
                 ratio = nkiom
