@@ -67,6 +67,49 @@ Public Class HandlerTests
     End Sub
 
     <Fact>
+    Public Sub Stoyka_DeletingTheOnlyRowOfAnEmptyLoadTable_KeepsTheTable()
+        Dim main = Ui.StartAnew()
+        Dim st = StoykaCase1(main)
+        ' "Удалить текущую строку ?" - "Да"
+        Ui.Answers("Таблица") = DialogResult.Yes
+        Dim rows = Ui.Run(Function()
+                              st.ItemsGrid.Rows.Clear()
+                              st.ItemsGrid.CurrentCell = st.ItemsGrid(0, 0)
+                              st.Button2.PerformClick()
+                              Return st.ItemsGrid.RowCount
+                          End Function)
+        Ui.Answers.Remove("Таблица")
+        Ui.Run(Sub() st.Close())
+        Assert.Equal(1, rows)
+    End Sub
+
+    <Fact>
+    Public Sub LayeredPost_TopsoilOver300mmAboveClay_IsCalculated()
+        Dim main = Ui.StartAnew()
+        Dim st = StoykaCase1(main)
+        ' "Многослойное основание": topsoil 400 mm over loam with IL 0.6; d 800, taken as 800 - 300 = 500 mm (the demo limit)
+        Ui.Run(Sub()
+                   If Not Global.Fund.Module1.b_mno Then st.Button7.PerformClick()
+                   st.TextBoxFour.Text = "800"
+                   st.TextBox3.Text = "0.01"
+                   st.OptionCheckBox.Checked = False
+                   st.LoadDataGrid2.Rows.Clear()
+                   st.LoadDataGrid2.Rows.Add("Почвенно-растительный слой", "400", "Ненарушена")
+                   st.LoadDataGrid2.Rows.Add("Суглинки ( IL > 0.5 )", "1000", "Ненарушена", "10", "12", "18", "20", "1.9", "8000", "0.6")
+               End Sub)
+        Dim seen = Ui.Messages.Count
+        Ui.Run(Sub() st.Button4.PerformClick())
+        Dim ratio = Ui.Run(Function() st.TextBox1.Text)
+        Ui.Run(Sub()
+                   st.Button7.PerformClick()
+                   st.Close()
+               End Sub)
+        Assert.Empty(Ui.Messages.Skip(seen))
+        Dim q As Double
+        Assert.True(Double.TryParse(ratio, q) AndAlso q > 0 AndAlso Not Double.IsInfinity(q), ratio)
+    End Sub
+
+    <Fact>
     Public Sub SeismicAndSoilCategoryChoicesAreSavedWithTheProject()
         Dim main = Ui.StartAnew()
         Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "zen_" & Guid.NewGuid().ToString("N"))).FullName

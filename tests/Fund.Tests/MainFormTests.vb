@@ -183,13 +183,33 @@ Public Class MainFormTests
                                 main.cmdrasch(6).PerformClick()
                                 main.Button4.PerformClick()
                                 Dim r = {M.f(1, 122), M.f(1, 1)}
-                                ' unlocking gives the mark back its Bmin and the button its check mode
+                                ' unlocking gives the mark back its Bmin and the button its check mode, even with a result shown red
+                                M.likisp(1, 2) = Drawing.ColorTranslator.ToOle(Drawing.Color.Red)
                                 main.Button4.PerformClick()
+                                M.likisp(1, 2) = 0
                                 main.deded.Checked = False
                                 Return r
                             End Function)
         Assert.Equal({1.0F, b}, locked)
         Assert.Equal({0.0F, bmin}, {M.f(1, 122), M.f(1, 1)})
+    End Sub
+
+    <Fact>
+    Public Sub RoundMark_IsCheckedForBearingWithTheSideOfItsEqualSquare()
+        Ui.EnterMark(main, "Ф1", "60")
+        ' "Квадр." turns the sole round; "Всегда выполнять проверку по несущей способности" adds section 5.7 to the report
+        Dim report = Ui.Run(Function()
+                                main.Command3(2).PerformClick()
+                                main.m_nesush.PerformClick()
+                                main.CalculateMenuItem.PerformClick()
+                                main.m_nesush.PerformClick()
+                                main.Command3(2).PerformClick()
+                                Global.Fund.My.MyProject.Forms.Form33.Hide()
+                                Return Global.Fund.My.MyProject.Forms.Form33.R1.Text
+                            End Function)
+        Dim d = Num(report, "Диаметр фундамента b")
+        Assert.True(d > 0, report)
+        Assert.Equal(Math.Sqrt(3.1415 * d * d / 4), Num(report, "L' = корень(3.1415*D^2/4)-2*eb"), 0.001)
     End Sub
 
     <Fact>
@@ -206,5 +226,24 @@ Public Class MainFormTests
         Assert.True(Ui.Run(Function() main.Text1(1).Visible))
         Assert.Equal(1, CInt(M.kk))
         Ui.Run(Sub() main.InputCommand1.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub MarkOpenedAgainOnRussianWindows_KeepsItsFractionalSoilData()
+        ' a new mark's soil weights: γ'II 1.7 in Text6(2); 1.8, 1.8 and 1.2 in ThirdTextBox, FourthTextBox and FifthTextBox
+        Ui.EnterMark(main, "Ф1", "60")
+        ' on Russian Windows (decimal comma) "Применить" opens the mark with the fields filled from it, "Применить" again stores them
+        Ui.Run(Sub()
+                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+                   Try
+                       main.Text1(0).Text = "Ф1"
+                       main.InputCommand0.PerformClick()
+                       main.InputCommand0.PerformClick()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                   End Try
+               End Sub)
+        Assert.Equal({1.7F, 1.8F, 1.8F, 1.2F}, {M.f(1, 39), M.f(1, 94), M.f(1, 97), M.f(1, 98)})
     End Sub
 End Class

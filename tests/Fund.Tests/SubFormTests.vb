@@ -159,6 +159,36 @@ Public Class SubFormTests
     End Sub
 
     <Fact>
+    Public Sub Frost_BaseOnGravellySandReachingBelowTheFrostDepthNearWaterMeetsTable53()
+        Dim s = OpenBoreholes()
+        Dim water = Ui.Run(Function() s.Check4.Checked)
+        Dim p = Ui.Run(Function()
+                           kk = 0
+                           OneBorehole(s)
+                           ' the 5 m layer turned into gravelly sand (code 1), split at the water 1.35 m under the mouth
+                           SetRow(s.DetailGrid1, 1, "1", "Песок гравелистый", "25", "1200/3600", "1.9", "20", "2", "0.35", "Нет", "1")
+                           lskv(1, 1) = 2 : lskv(1, 3) = 1 : lskv(1, 32) = 1350 : lskv(1, 33) = 3650
+                           s.Check4.Checked = True
+                           s.DetailGrid4.Rows = 2
+                           SetRow(s.DetailGrid4, 1, "Ф1", "0.2", "0/0", "0")
+                           s.Text1.Text = "152.35"
+                           s.Button1.PerformClick()
+                           Dim pr = Global.Fund.My.MyProject.Forms.promerz
+                           pr.RadioButton1.Checked = True : pr.RadioButton3.Checked = True : pr.RadioButton6.Checked = True
+                           pr.Combo1.SelectedItem = "Москва"
+                           pr.ComboBox4.SelectedIndex = 0
+                           pr.Button1.PerformClick()
+                           Return (pr.ResultBox.Text, pr.ResultBox.BackColor)
+                       End Function)
+        Ui.Run(Sub() s.Check4.Checked = water)
+        ' base -0.2, df = 1.1·0.34·√19.9 = 1.668: the sand goes on to -5.0, below -1.668
+        Assert.Contains("случай: dw <= df+2", p.Item1)
+        Assert.Contains("Требования по таблице 5.3 СП22.13330.2016 выполняются", p.Item1)
+        Assert.DoesNotContain("не выполняются", p.Item1)
+        Assert.NotEqual(Drawing.Color.Orange, p.Item2)
+    End Sub
+
+    <Fact>
     Public Sub CollapseTable_CopiedFromOneBoreholeAndPastedIntoAnother()
         Dim s = OpenBoreholes()
         Ui.Run(Sub()
@@ -219,6 +249,39 @@ Public Class SubFormTests
         count("1")
         Assert.Equal("Скважина С1. Не заданы данные по просадке в конце просадочного слоя.", check())
         Assert.Equal({1.0F, 1.5F}, {nskv(1, 1), nskv(1, 2)})
+    End Sub
+
+    <Fact>
+    Public Sub Layer_AppendedToABoreholeOf29Layers()
+        Dim s = OpenBoreholes()
+        Ui.Run(Sub()
+                   OneBorehole(s)
+                   lskv(1, 1) = 29
+                   For i = 2 To 30 : lskv(1, i) = 1 : lskv(1, i + 30) = 100 : Next
+                   Click(s.Label14)
+                   ' the blank row under the 29 layers, soil set row 1
+                   s.BoreholeLayerGrid.Row = 30
+                   s.DetailGrid1.Row = 1
+                   Click(s.Label4)
+               End Sub)
+        Assert.Equal({30S, 1S}, {lskv(1, 1), lskv(1, 31)})
+    End Sub
+
+    <Fact>
+    Public Sub Groundwater_TypedWithACommaIsJudgedByItsValue()
+        Dim s = OpenBoreholes()
+        Ui.Run(Sub() OneBorehole(s))
+        ' "УГВ" of С1 (mouth 152.35), typed after a double click on its cell
+        Dim type = Sub(value As String) Ui.Typing(New Dictionary(Of String, String) From {{"Скважина", value}},
+                      Sub()
+                          s.BoreholeGrid.Row = 1 : s.BoreholeGrid.Col = 2
+                          Ui.Raise(s.BoreholeGrid, "OnDoubleClick", EventArgs.Empty)
+                      End Sub)
+        type("152,5")
+        Assert.Contains("Отметка УГВ не должна превышать отметку устья скважины.", Said())
+        Assert.Equal("151", Ui.Run(Function() Cell(s.BoreholeGrid, 1, 2)))
+        type("152,3")
+        Assert.Equal("152.3", Ui.Run(Function() Cell(s.BoreholeGrid, 1, 2)))
     End Sub
 
     <Fact>

@@ -114,6 +114,25 @@ Public Class NextSampleCommandTests
     End Sub
 
     <Fact>
+    Public Sub GroundFileWithCodeLeftWithoutMaterial_BuildsAllBodies()
+        WriteRtr("G",
+                 "#Земля;ИГЭ1", "0;0;-5000;0", "10000;0;-5000;0", "10000;10000;-5000;0", "0;10000;-5000;0",
+                 "#Земля;ИГЭ2", "0;0;-9000;-5000", "10000;0;-9000;-5000", "10000;10000;-9000;-5000", "0;10000;-9000;-5000",
+                 "$$kol:2", "$$X:0", "$$Y:0", "$$kol1:2    ", "ИГЭ1;R200G180B100#", "ИГЭ2;R120G80B40#")
+        Dim status = Run(Sub(f)
+                             Find(Of DataGridView)(f, "dgv1")(1, 0).Value = "Песок"
+                             Find(Of RadioButton)(f, "RadioButton2").Checked = True
+                         End Sub)
+
+        Assert.Equal(Result.Succeeded, status)
+        Assert.Empty(messages)
+        Dim bodies = All(Of FamilyInstance)()
+        Assert.Equal({"ИГЭ1_ZENMETRO", "ИГЭ2_ZENMETRO"}, bodies.Select(Function(b) b.Name))
+        Assert.Equal(MaterialId("Песок"), bodies(0).Symbol.LookupParameter("Грунт").Value)
+        Assert.False(File.Exists(Path.Combine(dir, "torevit$$$.rfa")))
+    End Sub
+
+    <Fact>
     Public Sub TrenchFile_BuildsThreePointBodiesAndJoinsOneCode()
         WriteRtr("T",
                  "#Земля;ИГЭ1", "0;0;-2000;0", "3000;0;-2000;0", "0;3000;-2000;0",
@@ -141,6 +160,8 @@ Public Class NextSampleCommandTests
     Public Sub RebarFile_BuildsFootingWithMeshThenMirrorsAndTurnsIt()
         WriteRtr("""A500"",""A400"",""A240"",""B500""", "1",
                  """F1"",""fund"",1000,500,30,""X"",0",
+                 """a1"",100,250,500,0,100,0,300",
+                 """a2"",100,750,500,0,200,0,300",
                  """podg"",1,-100,-100,-100,1200,1200,100",
                  """pl1"",1,0,0,0,1000,1000,300",
                  """arm"",""1""", "12,5,1000,50,50,50,950,900",
@@ -153,13 +174,15 @@ Public Class NextSampleCommandTests
         Assert.Equal(72, All(Of RebarBarType)().Count)
         Dim family = All(Of Family)().Single()
         Assert.Equal("F1-1", family.Name)
-        Assert.Equal(2, family.Extrusions.Count)
+        Assert.Equal(4, family.Extrusions.Count)
         ' Only the mirrored copy is left, turned by -30° about (1000, 500) mm.
         Dim footing = All(Of FamilyInstance)().Single()
         Assert.Equal("F1-1", footing.Name)
         Assert.True(footing.Mirrored)
         Assert.Equal(-Math.PI / 6, footing.Rotation, 6)
         Assert.Equal(1000.0 * 1000 * 300 / FootToMm ^ 3, CDbl(footing.LookupParameter("Фундамент, м3").Value), 3)
+        ' The round holes' areas (100 and 200 mm) are taken out of the 1200 x 1200 x 100 mm layer.
+        Assert.Equal((1200.0 * 1200 - Math.PI * (100 ^ 2 + 200 ^ 2) / 4) * 100 / FootToMm ^ 3, CDbl(footing.LookupParameter("Подготовка, м3").Value), 3)
         Dim bars = All(Of Rebar)()
         Assert.Equal(2, bars.Count)
         Assert.All(bars, Sub(b)
