@@ -75,6 +75,19 @@ Partial Public Class NextSampleCommand
 
     End Function 'CrExtrusion_arc
 
+    ''' <summary>
+    ''' Builds a round sub-slab (shape code "100", diameter il, height ih at ix, iy, iz) and, under a
+    ''' column or foundation, its 50 mm pad on top, and adds their volumes to vb_f and vb_podl.
+    ''' </summary>
+    Sub CrSubSlab_arc(family As Document)
+        CrExtrusion_arc(family, New XYZ(ix / _foot_to_mm, iy / _foot_to_mm, iz / _foot_to_mm), il / _foot_to_mm, ih / _foot_to_mm)
+        vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
+        If stip = "kol" Or stip = "fund" Then
+            CrExtrusion_arc(family, New XYZ(ix / _foot_to_mm, iy / _foot_to_mm, (iz + ih) / _foot_to_mm), il / _foot_to_mm, 50 / _foot_to_mm)
+            vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
+        End If
+    End Sub
+
     Function GetMaterial(family As Document, materialName As String) As Material
         Return New FilteredElementCollector(family) _
             .OfClass(GetType(Material)).OfType(Of Material)() _
@@ -147,13 +160,15 @@ Partial Public Class NextSampleCommand
 Point1:
         ' With a podg code and a shape other than "1", the dimensions are read but no layer is
         ' built.
-        If skod = "podg" And skod1 = "1" Then
+        If skod = "podg" Then
             Input(1, ix) 'X
             Input(1, iy) 'Y
             Input(1, iz) 'Z
             Input(1, il) 'Length
             Input(1, ib) 'Width
             Input(1, ih) 'Height
+        End If
+        If skod = "podg" And skod1 = "1" Then
             CrExtrusion(family,
                             New XYZ(ix / _foot_to_mm,
                                     iy / _foot_to_mm,
@@ -173,13 +188,6 @@ Point1:
                 vb_podb = vb_podg
                 vb_podg = 0
             End If
-        ElseIf skod = "podg" Then
-            Input(1, ix) 'X
-            Input(1, iy) 'Y
-            Input(1, iz) 'Z
-            Input(1, il) 'Length
-            Input(1, ib) 'Width
-            Input(1, ih) 'Height
         End If
         ' Reads the code pair after the layer so the checks below see the slab code.
         If skod = "podg" Then
@@ -383,17 +391,7 @@ Podk1:
                                 ih / _foot_to_mm)
                 vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
             End If
-            If skod1 = "100" Then
-                CrExtrusion_arc(family,
-                                New XYZ(ix / _foot_to_mm,
-                                        iy / _foot_to_mm,
-                                        iz / _foot_to_mm
-                                        ),
-                                il / _foot_to_mm, 'Diametr
-                                ih / _foot_to_mm 'Height
-                                )
-                vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
-            End If
+            If skod1 = "100" Then CrSubSlab_arc(family)
 
 
             'фундамент
@@ -407,19 +405,6 @@ Podk1:
                             ib / _foot_to_mm,
                             50 / _foot_to_mm)
                 vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
-            End If
-
-            If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
-                CrExtrusion_arc(family,
-                            New XYZ(ix / _foot_to_mm,
-                                    iy / _foot_to_mm,
-                                    (iz + ih) / _foot_to_mm
-                                    ),
-                            il / _foot_to_mm, 'Diametr
-                            50 / _foot_to_mm 'Height
-                            )
-                vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
-
             End If
 
             ' After the first sub-slab, up to three more "podk" records are taken in the nested
@@ -451,17 +436,7 @@ Podk1:
                     vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
 
                 End If
-                If skod1 = "100" Then
-                    CrExtrusion_arc(family,
-                                New XYZ(ix / _foot_to_mm,
-                                        iy / _foot_to_mm,
-                                        iz / _foot_to_mm
-                                        ),
-                                il / _foot_to_mm, 'Diametr
-                                ih / _foot_to_mm 'Height
-                                )
-                    vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
-                End If
+                If skod1 = "100" Then CrSubSlab_arc(family)
                 If (stip = "kol" Or stip = "fund") And skod1 <> "100" Then
                     CrExtrusion(family,
                                 New XYZ(ix / _foot_to_mm,
@@ -473,17 +448,6 @@ Podk1:
                                 50 / _foot_to_mm)
 
                     vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
-                End If
-                If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
-                    CrExtrusion_arc(family,
-                                New XYZ(ix / _foot_to_mm,
-                                        iy / _foot_to_mm,
-                                        (iz + ih) / _foot_to_mm
-                                        ),
-                                il / _foot_to_mm, 'Diametr
-                                50 / _foot_to_mm 'Height
-                                )
-                    vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
                 End If
 
                 Input(1, skod)
@@ -512,17 +476,7 @@ Podk1:
                                     ih / _foot_to_mm)
                         vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
                     End If
-                    If skod1 = "100" Then
-                        CrExtrusion_arc(family,
-                                    New XYZ(ix / _foot_to_mm,
-                                            iy / _foot_to_mm,
-                                            iz / _foot_to_mm
-                                            ),
-                                    il / _foot_to_mm, 'Diametr
-                                    ih / _foot_to_mm 'Height
-                                    )
-                        vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
-                    End If
+                    If skod1 = "100" Then CrSubSlab_arc(family)
                     If (stip = "kol" Or stip = "fund") And skod1 <> "100" Then
                         CrExtrusion(family,
                                     New XYZ(ix / _foot_to_mm,
@@ -533,17 +487,6 @@ Podk1:
                                     ib / _foot_to_mm,
                                     50 / _foot_to_mm)
                         vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
-                    End If
-                    If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
-                        CrExtrusion_arc(family,
-                                    New XYZ(ix / _foot_to_mm,
-                                            iy / _foot_to_mm,
-                                            (iz + ih) / _foot_to_mm
-                                            ),
-                                    il / _foot_to_mm, 'Diametr
-                                    50 / _foot_to_mm 'Height
-                                    )
-                        vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
                     End If
 
                     Input(1, skod)
@@ -571,17 +514,7 @@ Podk1:
                                         ih / _foot_to_mm)
                             vb_f = vb_f + il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm
                         End If
-                        If skod1 = "100" Then
-                            CrExtrusion_arc(family,
-                                        New XYZ(ix / _foot_to_mm,
-                                                iy / _foot_to_mm,
-                                                iz / _foot_to_mm
-                                                ),
-                                        il / _foot_to_mm, 'Diametr
-                                        ih / _foot_to_mm 'Height
-                                        )
-                            vb_f = vb_f + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
-                        End If
+                        If skod1 = "100" Then CrSubSlab_arc(family)
                         If (stip = "kol" Or stip = "fund") And skod1 <> "100" Then
                             CrExtrusion(family,
                                         New XYZ(ix / _foot_to_mm,
@@ -592,17 +525,6 @@ Podk1:
                                         ib / _foot_to_mm,
                                         50 / _foot_to_mm)
                             vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
-                        End If
-                        If (stip = "kol" Or stip = "fund") And skod1 = "100" Then
-                            CrExtrusion_arc(family,
-                                        New XYZ(ix / _foot_to_mm,
-                                                iy / _foot_to_mm,
-                                                (iz + ih) / _foot_to_mm
-                                                ),
-                                        il / _foot_to_mm, 'Diametr
-                                        50 / _foot_to_mm 'Height
-                                        )
-                            vb_podl = vb_podl + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * 50 / _foot_to_mm
                         End If
                     End If
                 End If
