@@ -1676,22 +1676,8 @@ Partial Public Class stoyka
             Next
         End If
 444:
-        ' Puts back the soil controls saved before averaging. saved(1) holds "True" or "False"
-        ' and is converted back to Boolean when assigned.
-        If Module1.b_mno Then
-            PrimaryComboBox.SelectedIndex = Val(saved(0))
-            RadioButtonOne.Checked = saved(1)
-            If Not RadioButtonOne.Checked Then
-                RadioButtonTwo.Checked = True
-            End If
-            TextBoxOne.Text = saved(2)
-            TextBoxSeven.Text = saved(3)
-            TextBoxTwo.Text = saved(4)
-            TextBoxEight.Text = saved(5)
-            TextBoxThree.Text = saved(6)
-            ParameterTextBox28.Text = saved(7)
-            TextBox32.Text = saved(8)
-        End If
+        ' Puts back the soil controls saved before averaging.
+        If Module1.b_mno Then RestoreSoilControls(saved)
         ' The report is shown only when OptionCheckBox is checked. The text is reset to plain
         ' black before reds() runs.
         If OptionCheckBox.Checked Then
@@ -1762,18 +1748,31 @@ Partial Public Class stoyka
 1:
         MsgBox("Ошибка вычислений.", MsgBoxStyle.Critical, "Ошибка")
         ' Puts back the single-soil controls once they were saved (saved(1) is "True" or "False").
-        If Module1.b_mno And saved(1) <> "" Then
-            PrimaryComboBox.SelectedIndex = Val(saved(0))
-            RadioButtonOne.Checked = saved(1)
-            If Not RadioButtonOne.Checked Then RadioButtonTwo.Checked = True
-            TextBoxOne.Text = saved(2) : TextBoxSeven.Text = saved(3) : TextBoxTwo.Text = saved(4) : TextBoxEight.Text = saved(5)
-            TextBoxThree.Text = saved(6) : ParameterTextBox28.Text = saved(7) : TextBox32.Text = saved(8)
-        End If
+        If Module1.b_mno And saved(1) <> "" Then RestoreSoilControls(saved)
         ' Resume 3 clears the error state and leaves through "On Error GoTo 0" and Exit Sub.
         Resume 3
 2:
         MsgBox("Ошибка доступа у буферу обмена.", MsgBoxStyle.Critical, "Ошибка")
         Resume 3
+    End Sub
+
+    ''' <summary>
+    ''' Puts back the single-soil controls that Button4_Click saved before layer averaging.
+    ''' saved(1) holds "True" or "False" and is converted back to Boolean when assigned.
+    ''' </summary>
+    Private Sub RestoreSoilControls(saved() As String)
+        PrimaryComboBox.SelectedIndex = Val(saved(0))
+        RadioButtonOne.Checked = saved(1)
+        If Not RadioButtonOne.Checked Then
+            RadioButtonTwo.Checked = True
+        End If
+        TextBoxOne.Text = saved(2)
+        TextBoxSeven.Text = saved(3)
+        TextBoxTwo.Text = saved(4)
+        TextBoxEight.Text = saved(5)
+        TextBoxThree.Text = saved(6)
+        ParameterTextBox28.Text = saved(7)
+        TextBox32.Text = saved(8)
     End Sub
 
 End Class
