@@ -1099,10 +1099,7 @@ TakeAreaB:
         momentKgCm = Math.Abs(Moment) * 100000
         capHeightCm = _capHeight * 100
         h0Cm = _effectiveDepth * 100
-        forceKg = _verticalForce * 1000
-        ' A positive N(-) replaces N. With no moment, the larger N is kept instead.
-        If _verticalForceDn > 0 Then forceKg = _verticalForceDn * 1000
-        If _verticalForceDn > 0 And _verticalForceDn < _verticalForce And Moment = 0 Then forceKg = _verticalForce * 1000
+        forceKg = CompressionKg()
         ' With no compression, side A goes to record its result and side B goes to record its
         ' result before the stress-strain module.
         If forceKg <= 0 And direction = 1 Then GoTo 578
@@ -1859,11 +1856,7 @@ TakeAreaB:
             _reportText &= vbCrLf & "Рисунок. Принятое армирование подколонника" & vbCrLf & vbCrLf
         End If
         ' Local bearing is checked only for compression, and not when f(89) = 1.
-        If forceKg = 0 Then
-            forceKg = _verticalForce * 1000
-            If _verticalForceDn > 0 Then forceKg = _verticalForceDn * 1000
-            If _verticalForceDn > 0 And _verticalForceDn < _verticalForce And Moment = 0 Then forceKg = _verticalForce * 1000
-        End If
+        If forceKg = 0 Then forceKg = CompressionKg()
         If forceKg <= 0 Or Module1.f(ind, 89) = 1 Then GoTo 44
         If Module1.wr_p = 3 Then _reportText &= "$m_mes1$"
         If iris = 4 Then _reportText &= vbCrLf & "*** Расчет подколонника на местное сжатие согласно" & vbCrLf
@@ -2130,4 +2123,14 @@ TakeAreaB:
         diamIdx = MsgBox(Err.Description & " Ошибка удаления файла " & Module1.stempdir_ & "ndm_tr_xxx", MsgBoxStyle.Exclamation, "Сообщение")
         Resume Next
     End Sub
+
+    ''' <summary>
+    ''' The compression in kg that the pedestal checks take: N, or a positive N(-) in its place.
+    ''' With no moment, the larger N is kept instead.
+    ''' </summary>
+    Private Function CompressionKg() As Single
+        CompressionKg = _verticalForce * 1000
+        If _verticalForceDn > 0 Then CompressionKg = _verticalForceDn * 1000
+        If _verticalForceDn > 0 And _verticalForceDn < _verticalForce And Moment = 0 Then CompressionKg = _verticalForce * 1000
+    End Function
 End Class
