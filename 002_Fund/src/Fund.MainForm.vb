@@ -227,7 +227,6 @@ n2:
                 End If
 
                 If MenuItem09.Checked Then sgrup = sgrup & "Приведенная длина фундамента по формуле (5.29): " & nl
-                Akp = (vrasch + 2 * MGru) ^ 2
                 VRsch1 = Sqrt(Akp) - 2 * l2
                 sgrup = sgrup & "L' = корень(3.1415*D^2/4)-2*eb = " & Format(VRsch1, "0.0##") & "м" & nl
                 If VRsch1 <= 0 Then
