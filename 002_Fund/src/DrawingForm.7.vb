@@ -31,7 +31,7 @@ Partial Friend Class aut
 		Dim y1, y2 As String
 		Dim vraz1, vraz2 As Single
 		Dim ktpl As String
-		Dim vshoSave, vscSave As Single
+		Dim vshoSave As Single
 		' Nothing runs without grades (cf = 0), a grade count per sheet in Text1(22), and line
 		' types chosen in the four acad combos.
 		If cf = 0 Then
@@ -152,7 +152,6 @@ sch2_adcih:
 			' 1, so every later "/ vsc" in this pass leaves values unchanged until vsc is assigned
 			' again. Example: vsho = 300 and vsc = 2 give 150.
 			vshoSave = vsho
-			vscSave = vsc
 			vsho = vsho / vsc
 			vsc = 1
 			' Text1(15) is read as "a/b". The "1/" prefix makes this InStr test always true, so
@@ -169,7 +168,6 @@ sch2_adcih:
 err1: 
 			msgResult = MsgBox("Не задан масштаб видового окна в пространстве модели для фундамента.", MsgBoxStyle.Exclamation, "DWG Конструктор")
 			vsho = vshoSave
-			vsc = vscSave
 			GoTo schet6
 sch11: 
 			' TextScale is the part after the slash inside the field, so a field with no "/" or
@@ -183,7 +181,6 @@ sch11:
 err2: 
 			msgResult = MsgBox("Не задан масштаб видового окна в пространстве модели для подколонника.", MsgBoxStyle.Exclamation, "DWG Конструктор")
 			vsho = vshoSave
-			vsc = vscSave
 			GoTo schet6
 sch12: 
 			obmen2()
