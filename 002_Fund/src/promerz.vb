@@ -1091,7 +1091,6 @@ SloiKonec:
         ' ComboBox2 backfill down to the mouth.
         If RadioButton2.Checked = True And ng_otm > hsk Then
             gsk(0, 0) = ng_otm - hsk
-            par0 = 0.0
             ngsk(0, 0) = -ComboBox2.SelectedIndex
             slsk = slsk + 1
         Else
