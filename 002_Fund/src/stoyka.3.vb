@@ -1321,8 +1321,9 @@ Partial Public Class stoyka
                                 tmp = -1
                             End If
                             ' The sign held in tmp flips the Zb1/d term for variant 3
-                            ' (banquette). The same sign is used in Qu below and in the
-                            ' "+"/"-" text of the report, so keep all three in step.
+                            ' (banquette). C takes the arms from the load's point (A+Zb1/d) and
+                            ' Qu below from the rotation centre (S-Zb1/d), so the two take
+                            ' opposite signs; the "+"/"-" text of the report follows each.
                             cCoef = -((2 * nCoef + 1) * (3 * aCoef + 3 * fd + 2) - nCoef - 3 * (e1 * (aCoef + zBeam1 * tmp / dM - yd1) - e2 * (aCoef - zBeam2 / dM + yd2 + 1) - fFp * (1 + aCoef)) + 0.03125) / (6 * (aCoef + nCoef + 1))
                             ' S is the positive root of S^2 + B*S + C = 0, the relative depth
                             ' of the rotation centre. If (B/2)^2 < C, Math.Sqrt returns NaN
@@ -1387,9 +1388,9 @@ Partial Public Class stoyka
                             qu = omega * (fp * (2 * (sDepth ^ 3 + 3 * nCoef * (sDepth ^ 2 - sDepth + 0.5) - 1.5 * sDepth + 1) / 3 + (2 * nCoef + 1) * fd) + fb1 * (sDepth - zBeam1 / dM * tmp + yd1) + fb2 * (1 - sDepth - zBeam2 / dM + yd2) + fFric * fLoad * kUnit * (1 - sDepth)) / (aCoef + sDepth)
                             If OptionCheckBox.Checked Then
                                 If ParameterComboBox3.SelectedIndex <> 3 Then
-                                    txt = "+"
-                                Else
                                     txt = "-"
+                                Else
+                                    txt = "+"
                                 End If
                                 rep = rep & "Значение предельной горизонтальной нагрузки:" & nl
                                 rep = rep & "Qu = w*[Fp*{2*[S^3+3*n*(S^2-S+0.5)-1.5*S+1]/3+(2*n+1)*fd}+" & nl

@@ -67,6 +67,32 @@ Public Class HandlerTests
     End Sub
 
     <Fact>
+    Public Sub PostWithUpperBeam_ReportsQuWithTheBeamsArmFromTheRotationCentre()
+        Dim main = Ui.StartAnew()
+        Dim st = StoykaCase1(main)
+        ' "С верхним ригелем": beams 300 high and 1000 long, their middle 400 mm below the ground
+        Ui.Run(Sub()
+                   st.ParameterComboBox3.SelectedIndex = 1
+                   st.TextBoxOne.Text = "0" : st.TextBoxTwo.Text = "38" : st.TextBoxSeven.Text = "0" : st.TextBoxEight.Text = "40"
+                   st.TextBoxThree.Text = "1.8" : st.ParameterTextBox28.Text = "3000"
+                   For Each t In {st.TextBoxNine, st.ParameterTextBox15} : t.Text = "400" : Next
+                   For Each t In {st.TextBoxTen, st.TextBoxSixteen, st.ParameterTextBox24, st.ParameterTextBox25} : t.Text = "300" : Next
+                   For Each t In {st.TextBoxEleven, st.ParameterTextBox17} : t.Text = "1000" : Next
+                   st.TextBox3.Text = "0.01"
+                   st.OptionCheckBox.Checked = True
+                   st.Button4.PerformClick()
+               End Sub)
+        Ui.Pump(300)
+        Dim report = Ui.Run(Function() Global.Fund.My.MyProject.Forms.Form33.R1.Text)
+        Ui.Run(Sub()
+                   Global.Fund.My.MyProject.Forms.Form33.Close()
+                   st.ParameterComboBox3.SelectedIndex = 0
+                   st.Close()
+               End Sub)
+        Assert.Contains("+Fb1*(S-Zb1/d+Yd1)", report)
+    End Sub
+
+    <Fact>
     Public Sub Stoyka_DeletingTheOnlyRowOfAnEmptyLoadTable_KeepsTheTable()
         Dim main = Ui.StartAnew()
         Dim st = StoykaCase1(main)
