@@ -51,13 +51,14 @@ Partial Friend Class Fund
 		' L7 resumes at the next statement, so a missing temporary file skips only its own copy.
 		On Error GoTo L7
 		' The folder is SaveFilePath with sf2 cut off, and the base name is sf2 without its last
-		' four characters: "C:\p\plan.fun" with sf2 "plan.fun" gives "C:\p\plan.3dk". sf2 must be
-		' the file-name end of SaveFilePath for this to land beside the project.
+		' four characters: "C:\p\plan.fun" with sf2 "plan.fun" gives "C:\p\plan.3dk" and
+		' "C:\p\plan.pic1". sf2 must be the file-name end of SaveFilePath for this to land beside
+		' the project.
 		FileCopy(stempdir_ & "3dgm.3k$", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 4) & ".3dk")
 		FileCopy(stempdir_ & "3dgm.d$$", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 4) & ".3dg")
-		FileCopy(stempdir_ & "$$$pic1.bmp", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 5) & ".pic1")
-		FileCopy(stempdir_ & "$$$pic2.bmp", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 5) & ".pic2")
-		FileCopy(stempdir_ & "$$$pic4.bmp", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 5) & ".pic3")
+		FileCopy(stempdir_ & "$$$pic1.bmp", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 4) & ".pic1")
+		FileCopy(stempdir_ & "$$$pic2.bmp", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 4) & ".pic2")
+		FileCopy(stempdir_ & "$$$pic4.bmp", VB.Left(SaveFilePath, Len(SaveFilePath) - Len(sf2)) & VB.Left(sf2, Len(sf2) - 4) & ".pic3")
 		
 		Dim irez As Date
 		' Any error in these checks resumes at L1, so the rotating backup is still tried.
@@ -105,10 +106,10 @@ L2:
 44: 
 		
 		'открытие файла на запись
-		On Error GoTo 0
-		' Error handling is off here. If the file cannot be opened, the error goes to the caller,
-		' L3 is skipped and FlexGrid stays hidden. OpenMode.Output empties an existing file; the
-		' backups above are made before this point.
+		On Error GoTo L5
+		' A file that cannot be opened shows the message and goes to L3 too, so FlexGrid is shown
+		' again. OpenMode.Output empties an existing file; the backups above are made before this
+		' point.
 		FileOpen(1, SaveFilePath, OpenMode.Output)
 		
 		' From here on, any write error shows the message and resumes at L3, closing a partly

@@ -99,4 +99,23 @@ Public Class ProjectFileTests
         Assert.Equal(1, rotating())
         Ui.StartAnew()
     End Sub
+
+    <Fact>
+    Public Sub Save_PutsThePlanPicturesBesideTheProjectUnderItsName_AndSaysWhenTheFileCannotBeWritten()
+        Ui.EnterMark(main, "Ф1", "60")
+        IO.File.WriteAllText(M.stempdir_ & "$$$pic1.bmp", "BM")
+        Dim file = Path.Combine(Ui.Folder, "plan.fun")
+        Ui.WithFile("Cохранение файла", file, Sub() main.ExportMenuItem.PerformClick())
+        IO.File.Delete(M.stempdir_ & "$$$pic1.bmp")
+        Assert.True(IO.File.Exists(Path.ChangeExtension(file, ".pic1")))
+        ' a folder that is not there any more
+        Dim fi = GetType(Global.Fund.Fund).GetField("SaveFilePath", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Ui.Run(Sub()
+                   fi.SetValue(main, Path.Combine(Ui.Folder, "gone", "plan.fun"))
+                   main.ExportMenuItem.PerformClick()
+               End Sub)
+        Assert.Equal("Ошибка записи файла", Ui.Messages.Last())
+        Assert.True(Ui.Run(Function() main.FlexGrid.Visible))
+        Ui.StartAnew()
+    End Sub
 End Class
