@@ -201,11 +201,14 @@ err2:
 		Next 
 		
 		' The load stops at the first base-point mismatch. By then the borehole and detail grids,
-		' lskv and nskv have already been replaced from the file.
+		' lskv and nskv have already been replaced from the file, so their copies are refreshed
+		' from them as after a full load.
 		Input(1, Answer)
 		If sh_bt.MS1.Rows <> Answer Then
 			MsgBox("Несовпадение общего количества базовых точек." & buf & ".", MsgBoxStyle.Exclamation, "Сообщение")
 			FileClose(1)
+			ms1_ms6()
+			ms2_ms7()
 			Exit Sub
 		End If
 		For j = 1 To Answer - 2
@@ -216,6 +219,8 @@ err2:
 				If sh_bt.MS1.Text <> buf Then
 					MsgBox("Несовпадение данных в таблице базовых точек, строка №" & Str(sh_bt.MS1.Row) & ", значение: " & sh_bt.MS1.Text & ". Загружаемое значение: " & buf & ".", MsgBoxStyle.Exclamation, "Сообщение")
 					FileClose(1)
+					ms1_ms6()
+					ms2_ms7()
 					Exit Sub
 				End If
 			Next 

@@ -86,6 +86,31 @@ Public Class SubFormTests
     End Sub
 
     <Fact>
+    Public Sub BoreholeSet_FromAFgeOfOtherBasePoints_LeavesTheSoilSetCopyInStepWithTheTable()
+        Dim s = OpenBoreholes()
+        Dim fge = Path.Combine(dir, "other.fge")
+        Dim points = Ui.Run(Function() Global.Fund.My.MyProject.Forms.sh_bt.MS1)
+        Ui.Run(Sub()
+                   kk = 1
+                   OneBorehole(s)
+                   points.Rows = 2
+                   s.Text10.Text = Path.Combine(dir, "other.fun")
+                   s.Command3.PerformClick()
+                   ' one base point more than the file has, and another soil set in the table and its copy
+                   points.Rows = 3
+                   SetRow(s.DetailGrid1, 1, "1", "Глина")
+                   SetRow(s.BackupGrid, 1, "1", "Глина")
+               End Sub)
+        Ui.WithFile("Открытие файла", fge, Sub() s.Command4.PerformClick())
+        Assert.StartsWith("Несовпадение общего количества базовых точек.", Said().Last())
+        Ui.Run(Sub()
+                   points.Rows = 2
+                   Assert.Equal("Суглинок", Cell(s.DetailGrid1, 1, 1))
+                   Assert.Equal("Суглинок", Cell(s.BackupGrid, 1, 1))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GeologyTxt_FillsSoilSetBoreholesLayersSplitAtWaterAndCollapse()
         Dim txt = Path.Combine(dir, "geo.txt")
         File.WriteAllLines(txt, {
