@@ -748,17 +748,20 @@ edi:
             WellGrid.Row = i
             WellGrid.Col = 1
             s1 = WellGrid.Text
-            sh_bt.MS1.Row = CInt(Val(s1))
-            sh_bt.MS1.Col = 1
-            xd2 = CInt(Val(sh_bt.MS1.Text))
-            sh_bt.MS1.Col = 2
-            yd2 = CInt(Val(sh_bt.MS1.Text))
-            WellGrid.Text = Format(Val(bt), "0")
-            ' New offset = old offset - (new base - old base), which keeps the absolute position.
-            ' Old base (1000, 2000), new base (1500, 2500), offset (300, 100) becomes (-200,
-            ' -400), still at (1300, 2100).
-            WellGrid.Col = 2 : WellGrid.Text = Format(Val(WellGrid.Text) - (x21_ - xd2), "0")
-            WellGrid.Col = 3 : WellGrid.Text = Format(Val(WellGrid.Text) - (y21_ - yd2), "0")
+            ' A well without a set base point is not on the plan and stays as it is.
+            If Val(s1) >= 1 And Val(s1) <= sh_bt.MS1.Rows - 2 Then
+                sh_bt.MS1.Row = CInt(Val(s1))
+                sh_bt.MS1.Col = 1
+                xd2 = CInt(Val(sh_bt.MS1.Text))
+                sh_bt.MS1.Col = 2
+                yd2 = CInt(Val(sh_bt.MS1.Text))
+                WellGrid.Text = Format(Val(bt), "0")
+                ' New offset = old offset - (new base - old base), which keeps the absolute position.
+                ' Old base (1000, 2000), new base (1500, 2500), offset (300, 100) becomes (-200,
+                ' -400), still at (1300, 2100).
+                WellGrid.Col = 2 : WellGrid.Text = Format(Val(WellGrid.Text) - (x21_ - xd2), "0")
+                WellGrid.Col = 3 : WellGrid.Text = Format(Val(WellGrid.Text) - (y21_ - yd2), "0")
+            End If
         Next i
         If iyc >= 0 Then WellGrid.Row = iyc
         If ixc >= 0 Then WellGrid.TopRow = ixc

@@ -154,4 +154,27 @@ Public Class PlanTests
                    Assert.Equal({"Иск2", "2", "0", "0"}, Enumerable.Range(0, 4).Select(Function(c) Cell(w, 3, c)))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub WellsMovedToAnotherBasePoint_KeepTheirPlace_AndWellsWithoutOneStayAsTheyAre()
+        Dim w = Ui.Run(Function() Global.Fund.My.MyProject.Forms.WellsForm)
+        Typing(New Dictionary(Of String, String) From {{"Скважины", "2"}},
+               Sub()
+                   Dim b = Global.Fund.My.MyProject.Forms.skvaj.BoreholeGrid
+                   b.Rows = 5
+                   SetRow(b, 1, "Г1") : SetRow(b, 2, "Г2") : SetRow(b, 3, "Г3")
+                   plan.ToolStripButton3.PerformClick()
+                   Activated(w)
+                   SetRow(w.WellGrid, 1, "Г1", "1", "1000", "500")
+                   SetRow(w.WellGrid, 2, "Г2", "", "", "")
+                   SetRow(w.WellGrid, 3, "Г3", "5", "100", "100")
+                   w.Button2.PerformClick()
+               End Sub)
+        Ui.Run(Sub()
+                   Assert.Equal({"2", "-5000", "500"}, Enumerable.Range(1, 3).Select(Function(c) Cell(w.WellGrid, 1, c)))
+                   Assert.Equal({"", "", ""}, Enumerable.Range(1, 3).Select(Function(c) Cell(w.WellGrid, 2, c)))
+                   Assert.Equal({"5", "100", "100"}, Enumerable.Range(1, 3).Select(Function(c) Cell(w.WellGrid, 3, c)))
+                   Assert.Equal(4, Global.Fund.My.MyProject.Forms.sh_bt.MS1.Rows)
+               End Sub)
+    End Sub
 End Class

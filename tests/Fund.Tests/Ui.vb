@@ -158,9 +158,9 @@ Friend Module Ui
         Next
     End Sub
 
-    ''' <summary>Runs a step on the forms' thread; each input box titled as a key of `typed` gets that text and OK.</summary>
+    ''' <summary>Runs a step on the forms' thread; each input box (a window with an OK button) titled as a key of `typed` gets that text and OK.</summary>
     Public Sub Typing(typed As Dictionary(Of String, String), stepAction As Action)
-        Answering(Function(w) typed.ContainsKey(w.Text), Sub(w) w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text), stepAction)
+        Answering(Function(w) typed.ContainsKey(w.Text) AndAlso w.AcceptButton IsNot Nothing, Sub(w) w.Controls.OfType(Of TextBox)().First().Text = typed(w.Text), stepAction)
     End Sub
 
     ''' <summary>Runs a step on the forms' thread; each dialog it opens that `isFor` picks is filled in by `fill` and accepted.</summary>
