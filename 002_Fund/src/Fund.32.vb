@@ -106,15 +106,12 @@ L2:
 44: 
 		
 		'открытие файла на запись
+		' From here on, a file that cannot be opened or any write error shows the message and
+		' resumes at L3, which closes a partly written file and shows FlexGrid again.
+		' OpenMode.Output empties an existing file; the backups above are made before this point.
 		On Error GoTo L5
-		' A file that cannot be opened shows the message and goes to L3 too, so FlexGrid is shown
-		' again. OpenMode.Output empties an existing file; the backups above are made before this
-		' point.
 		FileOpen(1, SaveFilePath, OpenMode.Output)
 		
-		' From here on, any write error shows the message and resumes at L3, closing a partly
-		' written file.
-		On Error GoTo L5
 		' kk, the foundation count, comes first because every per-foundation block runs 1 To kk.
 		' The fixed text "$v$_4" follows it. Outside the "###>>>" sections no value carries a
 		' name, so its meaning rests on position alone: adding, dropping or reordering one write
